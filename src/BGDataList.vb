@@ -117,7 +117,7 @@ Public Class BGDataList
                 Dim _slot As String = String.Empty
                 Dim _GenValue As String = String.Empty
                 Dim _Note As String = String.Empty
-                _date = DateFormat(dr("MDate").ToString, MainForm.sDateFormat)
+                _date = PublicFunction.DateFormat(dr("MDate").ToString, MainForm.sDateFormat)
                 _time = TimeFormat(dr("MTime").ToString, MainForm.sTimeFormat)
                 _ParasType = getParasTypeName(Convert.ToInt16(dr("PParasType")), Convert.ToInt16(dr("PParasSubType")))
                 ' Status 0 formats the stored value and 1 or 2 show the low or high text. Any

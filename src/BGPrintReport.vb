@@ -318,7 +318,7 @@ Public Class BGPrintReport
                     Dim strSValue As String = String.Empty
                     Dim strSlot As String = String.Empty
                     Dim strNote As String = String.Empty
-                    strDate = DateFormat(row.Item("MDate").ToString, MainForm.sDateFormat)
+                    strDate = PublicFunction.DateFormat(row.Item("MDate").ToString, MainForm.sDateFormat)
                     strTime = TimeFormat(row.Item("MTime").ToString, MainForm.sTimeFormat)
                     strParaType = getParasTypeName(Convert.ToInt16(row.Item("PParasType")), Convert.ToInt16(row.Item("PParasSubType")))
                     ' Status 0 shows the formatted value, 1 the low text and 2 the high text.
@@ -480,7 +480,7 @@ Public Class BGPrintReport
         rpt.SetParameterValue("TNote", (MainForm.Default.rm.GetString("Note")))
         ' Print date and time are taken when the report is built and are shown in the app's
         ' display formats.
-        rpt.SetParameterValue("NowDate", DateFormat(DateTime2String_Date(Date.Now), MainForm.sDateFormat))
+        rpt.SetParameterValue("NowDate", PublicFunction.DateFormat(DateTime2String_Date(Date.Now), MainForm.sDateFormat))
         rpt.SetParameterValue("NowTime", TimeFormat(DateTime2String_Time(Date.Now), MainForm.sTimeFormat))
 
 

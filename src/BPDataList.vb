@@ -135,7 +135,7 @@ Public Class BPDataList
                 sResultValue2 = String.Empty
                 sResultValue3 = String.Empty
                 sResultNote = String.Empty
-                sResultDate = DateFormat(dr("MDate").ToString, MainForm.sDateFormat)
+                sResultDate = PublicFunction.DateFormat(dr("MDate").ToString, MainForm.sDateFormat)
                 sResultTime = TimeFormat(dr("MTime").ToString, MainForm.sTimeFormat)
                 sResultValue1 = BPValueTransfer(Convert.ToSingle(dr("PValue1")), getMeterRound(dr("MeterNo").ToString, CType(Convert.ToInt16(dr("PParasType").ToString), ParasType))) & " " & getUnitString(My.Settings.SBPUnit)
                 sResultValue2 = BPValueTransfer(Convert.ToSingle(dr("PValue2")), getMeterRound(dr("MeterNo").ToString, CType(Convert.ToInt16(dr("PParasType").ToString), ParasType))) & " " & getUnitString(My.Settings.SBPUnit)

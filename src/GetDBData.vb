@@ -1,7 +1,7 @@
 Imports System.Data.SQLite
 Imports System.Collections.Generic
 Public Class GetDBData
-    Dim DB_Path As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath) & "\TeldalorData\Result.teldalor_sql"
+    Dim DB_Path As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Application.ExecutablePath), "TeldalorData", "Result.teldalor_sql")
     Public Enum MeasureType
         Glucose
         Ketone
@@ -19,6 +19,11 @@ Public Class GetDBData
         BP_HR
 
         Date_Format
+        Cholesterol = CHOL
+        UricAcid = UA
+        HbA1c = Hb
+        BloodPressure = BP
+        Temperature = Thermo
     End Enum
 
 
@@ -84,7 +89,15 @@ Public Class GetDBData
         If cn.State = ConnectionState.Open Then
             cn.Close()
         End If
+        Dim bNewDB As Boolean = Not System.IO.File.Exists(DB_Path)
+        If bNewDB Then System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(DB_Path))
         cn.Open()
+        If bNewDB Then
+            ' A new database file is made from the schema and seed shipped beside the program.
+            Dim sSchema As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Application.ExecutablePath), "TeldalorData", "Schema.sql")
+            Dim cmd As New SQLiteCommand(System.IO.File.ReadAllText(sSchema), cn)
+            cmd.ExecuteNonQuery()
+        End If
 
         Return cn
     End Function

@@ -53,6 +53,7 @@ Friend NotInheritable Class PublicFunction
         AC = 1
         PC = 2
         QC = 3
+        Lancet = QC
         All = 99
     End Enum
 
@@ -129,6 +130,11 @@ Friend NotInheritable Class PublicFunction
         BP = 1
         IRT = 2
         Is2in1 = 3
+        BS_Parameter = MP
+        BP_Parameter = BP
+        TEMP_Parameter = IRT
+        UA_Parameter = Is2in1
+        BloodPressure = BP
     End Enum
     ''' <summary>
     ''' 統計用資料儲存

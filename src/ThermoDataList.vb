@@ -113,7 +113,7 @@ Public Class ThermoDataList
 
                 ' Cells hold preformatted strings, and the export writes these display strings as
                 ' they are.
-                str_Date = DateFormat(rgData("MDate").ToString(), MainForm.sDateFormat)
+                str_Date = PublicFunction.DateFormat(rgData("MDate").ToString(), MainForm.sDateFormat)
                 str_Time = TimeFormat(rgData("MTime").ToString(), MainForm.sTimeFormat)
                 str_Value = ThermoValueTransfer(Convert.ToSingle(rgData("PValue1")), getMeterRound(rgData("MeterNo").ToString(), Convert.ToInt16(rgData("PParasType").ToString()))).ToString()
                 str_Note = rgData("Note").ToString()

@@ -1,7 +1,7 @@
 Public Class UC_ClearMeterRecord
 
     Friend Delegate Function returnEvent(bIsNext As Boolean) As Boolean
-    Friend Event rtEvent_Button As returnEvent
+    Friend rtEvent_ButtonEvent As returnEvent
 
     Public Sub New()
         ' This call is required by the Windows Form Designer.
@@ -66,7 +66,7 @@ Public Class UC_ClearMeterRecord
 #Region "上一步"
     Private Sub PB_Back_Click(sender As Object, e As EventArgs) Handles PB_Back.Click
         ' The Back handler's return value is discarded, so MouseUp always shows the hover image.
-        RaiseEvent rtEvent_Button(False)
+        If rtEvent_ButtonEvent IsNot Nothing Then rtEvent_ButtonEvent(False)
     End Sub
     Private Sub PB_Back_MouseDown(sender As Object, e As MouseEventArgs) Handles PB_Back.MouseDown
         PB_Back.Image = My.Resources.Button_Back_Enter

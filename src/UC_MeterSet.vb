@@ -28,19 +28,19 @@ Public Class UC_MeterSet
         'Tab1  'Clear Meter
         Tab1_uc_Step12 = New UC_Step12(UC_Step12.setMode.clearMeterRecord)
         Tab1_uc_Step12.Dock = DockStyle.Fill
-        AddHandler Tab1_uc_Step12.rtEvent_Button, AddressOf ButtonEvent
+        Tab1_uc_Step12.rtEvent_ButtonEvent = AddressOf ButtonEvent
         TabPage1.Controls.Add(Tab1_uc_Step12)
 
         'Tab2 'setMeterTime
         Tab2_uc_Step12 = New UC_Step12(UC_Step12.setMode.setMeterTime)
         Tab2_uc_Step12.Dock = DockStyle.Fill
-        AddHandler Tab2_uc_Step12.rtEvent_Button, AddressOf ButtonEvent
+        Tab2_uc_Step12.rtEvent_ButtonEvent = AddressOf ButtonEvent
         TabPage2.Controls.Add(Tab2_uc_Step12)
         Tab2_setMeterTime = New UC_SetMeterTime()
-        AddHandler Tab2_setMeterTime.rtEvent_Button, AddressOf ButtonEvent
+        Tab2_setMeterTime.rtEvent_ButtonEvent = AddressOf ButtonEvent
 
         Tab1_clearMeter = New UC_ClearMeterRecord()
-        AddHandler Tab1_clearMeter.rtEvent_Button, AddressOf ButtonEvent
+        Tab1_clearMeter.rtEvent_ButtonEvent = AddressOf ButtonEvent
 
         '================================================================
         iStep = 1

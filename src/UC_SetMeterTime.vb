@@ -1,7 +1,7 @@
 Public Class UC_SetMeterTime
     Private bIsShowMessageBox As Boolean
     Friend Delegate Function returnEvent(ByVal bIsNext As Boolean) As Boolean
-    Friend Event rtEvent_Button As returnEvent
+    Friend rtEvent_ButtonEvent As returnEvent
 
     Private Sub UC_SetMeterTime_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         tb_MSG.Text = MainForm.rm.GetString("UpdateMeterTime_Setting")
@@ -90,7 +90,7 @@ Public Class UC_SetMeterTime
     End Sub
     Private Sub PB_Back_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PB_Back.Click
         ' Any value the handler returns is ignored here.
-        RaiseEvent rtEvent_Button(False)
+        If rtEvent_ButtonEvent IsNot Nothing Then rtEvent_ButtonEvent(False)
     End Sub
     Private Sub PB_Back_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PB_Back.MouseDown
         PB_Back.Image = My.Resources.Button_Back_Enter

@@ -34,7 +34,7 @@ Partial Public Class UC_Step12
     Private currentMode As setMode
 
     Friend Delegate Function returnEvent(bIsNext As Boolean) As Boolean
-    Friend Event rtEvent_Button As returnEvent
+    Friend rtEvent_ButtonEvent As returnEvent
 
     Public Sub New(MODE As setMode)
         ' This call is required by the Windows Form Designer.

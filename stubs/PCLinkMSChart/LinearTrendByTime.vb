@@ -1,0 +1,35 @@
+' Stand-in for the chart library PCLinkMSChart: readings by time of day.
+Imports System.Drawing
+
+Namespace PCLinkMSChart
+
+    ''' <summary>Readings by time of day (0-24 h), coloured per slot, with the average of each hour.</summary>
+    Public Class LinearTrendByTime
+        Inherits MPChartBase
+
+        Public Sub New(ByVal dateFormat As String, ByVal timeFormat As String, ByVal colors As Color())
+            MyBase.New(dateFormat, timeFormat, colors)
+        End Sub
+
+        ''' <summary>Average or A_T: both draw the average per hour.</summary>
+        Public Property TimeStyle As MPTimeTrendEnum
+
+        ''' <summary>Legend name of the average line.</summary>
+        Public WriteOnly Property setShowAverage As String
+            Set(ByVal value As String)
+                m_AverageName = value
+            End Set
+        End Property
+
+        ''' <summary>Sets the parameter and the unit text; the list is drawn as given (no date range).</summary>
+        Public Sub ExeQuery(ByVal para As LTParaEnum, ByVal unit As MPUnitEnum, ByVal unitText As String, ByVal flag1 As Boolean, ByVal flag2 As Boolean)
+            SetQuery(para, unit, unitText)
+        End Sub
+
+        Friend Overrides Function BuildModel() As PlotModel
+            Return MakeMPModel(PlotMode.ByTime)
+        End Function
+
+    End Class
+
+End Namespace
