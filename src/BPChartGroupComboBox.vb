@@ -38,7 +38,11 @@ Public Class BPChartGroupComboBox
         ComboBox1.SelectedIndex = 0
     End Sub
 
+    ''' <summary>
+    ''' The same three items, replacing any added before (BGDataCondition's grouping list).
+    ''' </summary>
     Friend Sub addChartGroupData()
-        Throw New Exception("The method or operation is not implemented.")
+        ComboBox1.Items.Clear()
+        addBPChartGroupData()
     End Sub
 End Class

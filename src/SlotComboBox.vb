@@ -64,7 +64,7 @@ Public Class SlotComboBox
 
         ' This runs after ValueMember is set, since SelectedValue finds its row through that
         ' column.
-        ComboBox1.SelectedValue = PublicFunction.MeterSlotType.Gen
+        ComboBox1.SelectedValue = CInt(PublicFunction.MeterSlotType.Gen)
 
     End Sub
 
