@@ -136,11 +136,11 @@ Public Class BPPrintReport
     End Sub
 
     ''' <summary>
-    ''' Sets prefix &amp; N, sAvg, Max, Min, SD and P with the suffix 1 (all readings), 2 (above
+    ''' Sets prefix &amp; N, sAvgName, Max, Min, SD and P with the suffix 1 (all readings), 2 (above
     ''' fTargetU), 3 (within) and 4 (below fTargetL). PV 1 to 3 takes BPreportValue of that column,
     ''' 0 takes IRTreportValue. P is the band's share of all readings.
     ''' </summary>
-    Private Shared Sub SetStatistics(ByVal rpt As ReportClass, ByVal rows As DataTable, ByVal PV As Integer, ByVal prefix As String, ByVal sAvg As String, ByVal fTargetU As Single, ByVal fTargetL As Single)
+    Private Shared Sub SetStatistics(ByVal rpt As ReportClass, ByVal rows As DataTable, ByVal PV As Integer, ByVal prefix As String, ByVal sAvgName As String, ByVal fTargetU As Single, ByVal fTargetL As Single)
         ' The report functions pick the band by which bound is non-zero. CDec keeps the Single's
         ' decimal value (37.2, not 37.2000007629), as the readings are compared.
         Dim UT As Double = CDbl(CDec(fTargetU))
@@ -158,7 +158,7 @@ Public Class BPPrintReport
             If b = 0 Then nAll = n
             Dim k As String = (b + 1).ToString
             rpt.SetParameterValue(prefix & "N" & k, CSng(n))
-            rpt.SetParameterValue(prefix & sAvg & k, ToSingle(sAVG))
+            rpt.SetParameterValue(prefix & sAvgName & k, ToSingle(sAVG))
             rpt.SetParameterValue(prefix & "Max" & k, ToSingle(sMax))
             rpt.SetParameterValue(prefix & "Min" & k, ToSingle(sMin))
             rpt.SetParameterValue(prefix & "SD" & k, ToSingle(sSD))

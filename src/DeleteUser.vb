@@ -64,7 +64,6 @@ Public Class DeleteUser
             dt.Rows.Add(dr.Item("UserID").ToString(), dr.Item("UserName").ToString(), dr.Item("UserNO").ToString())
         Next
         gvUserID.DataSource = dt
-        gvUserID.AutoGenerateColumns = False
         With Me.gvUserID
             If FirstTime Then
                 Dim Col0 As DataGridViewCheckBoxColumn = New DataGridViewCheckBoxColumn()
