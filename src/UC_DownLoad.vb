@@ -208,7 +208,7 @@ Public Class UC_DownLoad
 
             Case 4
                 Dim iCount As Integer = download_step3.DownloadCount()
-                If iCount = 0 Then MessageBox.Show(MainForm.Default.rm.GetString("Msg_NotEmpty"), MainForm.APP_Title) : iStep = 2 : Exit Sub
+                If iCount = 0 Then MessageBox.Show(MainForm.Default.rm.GetString("Msg_NotEmpty"), MainForm.APP_Title) : iStep = 3 : Exit Sub
 
                 If Me.downloadfromMeter(iCount) Then
                     Step_function(5)

@@ -69,11 +69,11 @@ Partial Class UC_MeterSet
         '
         'UC_MeterSet
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 15.0!)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.Controls.Add(Me.tabControl1)
-        Me.Font = New System.Drawing.Font("Arial", 9.0!)
+        Me.Font = New System.Drawing.Font("Arial", 9.75!)
         Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.Name = "UC_MeterSet"
         Me.Size = New System.Drawing.Size(718, 555)
