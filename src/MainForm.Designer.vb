@@ -37,7 +37,7 @@ Partial Class MainForm
         '
         'Panel_Main
         '
-        Me.Panel_Main.BackColor = System.Drawing.Color.White
+        Me.Panel_Main.BackColor = System.Drawing.Color.SteelBlue
         Me.Panel_Main.Location = New System.Drawing.Point(174, 56)
         Me.Panel_Main.Name = "Panel_Main"
         Me.Panel_Main.Size = New System.Drawing.Size(718, 584)
