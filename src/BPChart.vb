@@ -31,7 +31,7 @@ Public Class BPChart
     ''' Checks the date range, queries the readings and replaces the panel content with one chart
     ''' (panel1.Controls(0)). A rejected range leaves the panel empty.
     ''' </summary>
-    Friend Sub ApplyChart()
+    Private Sub ApplyChart()
         bIsShowMessageBox = False
         Me.Focus()
         For Each old As Control In panel1.Controls.Cast(Of Control).ToList

@@ -33,6 +33,10 @@ Public Class BPDataCondition
         DTP_BGTo.Value = Today
 
         CB_TimeRange.SelectedValue = 1 'Select Am
+        ' The pickers show only the hour, so they start at the whole day, as the first (all) entry
+        ' sets them; a user-defined range then changes only their hours.
+        DateTimePicker1.Value = Convert.ToDateTime("2006/10/20 00:00")
+        DateTimePicker2.Value = Convert.ToDateTime("2006/10/20 23:59")
         DateTimePicker1.Enabled = False
         DateTimePicker2.Enabled = False
 

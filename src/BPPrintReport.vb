@@ -16,9 +16,6 @@ Public Class BPPrintReport
     ''' </summary>
     Private bIsShowMessageBox As Boolean
 
-    ''' <summary>The report last built by PB_OK_Click; its DataSource is the DataSet_BP or IRTDataSet.</summary>
-    Friend LastReport As ReportClass
-
     ''' <param name="pType">ParasType.BP or ParasType.IRT; any other value is treated as IRT.</param>
     Friend Sub New(ByVal pType As ParasType)
         InitializeComponent()
@@ -31,9 +28,9 @@ Public Class BPPrintReport
     End Sub
 
     ''' <summary>
-    ''' Builds the report from the filters into LastReport and shows it (modal).
+    ''' Builds the report from the filters and shows it (modal).
     ''' </summary>
-    Friend Sub PB_OK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PB_OK.Click
+    Private Sub PB_OK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PB_OK.Click
         bIsShowMessageBox = True
         Me.Focus()
         If Not BPChart.CheckDateRange(BpDataCondition1) Then Return
@@ -120,7 +117,6 @@ Public Class BPPrintReport
                     "TDate", "Date", "TTime", "Time", "TNote", "Note")
         rpt.SetParameterValue("NowDate", PublicFunction.DateFormat(DateTime2String_Date(Date.Now), MainForm.sDateFormat))
         rpt.SetParameterValue("NowTime", TimeFormat(DateTime2String_Time(Date.Now), MainForm.sTimeFormat))
-        LastReport = rpt
 
         Me.Cursor = Cursors.Default
         Dim RV As New ReportViewForm(rpt)
