@@ -41,7 +41,7 @@ Partial Class BGChartScatter
         Me.PB_OK.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.PB_OK.Name = "PB_OK"
         Me.PB_OK.Size = New System.Drawing.Size(100, 50)
-        Me.PB_OK.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PB_OK.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
         Me.PB_OK.TabIndex = 7
         Me.PB_OK.TabStop = False
         '

@@ -93,7 +93,7 @@ Partial Class BGDataList
         Me.PB_OK.Location = New System.Drawing.Point(583, 13)
         Me.PB_OK.Name = "PB_OK"
         Me.PB_OK.Size = New System.Drawing.Size(100, 50)
-        Me.PB_OK.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PB_OK.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
         Me.PB_OK.TabIndex = 6
         Me.PB_OK.TabStop = False
         '
@@ -105,7 +105,7 @@ Partial Class BGDataList
         Me.PB_Export.Location = New System.Drawing.Point(583, 64)
         Me.PB_Export.Name = "PB_Export"
         Me.PB_Export.Size = New System.Drawing.Size(100, 50)
-        Me.PB_Export.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PB_Export.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
         Me.PB_Export.TabIndex = 8
         Me.PB_Export.TabStop = False
         '

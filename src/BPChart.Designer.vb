@@ -34,7 +34,7 @@ Partial Class BPChart
         Me.PB_OK.Location = New System.Drawing.Point(599, 11)
         Me.PB_OK.Name = "PB_OK"
         Me.PB_OK.Size = New System.Drawing.Size(100, 50)
-        Me.PB_OK.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PB_OK.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
         Me.PB_OK.TabIndex = 1
         Me.PB_OK.TabStop = False
         '

@@ -50,7 +50,7 @@ Partial Class ThermoDataList
         Me.PB_Export.Location = New System.Drawing.Point(599, 62)
         Me.PB_Export.Name = "PB_Export"
         Me.PB_Export.Size = New System.Drawing.Size(100, 50)
-        Me.PB_Export.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PB_Export.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
         Me.PB_Export.TabIndex = 18
         Me.PB_Export.TabStop = False
         '
@@ -62,7 +62,7 @@ Partial Class ThermoDataList
         Me.PB_OK.Location = New System.Drawing.Point(599, 11)
         Me.PB_OK.Name = "PB_OK"
         Me.PB_OK.Size = New System.Drawing.Size(100, 50)
-        Me.PB_OK.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PB_OK.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
         Me.PB_OK.TabIndex = 17
         Me.PB_OK.TabStop = False
         '

@@ -17,8 +17,13 @@ Public Class AutoUpdateTests
                                                End Sub)
             server.Start()
             ' The update file is saved in the working folder and read back from the program's folder.
+            Dim sWorkDir As String = Environment.CurrentDirectory
             Environment.CurrentDirectory = Application.StartupPath
-            Assert.Equal(1, New My_AutoUpdate_TEST.Teldalor_AutoUpdate().AutoUpdate("127.0.0.1:" & iPort, "Teldalor"))
+            Try
+                Assert.Equal(1, New My_AutoUpdate_TEST.Teldalor_AutoUpdate().AutoUpdate("127.0.0.1:" & iPort, "Teldalor"))
+            Finally
+                Environment.CurrentDirectory = sWorkDir
+            End Try
             server.Join()
             Assert.Equal("/Teldalor/Teldalor_Update.xml", served)
         End Using
