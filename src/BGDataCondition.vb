@@ -73,33 +73,7 @@ Public Class BGDataCondition
     ''' Userdefine can edit them and All hides them.
     ''' </summary>
     Private Sub CB_Date_Range_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_Date_Range.SelectionChangeCommitted
-        DTP_BGFrom.Visible = True
-        Label3.Visible = True
-        DTP_BGTo.Visible = True
-        DTP_BGFrom.Enabled = False
-        DTP_BGTo.Enabled = False
-
-        Select Case CInt(CB_Date_Range.SelectedValue)
-            Case PublicFunction.DateRange.Month_1
-                DTP_BGFrom.Value = DateAdd(DateInterval.Month, -1, Today)
-                DTP_BGTo.Value = Today
-            Case PublicFunction.DateRange.Month_2
-                DTP_BGFrom.Value = DateAdd(DateInterval.Month, -2, Today)
-                DTP_BGTo.Value = Today
-            Case PublicFunction.DateRange.halfyear
-                DTP_BGFrom.Value = DateAdd(DateInterval.Month, -6, Today)
-                DTP_BGTo.Value = Today
-            Case PublicFunction.DateRange.year
-                DTP_BGFrom.Value = DateAdd(DateInterval.Year, -1, Today)
-                DTP_BGTo.Value = Today
-            Case PublicFunction.DateRange.All
-                DTP_BGFrom.Visible = False
-                Label3.Visible = False
-                DTP_BGTo.Visible = False
-            Case PublicFunction.DateRange.Userdefine
-                DTP_BGFrom.Enabled = True
-                DTP_BGTo.Enabled = True
-        End Select
+        BPDataCondition.setDateRange(CInt(CB_Date_Range.SelectedValue), DTP_BGFrom, Label3, DTP_BGTo)
     End Sub
 
     ''' <summary>

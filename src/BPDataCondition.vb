@@ -99,15 +99,23 @@ Public Class BPDataCondition
     End Sub
 
     Private Sub CB_DataRange_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_DataRange.SelectionChangeCommitted
+        setDateRange(CInt(CB_DataRange.SelectedValue), DTP_BGFrom, Label4, DTP_BGTo)
+    End Sub
+
+    ''' <summary>
+    ''' Sets the date pickers (and the "~" label between them) for a DateRange value; BGDataCondition
+    ''' uses it too.
+    ''' </summary>
+    Friend Shared Sub setDateRange(ByVal iRange As Integer, ByVal DTP_BGFrom As DateTimePicker, ByVal lbTo As Label, ByVal DTP_BGTo As DateTimePicker)
         DTP_BGFrom.Visible = True
-        Label4.Visible = True
+        lbTo.Visible = True
         DTP_BGTo.Visible = True
         DTP_BGFrom.Enabled = False
         DTP_BGTo.Enabled = False
 
         ' Pickers are re-shown and disabled above, so leaving All brings them back and only
         ' Userdefine can edit them.
-        Select Case CInt(CB_DataRange.SelectedValue)
+        Select Case iRange
             Case PublicFunction.DateRange.Month_1
                 DTP_BGFrom.Value = DateAdd(DateInterval.Month, -1, Today)
                 DTP_BGTo.Value = Today
@@ -122,7 +130,7 @@ Public Class BPDataCondition
                 DTP_BGTo.Value = Today
             Case PublicFunction.DateRange.All
                 DTP_BGFrom.Visible = False
-                Label4.Visible = False
+                lbTo.Visible = False
                 DTP_BGTo.Visible = False
             Case PublicFunction.DateRange.Userdefine
                 DTP_BGFrom.Enabled = True
