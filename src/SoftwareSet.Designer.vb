@@ -45,6 +45,9 @@ Partial Class SoftwareSet
         Me.dataGridView1.RowTemplate.Height = 24
         Me.dataGridView1.Size = New System.Drawing.Size(302, 292)
         Me.dataGridView1.TabIndex = 29
+        AddHandler Me.dataGridView1.CellFormatting, New System.Windows.Forms.DataGridViewCellFormattingEventHandler(AddressOf Me.ComboGrid_CellFormatting)
+        AddHandler Me.dataGridView1.CellValueChanged, New System.Windows.Forms.DataGridViewCellEventHandler(AddressOf Me.ComboGrid_CellValueChanged)
+        AddHandler Me.dataGridView1.EditingControlShowing, New System.Windows.Forms.DataGridViewEditingControlShowingEventHandler(AddressOf Me.ComboGrid_EditingControlShowing)
         '
         'lb_personalUnit
         '
@@ -81,7 +84,10 @@ Partial Class SoftwareSet
         Me.DGV_personal.RowTemplate.Height = 24
         Me.DGV_personal.Size = New System.Drawing.Size(302, 99)
         Me.DGV_personal.TabIndex = 30
+        AddHandler Me.DGV_personal.EditingControlShowing, New System.Windows.Forms.DataGridViewEditingControlShowingEventHandler(AddressOf Me.ComboGrid_EditingControlShowing)
         AddHandler Me.DGV_personal.EditingControlShowing, New System.Windows.Forms.DataGridViewEditingControlShowingEventHandler(AddressOf Me.DGV_personal_EditingControlShowing)
+        AddHandler Me.DGV_personal.CellFormatting, New System.Windows.Forms.DataGridViewCellFormattingEventHandler(AddressOf Me.ComboGrid_CellFormatting)
+        AddHandler Me.DGV_personal.CellValueChanged, New System.Windows.Forms.DataGridViewCellEventHandler(AddressOf Me.ComboGrid_CellValueChanged)
         '
         'PB_Save
         '

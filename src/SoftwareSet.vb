@@ -489,6 +489,40 @@ Public Class SoftwareSet
         End If
     End Sub
 
+    ''' <summary>
+    ''' For a combo cell of either grid, finds the row of its data source that holds oValue under
+    ''' ValueMember (under DisplayMember when not bToDisplay) and returns its other member, or
+    ''' Nothing. The two handlers below show the name of a value and store the value of a picked
+    ''' name, which Mono's combo cells leave undone; where the cell maps itself they change nothing.
+    ''' </summary>
+    Private Shared Function mapComboCell(ByVal grid As Object, ByVal iRow As Integer, ByVal iColumn As Integer, ByVal oValue As Object, ByVal bToDisplay As Boolean) As Object
+        Dim cell As DataGridViewComboBoxCell = TryCast(DirectCast(grid, DataGridView).Item(iColumn, iRow), DataGridViewComboBoxCell)
+        If cell Is Nothing OrElse oValue Is Nothing Then Return Nothing
+        For Each dr As DataRow In DirectCast(cell.DataSource, DataTable).Rows
+            If dr(If(bToDisplay, cell.ValueMember, cell.DisplayMember)).ToString = oValue.ToString Then Return dr(If(bToDisplay, cell.DisplayMember, cell.ValueMember))
+        Next
+        Return Nothing
+    End Function
+
+    Private Sub ComboGrid_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+        Dim oDisplay As Object = mapComboCell(sender, e.RowIndex, e.ColumnIndex, e.Value, True)
+        If oDisplay IsNot Nothing Then
+            e.Value = oDisplay
+            e.FormattingApplied = True
+        End If
+    End Sub
+
+    Private Sub ComboGrid_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        Dim cell As DataGridViewCell = DirectCast(sender, DataGridView).Item(e.ColumnIndex, e.RowIndex)
+        Dim oValue As Object = mapComboCell(sender, e.RowIndex, e.ColumnIndex, cell.Value, False)
+        If oValue IsNot Nothing Then cell.Value = oValue
+    End Sub
+
+    Private Sub ComboGrid_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+        ' The editing combo starts on the cell's value, which Mono leaves to its first item.
+        DirectCast(e.Control, ComboBox).SelectedValue = DirectCast(sender, DataGridView).CurrentCell.Value
+    End Sub
+
     Private Sub LastColumnComboSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim currentcell As Point = Me.dataGridView1.CurrentCellAddress
         Dim sendingCombo As DataGridViewComboBoxEditingControl = TryCast(sender, DataGridViewComboBoxEditingControl)
@@ -497,8 +531,8 @@ Public Class SoftwareSet
         For i As Integer = 0 To dt.Rows.Count - 1
             ' The match is made on the shown text, and that same text is used as the format
             ' pattern for the preview.
-            If dt.Rows(i)("Display").ToString = sendingCombo.EditingControlFormattedValue.ToString Then
-                label1.Text = PublicFunction.DateFormat(PublicFunction.DateTime2String_Date(Now), sendingCombo.EditingControlFormattedValue.ToString)
+            If dt.Rows(i)("Display").ToString = sendingCombo.Text Then
+                label1.Text = PublicFunction.DateFormat(PublicFunction.DateTime2String_Date(Now), sendingCombo.Text)
                 Exit For
             End If
         Next

@@ -30,6 +30,17 @@ Namespace My
 #End If
 #End Region
 
+        ''' <summary>
+        ''' Mono's settings file writes a setting that was never set as an empty value, which
+        ''' replaces its default at the next start (the slot times among them), so every setting is
+        ''' given its value before a save.
+        ''' </summary>
+        Private Sub MySettings_SettingsSaving(ByVal sender As Object, ByVal e As Global.System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
+            For Each value As Global.System.Configuration.SettingsPropertyValue In Me.PropertyValues
+                value.PropertyValue = value.PropertyValue
+            Next
+        End Sub
+
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
 
