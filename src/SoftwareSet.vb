@@ -495,8 +495,8 @@ Public Class SoftwareSet
     ''' Nothing. The two handlers below show the name of a value and store the value of a picked
     ''' name, which Mono's combo cells leave undone; where the cell maps itself they change nothing.
     ''' </summary>
-    Private Shared Function mapComboCell(ByVal grid As Object, ByVal iRow As Integer, ByVal iColumn As Integer, ByVal oValue As Object, ByVal bToDisplay As Boolean) As Object
-        Dim cell As DataGridViewComboBoxCell = TryCast(DirectCast(grid, DataGridView).Item(iColumn, iRow), DataGridViewComboBoxCell)
+    Private Shared Function mapComboCell(ByVal gridCell As DataGridViewCell, ByVal oValue As Object, ByVal bToDisplay As Boolean) As Object
+        Dim cell As DataGridViewComboBoxCell = TryCast(gridCell, DataGridViewComboBoxCell)
         If cell Is Nothing OrElse oValue Is Nothing Then Return Nothing
         For Each dr As DataRow In DirectCast(cell.DataSource, DataTable).Rows
             If dr(If(bToDisplay, cell.ValueMember, cell.DisplayMember)).ToString = oValue.ToString Then Return dr(If(bToDisplay, cell.DisplayMember, cell.ValueMember))
@@ -505,7 +505,7 @@ Public Class SoftwareSet
     End Function
 
     Private Sub ComboGrid_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
-        Dim oDisplay As Object = mapComboCell(sender, e.RowIndex, e.ColumnIndex, e.Value, True)
+        Dim oDisplay As Object = mapComboCell(DirectCast(sender, DataGridView).Item(e.ColumnIndex, e.RowIndex), e.Value, True)
         If oDisplay IsNot Nothing Then
             e.Value = oDisplay
             e.FormattingApplied = True
@@ -514,7 +514,7 @@ Public Class SoftwareSet
 
     Private Sub ComboGrid_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
         Dim cell As DataGridViewCell = DirectCast(sender, DataGridView).Item(e.ColumnIndex, e.RowIndex)
-        Dim oValue As Object = mapComboCell(sender, e.RowIndex, e.ColumnIndex, cell.Value, False)
+        Dim oValue As Object = mapComboCell(cell, cell.Value, False)
         If oValue IsNot Nothing Then cell.Value = oValue
     End Sub
 

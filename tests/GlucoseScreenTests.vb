@@ -30,12 +30,6 @@ Public Class GlucoseScreenTests
         AddReading(7, "13:00", 70, 1)
     End Sub
 
-    Private Shared Function Screen(Of T As Control)(ByVal f As MainForm, ByVal n As Integer) As T
-        MainForm.OpenPanel(n)
-        Application.DoEvents()
-        Return DirectCast(f.Panel_Main.Controls(0), T)
-    End Function
-
     ''' <summary>Picks a date range as the user does, which also sets the date pickers.</summary>
     Private Shared Sub PickRange(ByVal c As BGDataCondition, ByVal range As PublicFunction.DateRange)
         c.CB_Date_Range.SelectedValue = CInt(range)
@@ -95,7 +89,7 @@ Public Class GlucoseScreenTests
         AddReading(40, "07:00", 100)
         AddReading(400, "07:00", 101)
         AddReading(1, "07:00", 111, 0, 0, 0, PublicFunction.getUserProfile_ALL().Select("UserID = 'u2'")(0)("UserNo").ToString)
-        Dim l As BGDataList = Screen(Of BGDataList)(f, 2)
+        Dim l As BGDataList = TestSupport.Screen(Of BGDataList)(f, 2)
         Dim c As BGDataCondition = l.BgDataCondition1
 
         ' Last month, glucose, Gen: newest first, Lo and Hi as their texts.
@@ -136,11 +130,11 @@ Public Class GlucoseScreenTests
         AddReading(2, "12:00", 250)
         AddReading(3, "19:30", 60)
 
-        Assert.Equal({"6.8 mmol/L", "13.8 mmol/L", "3.3 mmol/L"}, Values(Screen(Of BGDataList)(f, 2)))
-        Dim chart As PCLinkMSChart.MPChartBase = ChartOf(Screen(Of BGChartScatter)(f, 3))
+        Assert.Equal({"6.8 mmol/L", "13.8 mmol/L", "3.3 mmol/L"}, Values(TestSupport.Screen(Of BGDataList)(f, 2)))
+        Dim chart As PCLinkMSChart.MPChartBase = ChartOf(TestSupport.Screen(Of BGChartScatter)(f, 3))
         Assert.Equal({3.3F, 13.8F, 6.8F}, chart.Para1DataList.Select(Function(p) p.PValue))
         Assert.Equal({3.9, 10.0}, Band(chart).Select(Function(v) Math.Round(v, 3)))
-        Dim rpt As ReportDocument = RunReport(Screen(Of BGPrintReport)(f, 4))
+        Dim rpt As ReportDocument = RunReport(TestSupport.Screen(Of BGPrintReport)(f, 4))
         Assert.Equal({"10.0", "3.9", "mmol/L"}, {"UTraget", "LTraget", "BG_Unit"}.Select(Function(n) rpt.ParameterValues(n).ToString))
         Assert.Equal({3.0F, 1.0F, 1.0F, 1.0F}, {"N1", "N2", "N3", "N4"}.Select(Function(n) CSng(rpt.ParameterValues(n))))
         Assert.Equal("6.8 mmol/L", rpt.DataSource.Tables("MPDataResult").Rows(0)("MR_ParaValue").ToString)
@@ -161,17 +155,17 @@ Public Class GlucoseScreenTests
                                                              c.DTP_BGTo.Value = Today.AddDays(-1)
                                                          End Sub
 
-        Dim l As BGDataList = Screen(Of BGDataList)(f, 2)
+        Dim l As BGDataList = TestSupport.Screen(Of BGDataList)(f, 2)
         setWrongRange(l.BgDataCondition1)
         TestSupport.AnswerDialogs(Sub() TestSupport.ClickOn(l.PB_OK), answer)
         Assert.Equal(0, l.BGDataGridView1.Rows.Count)
         ' Export rebuilds the list first, so it stops at the same check without asking for a file.
         TestSupport.AnswerDialogs(Sub() TestSupport.ClickOn(l.PB_Export), answer)
-        Dim c3 As BGChartScatter = Screen(Of BGChartScatter)(f, 3)
+        Dim c3 As BGChartScatter = TestSupport.Screen(Of BGChartScatter)(f, 3)
         setWrongRange(c3.BgDataCondition1)
         TestSupport.AnswerDialogs(Sub() TestSupport.ClickOn(c3.PB_OK), answer)
         Assert.Empty(DirectCast(TestSupport.GetPrivate(c3, "panel1"), Panel).Controls)
-        Dim r As BGPrintReport = Screen(Of BGPrintReport)(f, 4)
+        Dim r As BGPrintReport = TestSupport.Screen(Of BGPrintReport)(f, 4)
         setWrongRange(Condition(r))
         TestSupport.AnswerDialogs(Sub() TestSupport.ClickOn(r.PB_OK), answer)
 
@@ -184,7 +178,7 @@ Public Class GlucoseScreenTests
         Dim f As MainForm = TestSupport.StartWithUser()
         AddReading(1, "08:15", 123)
         AddReading(2, "12:00", 124)
-        Dim l As BGDataList = Screen(Of BGDataList)(f, 2)
+        Dim l As BGDataList = TestSupport.Screen(Of BGDataList)(f, 2)
         Dim shown As New List(Of String)
         Dim asked As List(Of Form) = TestSupport.AnswerDialogs(
             Sub() TestSupport.CallPrivate(l, "BGDataGridView1_CellDoubleClick", l.BGDataGridView1, New DataGridViewCellEventArgs(0, 1)),
@@ -211,7 +205,7 @@ Public Class GlucoseScreenTests
         AddReading(4, "07:00", 0, 0, 1)
         AddReading(2, "12:00", 250, 1)
         Assert.True(PublicFunction.UpdateMResult("1", "before breakfast"))
-        Dim l As BGDataList = Screen(Of BGDataList)(f, 2)
+        Dim l As BGDataList = TestSupport.Screen(Of BGDataList)(f, 2)
         Dim d1 As String = PublicFunction.DateTime2String_Date(Today.AddDays(-1))
         Dim d4 As String = PublicFunction.DateTime2String_Date(Today.AddDays(-4))
         Dim sDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "GlucoseScreenTests")
@@ -239,7 +233,7 @@ Public Class GlucoseScreenTests
         Dim f As MainForm = TestSupport.StartWithUser()
         AddMonthOfReadings()
         AddReading(40, "07:00", 100)
-        Dim c As BGChartScatter = Screen(Of BGChartScatter)(f, 3)
+        Dim c As BGChartScatter = TestSupport.Screen(Of BGChartScatter)(f, 3)
 
         ' Last month and Gen: only readings with a value, oldest first.
         Assert.IsType(Of PCLinkMSChart.LinearTrend)(ChartOf(c))
@@ -263,7 +257,7 @@ Public Class GlucoseScreenTests
         Dim f As MainForm = TestSupport.StartWithUser()
         AddMonthOfReadings()
         AddReading(40, "07:00", 100)
-        Dim r As BGPrintReport = Screen(Of BGPrintReport)(f, 4)
+        Dim r As BGPrintReport = TestSupport.Screen(Of BGPrintReport)(f, 4)
         Condition(r).SlotComboBox1.ComboBox1.SelectedValue = 99
         Dim rpt As ReportDocument = RunReport(r)
 
@@ -290,7 +284,7 @@ Public Class GlucoseScreenTests
     Public Sub TheWholeChartCanBeScrolledIntoView()
         Dim f As MainForm = TestSupport.StartWithUser()
         AddReading(1, "08:15", 123)
-        Dim c As BGChartScatter = Screen(Of BGChartScatter)(f, 3)
+        Dim c As BGChartScatter = TestSupport.Screen(Of BGChartScatter)(f, 3)
         Dim panel As Panel = DirectCast(TestSupport.GetPrivate(c, "panel1"), Panel)
         Assert.True(panel.DisplayRectangle.Height >= ChartOf(c).Bottom)
     End Sub

@@ -3,12 +3,6 @@
 ''' user does.
 ''' </summary>
 Public Class SettingsTests
-    Private Shared Function Screen(Of T As Control)(ByVal f As MainForm, ByVal n As Integer) As T
-        MainForm.OpenPanel(n)
-        Application.DoEvents()
-        Return DirectCast(f.Panel_Main.Controls(0), T)
-    End Function
-
     ''' <summary>Opens a cell for editing as a click on it does and returns its editing control.</summary>
     Private Shared Function Edit(ByVal grid As DataGridView, ByVal cell As DataGridViewCell) As Control
         grid.Focus()
@@ -32,7 +26,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub SoftwareSettingsShowTheUnitNamesAndSaveThePickedValues()
         Dim f As MainForm = TestSupport.StartWithUser()
-        Dim s As SoftwareSet = Screen(Of SoftwareSet)(f, 9)
+        Dim s As SoftwareSet = TestSupport.Screen(Of SoftwareSet)(f, 9)
         Dim units As DataGridView = DirectCast(TestSupport.GetPrivate(s, "dataGridView1"), DataGridView)
         Dim personal As DataGridView = DirectCast(TestSupport.GetPrivate(s, "DGV_personal"), DataGridView)
         Assert.Equal("mg/dL", UnitCell(units, GetDBData.MeasureType.Glucose).FormattedValue)
@@ -61,7 +55,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub UserProfileSavesTheEditedIDNoteAndTargetAndRefusesALowerLimitAboveTheUpper()
         Dim f As MainForm = TestSupport.StartWithUser("u1")
-        Dim p As UserProfile = Screen(Of UserProfile)(f, 10)
+        Dim p As UserProfile = TestSupport.Screen(Of UserProfile)(f, 10)
         Dim grid As DataGridView = DirectCast(TestSupport.GetPrivate(p, "_dataGridView1"), DataGridView)
         Dim sLower As String = PublicFunction.getUserProfil_TargerRange(GetDBData.MeasureType.Glucose, False)
         p.TB_UserID.Text = "u9"

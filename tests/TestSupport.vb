@@ -33,6 +33,13 @@ Friend Module TestSupport
         Return f
     End Function
 
+    ''' <summary>Opens menu panel n (as MainForm.OpenPanel numbers them) and returns its screen.</summary>
+    Friend Function Screen(Of T As Control)(ByVal f As MainForm, ByVal n As Integer) As T
+        MainForm.OpenPanel(n)
+        Application.DoEvents()
+        Return DirectCast(f.Panel_Main.Controls(0), T)
+    End Function
+
     ''' <summary>Adds a profile the way AddNewUser does, with extra column values.</summary>
     Friend Sub AddUser(ByVal sUserID As String, ByVal values(,) As String)
         Dim dt As New DataTable
