@@ -50,8 +50,10 @@ Public Class BGChartScatter
 
         Me.Focus()
         ' Cleared before validation, so a rejected date range leaves an empty panel rather than
-        ' the previous chart.
-        panel1.Controls.Clear()
+        ' the previous chart, which is disposed.
+        For Each old As Control In panel1.Controls.Cast(Of Control).ToList
+            old.Dispose()
+        Next
 
         ' check date
         If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99) Then

@@ -167,6 +167,7 @@ Public Class BGDataList
         If e.RowIndex >= 0 Then
             Dim _BGResultEditForm As BGResultEditForm = New BGResultEditForm(BGDataGridView1.Rows(e.RowIndex))
             _BGResultEditForm.ShowDialog()
+            _BGResultEditForm.Dispose()
 
         End If
         ' This reloads after the dialog closes, so any edits appear.
@@ -217,16 +218,13 @@ Public Class BGDataList
             If dlgExport.ShowDialog() = DialogResult.OK Then
                 sExFName = dlgExport.tb_Path.Text
 
-                ' The delimiter depends on whether ".csv" appears anywhere in the path, while the
-                ' check below looks only at the last four characters. A path with both ".csv" and
-                ' ".txt" in it takes the tab branch.
-                Dim bCSV As Boolean = sExFName.Contains(".csv")
+                ' The delimiter depends on whether the path ends with ".csv", as the check below
+                ' does; a ".txt" path gets commas, with fields that hold a comma quoted.
+                Dim bCSV As Boolean = sExFName.EndsWith(".csv")
                 ' A non-empty path shorter than four characters makes Substring throw, and the
                 ' outer Catch turns that into Export_Fail.
                 If (sExFName <> String.Empty AndAlso sExFName.Substring(sExFName.Length - 4, 4) = ".csv") OrElse (sExFName <> String.Empty AndAlso sExFName.Substring(sExFName.Length - 4, 4) = ".txt") Then ' 副檔名為 ".csv" 時
-                    ' Int16 counters overflow past 32767 rows, and the outer Catch reports that as
-                    ' Export_Fail.
-                    Dim iRow As Int16, iCol As Int16
+                    Dim iRow As Integer, iCol As Int16
                     Dim sw As System.IO.StreamWriter
                     If bCSV = False Then
                         ' sDelimiter is a field, so each export sets it before building the text.
@@ -239,16 +237,16 @@ Public Class BGDataList
                             stTmp = String.Empty
                             ' Every row is written with the user ID read in the constructor, not
                             ' from the record.
-                            stTmp = stTmp & UserID & sDelimiter
-                            stTmp = stTmp & BGDataGridView1.Rows(iRow).Cells("MR_Date").Value.ToString & sDelimiter
-                            stTmp = stTmp & BGDataGridView1.Rows(iRow).Cells("MR_Time").Value.ToString & sDelimiter
-                            stTmp = stTmp & BGDataGridView1.Rows(iRow).Cells("MR_ParameterType").Value.ToString.Trim & sDelimiter
-                            stTmp = stTmp & BGDataGridView1.Rows(iRow).Cells("MR_Value1").Value.ToString.Trim & sDelimiter
-                            stTmp = stTmp & BGDataGridView1.Rows(iRow).Cells("MR_Value2").Value.ToString.Trim & sDelimiter
-                            stTmp = stTmp & BGDataGridView1.Rows(iRow).Cells("slot").Value.ToString.Trim & sDelimiter
+                            stTmp = stTmp & CsvField(UserID) & sDelimiter
+                            stTmp = stTmp & CsvField(BGDataGridView1.Rows(iRow).Cells("MR_Date").Value.ToString) & sDelimiter
+                            stTmp = stTmp & CsvField(BGDataGridView1.Rows(iRow).Cells("MR_Time").Value.ToString) & sDelimiter
+                            stTmp = stTmp & CsvField(BGDataGridView1.Rows(iRow).Cells("MR_ParameterType").Value.ToString.Trim) & sDelimiter
+                            stTmp = stTmp & CsvField(BGDataGridView1.Rows(iRow).Cells("MR_Value1").Value.ToString.Trim) & sDelimiter
+                            stTmp = stTmp & CsvField(BGDataGridView1.Rows(iRow).Cells("MR_Value2").Value.ToString.Trim) & sDelimiter
+                            stTmp = stTmp & CsvField(BGDataGridView1.Rows(iRow).Cells("slot").Value.ToString.Trim) & sDelimiter
                             ' A CRLF inside a note becomes a space, so each reading stays on one
                             ' line.
-                            stTmp = stTmp & BGDataGridView1.Rows(iRow).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " ")
+                            stTmp = stTmp & CsvField(BGDataGridView1.Rows(iRow).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " "))
 
                             sBufStr = sBufStr & stTmp & Environment.NewLine
                         Next
@@ -308,6 +306,7 @@ Public Class BGDataList
                 l_ExportStatus.Visible = True
                 l_ExportStatus.Text = MainForm.rm.GetString("Export_Fail")
             End If
+            dlgExport.Dispose()
         Catch
             l_ExportStatus.Visible = True
             l_ExportStatus.Text = MainForm.rm.GetString("Export_Fail")

@@ -488,6 +488,7 @@ Public Class BGPrintReport
         Dim RV As ReportViewForm = New ReportViewForm(rpt)
         ' ShowDialog blocks until the viewer closes, and focus then returns to the button.
         RV.ShowDialog()
+        RV.Dispose()
         PB_OK.Focus()
     End Sub
 

@@ -154,6 +154,7 @@ Public Class BPDataList
         If e.RowIndex >= 0 Then
             Dim EditForm As New BPResultEditForm(BPDataGridView1.Rows(e.RowIndex))
             EditForm.ShowDialog()
+            EditForm.Dispose()
         End If
 
         ' Runs after every double-click, including on the header row, so the list always reflects
@@ -220,9 +221,9 @@ Public Class BPDataList
             If formExport.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 sExFName = formExport.tb_Path.Text
-                ' A .csv name gets tab separators with quoted formula cells; a .txt name gets
-                ' plain comma separators.
-                Dim bExCSV = sExFName.Contains(".csv")
+                ' A name ending .csv gets tab separators with quoted formula cells; a .txt name
+                ' gets comma separators, with fields that hold a comma quoted.
+                Dim bExCSV = sExFName.EndsWith(".csv")
                 ' Only names ending in .csv or .txt are written. Anything else only shows the
                 ' failure status.
                 If (sExFName <> String.Empty AndAlso (sExFName.Substring(sExFName.Length - 4, 4) = ".csv")) OrElse (sExFName <> String.Empty AndAlso (sExFName.Substring(sExFName.Length - 4, 4) = ".txt")) Then
@@ -240,19 +241,19 @@ Public Class BPDataList
 
                         exportString &= dataString & Environment.NewLine
 
-                        For i As Int16 = 0 To BPDataGridView1.RowCount - 1 Step 1
+                        For i As Integer = 0 To BPDataGridView1.RowCount - 1 Step 1
                             dataString = String.Empty
 
-                            dataString &= UserID & sDelimiter
-                            dataString &= UserName & sDelimiter
-                            dataString &= BPDataGridView1.Rows(i).Cells("MR_Date").Value.ToString & sDelimiter
-                            dataString &= BPDataGridView1.Rows(i).Cells("MR_Time").Value.ToString & sDelimiter
-                            dataString &= BPDataGridView1.Rows(i).Cells("MR_Value1").Value.ToString & sDelimiter
-                            dataString &= BPDataGridView1.Rows(i).Cells("MR_Value2").Value.ToString & sDelimiter
-                            dataString &= BPDataGridView1.Rows(i).Cells("MR_Value3").Value.ToString & sDelimiter
+                            dataString &= CsvField(UserID) & sDelimiter
+                            dataString &= CsvField(UserName) & sDelimiter
+                            dataString &= CsvField(BPDataGridView1.Rows(i).Cells("MR_Date").Value.ToString) & sDelimiter
+                            dataString &= CsvField(BPDataGridView1.Rows(i).Cells("MR_Time").Value.ToString) & sDelimiter
+                            dataString &= CsvField(BPDataGridView1.Rows(i).Cells("MR_Value1").Value.ToString) & sDelimiter
+                            dataString &= CsvField(BPDataGridView1.Rows(i).Cells("MR_Value2").Value.ToString) & sDelimiter
+                            dataString &= CsvField(BPDataGridView1.Rows(i).Cells("MR_Value3").Value.ToString) & sDelimiter
                             ' Line breaks inside a note become spaces so each reading stays on one
                             ' output line.
-                            dataString &= BPDataGridView1.Rows(i).Cells("MR_Note").Value.ToString.Trim.Replace(vbNewLine, " ")
+                            dataString &= CsvField(BPDataGridView1.Rows(i).Cells("MR_Note").Value.ToString.Trim.Replace(vbNewLine, " "))
 
                             exportString &= dataString & Environment.NewLine
                         Next
@@ -271,7 +272,7 @@ Public Class BPDataList
 
                         exportString &= dataString & Environment.NewLine
 
-                        For i As Int16 = 0 To BPDataGridView1.RowCount - 1 Step 1
+                        For i As Integer = 0 To BPDataGridView1.RowCount - 1 Step 1
                             dataString = String.Empty
 
                             ' Each value is written as ="value" so that Excel keeps it as literal
@@ -325,6 +326,7 @@ Public Class BPDataList
                 Me.l_ExportStatus.Visible = True
                 Me.l_ExportStatus.Text = MainForm.Default.rm.GetString("Export_Fail")
             End If
+            formExport.Dispose()
         Catch
             Me.l_ExportStatus.Visible = True
             Me.l_ExportStatus.Text = MainForm.Default.rm.GetString("Export_Fail")

@@ -121,6 +121,7 @@ Public Class BPPrintReport
         Me.Cursor = Cursors.Default
         Dim RV As New ReportViewForm(rpt)
         RV.ShowDialog()
+        RV.Dispose()
         PB_OK.Focus()
     End Sub
 

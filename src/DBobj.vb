@@ -54,7 +54,8 @@ Friend Class DBobj
             DA.Fill(dt)
             Return dt
         Catch ex As Exception
-            Return Nothing
+            ' getUserSlot reads the profile row, so a failed query is passed on.
+            Throw
         End Try
 
     End Function

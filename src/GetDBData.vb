@@ -29,8 +29,8 @@ Public Class GetDBData
 
     Private Function Connect2DB(ByVal sCMD As String, ByVal ParamArray params() As SQLiteParameter) As DataTable
         Dim dt As New DataTable
+        Dim conn As SQLiteConnection = OpenConn(DB_Path)
         Try
-            Dim conn As SQLiteConnection = OpenConn(DB_Path)
             Dim da As New SQLiteDataAdapter(sCMD, conn)
             If params IsNot Nothing AndAlso params.Length > 0 Then
                 da.SelectCommand.Parameters.AddRange(params)
@@ -40,12 +40,12 @@ Public Class GetDBData
             ds.Clear()
             da.Fill(ds)
             dt = ds.Tables(0)
-
+        Finally
+            ' The connection is closed on a failed query too, and the failure goes on to the
+            ' caller.
             If conn.State = ConnectionState.Open Then
                 conn.Close()
             End If
-        Catch ex As Exception
-            dt = Nothing
         End Try
         Return dt
     End Function
@@ -266,7 +266,8 @@ Public Class GetDBData
             End If
 
         Next
-        str = str & " where UserNo = @UserNo"
+        ' A UserNo entry last leaves a comma after the last assignment.
+        str = str.TrimEnd(","c) & " where UserNo = @UserNo"
         params.Add(New SQLiteParameter("@UserNo", LiteralToValue(UserNo)))
 
         flag = Execute2DB(str, params.ToArray)

@@ -27,7 +27,7 @@ Public Class MenuItem
     Private WType As MenuItemType
     Public LabelStr As String
 
-    <Category("資料"), DefaultValueAttribute("MenuItemType.BGDataList")> _
+    <Category("資料"), DefaultValueAttribute(MenuItemType.DownLoadData)> _
     Public Property MenuItem_Renamed() As MenuItemType
         Get
             Return WType
@@ -61,6 +61,9 @@ Public Class MenuItem
         LabelX = Me.Height \ 2 - LabelX / 2
         ' The caption is drawn at x = 0, so it is always left-aligned.
         GHigh.DrawString(LabelStr, LabelFont, LabelBrush, 0, LabelX)
+        GHigh.Dispose()
+        LabelFont.Dispose()
+        LabelBrush.Dispose()
         Panel1.BackgroundImage = NIngImage
         Panel1.Refresh()
         Me.Panel1.BringToFront()
@@ -100,8 +103,16 @@ Public Class MenuItem
         Dim LabelX As Single = GHigh.MeasureString(LabelStr, LabelFont).Height
         LabelX = Me.Height \ 2 - LabelX / 2
         GHigh.DrawString(LabelStr, LabelFont, LabelBrush, 0, LabelX)
+        GHigh.Dispose()
+        gPath.Dispose()
+        TopGrad.Dispose()
+        LabelBrush.Dispose()
+        LabelFont.Dispose()
 
+        ' The image replaced is disposed once the panel no longer shows it.
+        Dim oldImage As Image = Panel1.BackgroundImage
         Panel1.BackgroundImage = NIngImage
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         Panel1.Refresh()
         Me.Panel1.BringToFront()
     End Sub
@@ -115,7 +126,9 @@ Public Class MenuItem
         If Panel1 Is Nothing Then
             Panel1 = New System.Windows.Forms.Panel
         End If
+        Dim oldImage As Image = Panel1.BackgroundImage
         Panel1.BackgroundImage = Nothing
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         Dim NIngImage As Bitmap = New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
         Dim GHigh As Graphics = Graphics.FromImage(NIngImage)
@@ -128,6 +141,9 @@ Public Class MenuItem
         Dim LabelX As Single = GHigh.MeasureString(LabelStr, LabelFont).Height
         LabelX = Me.Height \ 2 - LabelX / 2
         GHigh.DrawString(LabelStr, LabelFont, LabelBrush, 0, LabelX)
+        GHigh.Dispose()
+        LabelFont.Dispose()
+        LabelBrush.Dispose()
         Panel1.BackgroundImage = NIngImage
         Panel1.Refresh()
         Me.Panel1.BringToFront()

@@ -306,7 +306,7 @@ Class PCLinkLib_Connect
                 Dim startIndex As Integer = 0, count As Integer = 0
 
                 Select Case sMeterID.ToUpper()
-                    Case "TD3261"
+                    Case "3261"
                         startIndex = 2
                         count = 2
                     Case Else
@@ -314,7 +314,7 @@ Class PCLinkLib_Connect
                         count = 1
                 End Select
 
-                ' count is used as the last index, not as a count. "TD3261" tries only index 2
+                ' count is used as the last index, not as a count. "3261" tries only index 2
                 ' (115200). Every other meter tries index 0 then 1 (19200, then 9600).
                 For i As Integer = startIndex To count
                     If i = 0 Then
@@ -613,7 +613,9 @@ Class PCLinkLib_Connect
     Private Function clearMemory(ByVal UserNo As Byte) As Boolean
         Try
             Dim mtuserNO As MeterUserNo = CType(UserNo, MeterUserNo)
-            Dim meterinfo As MeterInfo = myMeter.GetMeterInfo()
+            ' These three types do not provide MeterInfo, as in getLastNRecord.
+            Dim meterinfo As MeterInfo = New MeterInfo("0000", "X", 1)
+            If Not TypeOf myMeter Is TeldaLor.PcLink.Meter.Td3018_527 AndAlso Not TypeOf myMeter Is Td4222 AndAlso Not TypeOf myMeter Is Td4243 Then meterinfo = myMeter.GetMeterInfo()
             ' A 3261 meter with submodel "E" keeps records under users 1 and 2. Both are cleared,
             ' whatever UserNo was passed in.
             If meterinfo.ProjectNo = "3261" AndAlso meterinfo.SubModel.ToUpper() = "E" Then
@@ -737,6 +739,9 @@ Class PCLinkLib_Connect
             If bIsEmotionMeter Then
                 iRecord_mp = myMeter.GetRecordAmount(CType(1, MeterUserNo))
                 iRecord_sp = myMeter.GetRecordAmount(CType(2, MeterUserNo))
+                ' 65535 marks an empty user, who has no records to read.
+                If iRecord_mp = 65535 Then iRecord_mp = 0
+                If iRecord_sp = 65535 Then iRecord_sp = 0
                 amount = iRecord_mp + iRecord_sp
                 ' A count of 0 or 65535 means the meter is empty. A negative count is reported as
                 ' a library error.
@@ -890,22 +895,22 @@ Class PCLinkLib_Connect
 
                 ' These casts require myMeter to be a GenBgmMeter. Any other type throws and ends
                 ' in the Catch, which returns Nothing.
-                DirectCast(myMeter, GenBgmMeter).SpecGlucoseLow = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecGlucoseLow").ToString.Replace(",", "."))
-                ' Commas are turned into dots, but ToInt16 accepts only whole numbers, so a spec
-                ' stored as "5.5" throws.
-                DirectCast(myMeter, GenBgmMeter).SpecGlucoseHigh = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecGlucoseHigh").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecKetoneLow = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecKetoneLow").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecKetoneHigh = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecKetoneHigh").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecCHOLLow = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecCHOLLow").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecCHOLHigh = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecCHOLHigh").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecUALow = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecUALow").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecUAHigh = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecUAHigh").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecLACLow = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecLACLow").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecLACHigh = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecLACHigh").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecHbLow = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecHbLow").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecHbHigh = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecHbHigh").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecHCTLow = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecHCTLow").ToString.Replace(",", "."))
-                DirectCast(myMeter, GenBgmMeter).SpecHCTHigh = System.Convert.ToInt16(PublicFunction.dt_SoftSetting.Rows(0)("SpecHCTHigh").ToString.Replace(",", "."))
+                DirectCast(myMeter, GenBgmMeter).SpecGlucoseLow = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecGlucoseLow").ToString.Replace(",", ".")))
+                ' Commas are turned into dots, and Val reads the number with a dot, so a spec stored
+                ' as "5.5" is rounded to a whole number.
+                DirectCast(myMeter, GenBgmMeter).SpecGlucoseHigh = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecGlucoseHigh").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecKetoneLow = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecKetoneLow").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecKetoneHigh = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecKetoneHigh").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecCHOLLow = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecCHOLLow").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecCHOLHigh = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecCHOLHigh").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecUALow = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecUALow").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecUAHigh = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecUAHigh").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecLACLow = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecLACLow").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecLACHigh = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecLACHigh").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecHbLow = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecHbLow").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecHbHigh = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecHbHigh").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecHCTLow = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecHCTLow").ToString.Replace(",", ".")))
+                DirectCast(myMeter, GenBgmMeter).SpecHCTHigh = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecHCTHigh").ToString.Replace(",", ".")))
                 For i As Integer = 0 To amount - 1
                     FDlg2.setContent(MainForm.Default.rm.GetString("Download") & "...")
                     row = dtData.NewRow

@@ -780,6 +780,15 @@ Friend NotInheritable Class PublicFunction
         Return GDBD_1.UpdateMResult(AutoNo, Note)
     End Function
 
+    ''' <summary>
+    ''' One field of a comma-separated export line: a field holding a comma or a quote goes in
+    ''' quotes, with its quotes doubled, so it stays one column.
+    ''' </summary>
+    Friend Shared Function CsvField(ByVal sField As String) As String
+        If sField.IndexOfAny(New Char() {","c, """"c}) < 0 Then Return sField
+        Return """" & sField.Replace("""", """""") & """"
+    End Function
+
 
 #End Region
 
@@ -956,14 +965,14 @@ Friend NotInheritable Class PublicFunction
     End Function
 
     ''' <summary>
-    ''' Stored cm becomes whole feet. 170 cm is 66.93 in, / 12 is 5.58, and my_NON_FLOAT_Round gives
-    ''' 5. In cm mode the result is whole cm.
+    ''' Stored cm becomes whole feet. 170 cm is 66.93 in, / 12 is 5.58, and its whole part is 5, as
+    ''' 182 cm (5.97) gives 5. In cm mode the result is whole cm.
     ''' </summary>
     Public Shared Function chFormValue_Height_Feet(ByVal IValue As Single) As Single
         If My.Settings.SHeightUnit = UnitType.cm Then
             Return my_NON_FLOAT_Round(IValue)
         ElseIf My.Settings.SHeightUnit = UnitType.Feet_Inch Then
-            Return my_NON_FLOAT_Round(Convert.ToSingle(IValue / 2.54) / 12)
+            Return Convert.ToSingle(Math.Floor(Convert.ToSingle(IValue / 2.54) / 12))
         Else
             Return 1
         End If

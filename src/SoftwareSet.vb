@@ -10,6 +10,7 @@ Public Class SoftwareSet
     ''' </summary>
     Private Sub reload_UCMeter()
         Me.Controls.Remove(ucMeter)
+        If ucMeter IsNot Nothing Then ucMeter.Dispose()
 
         ucMeter = New Teldalor.UC_Meter(True, Color.White, UC_Step12.setMode.softsetting)
         ucMeter.Location = New System.Drawing.Point(14, 4)
@@ -32,10 +33,9 @@ Public Class SoftwareSet
         Dim iH As Integer = 0
         For Each DR As DataRow In DT_tmp.Rows
             Dim dt_Unit As DataTable = PublicFunction.getSoftwareSettingSupportUnit(CType(Convert.ToInt32(DR("Value").ToString), GetDBData.MeasureType))
-            ' An entry with no supported units ends the whole loop, so every entry after it is
-            ' left out of the grid as well.
+            ' An entry with no supported units is left out of the grid; the entries after it stay.
             If (dt_Unit.Rows.Count = 0) Then
-                Exit For
+                Continue For
             End If
 
             dataGridView1.Rows.Add(New String() {DR("Display").ToString})

@@ -152,6 +152,8 @@ Public Class Record2CarolChart
                     st.iSStatus = Convert.ToInt16(dr("SMeasuredStatus"))
                     SValue = PublicFunction.ThermoValueTransfer(Convert.ToSingle(dr("SValue1")), PublicFunction.getMeterRound(dr("MeterNo").ToString, Convert.ToInt16(dr("SMPType").ToString)))
                     SsUnit = PublicFunction.getUnitString(My.Settings.SThermoUnit)
+                    st.sShowSName = PublicFunction.getParasTypeName(2, Convert.ToInt16(dr("SMPType")))
+                    st.sShowSUnit = SsUnit
                 Else
                     st.iSStatus = -1
                     SValue = Single.NaN

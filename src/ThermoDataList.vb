@@ -131,6 +131,7 @@ Public Class ThermoDataList
         If e.RowIndex >= 0 Then
             Dim BpDEF As New ThermoResultEditForm1(BPDataGridView1.Rows(e.RowIndex))
             BpDEF.ShowDialog()
+            BpDEF.Dispose()
         End If
         ' Runs after any double-click, including on the header row (RowIndex -1), so edits made in
         ' the dialog show at once.
@@ -179,10 +180,10 @@ Public Class ThermoDataList
 
             If ExportDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 sExFName = ExportDlg.tb_Path.Text
-                ' bFlag is true only for a ".csv" name. A ".txt" file gets plain comma-separated
-                ' fields, and a ".csv" file gets tab-separated fields each wrapped as ="..." so a
-                ' spreadsheet keeps them as literal text.
-                Dim bFlag As Boolean = sExFName.Contains(".csv")
+                ' bFlag is true only for a name ending ".csv". A ".txt" file gets comma-separated
+                ' fields, quoted where they hold a comma, and a ".csv" file gets tab-separated fields
+                ' each wrapped as ="..." so a spreadsheet keeps them as literal text.
+                Dim bFlag As Boolean = sExFName.EndsWith(".csv")
                 ' AndAlso binds tighter than OrElse, so this reads (non-empty and ends ".csv") or
                 ' (non-empty and ends ".txt"). The match is case-sensitive, and a name shorter
                 ' than four characters makes Substring throw, which the outer Catch reports as
@@ -196,16 +197,16 @@ Public Class ThermoDataList
 
                         strExportContent += strLine + Environment.NewLine '換行
                         '內容資料
-                        For k As Int16 = 0 To BPDataGridView1.RowCount - 1
+                        For k As Integer = 0 To BPDataGridView1.RowCount - 1
                             strLine = String.Empty
-                            strLine += UserID & sDelimiter
-                            strLine += UserName & sDelimiter
-                            strLine += BPDataGridView1.Rows(k).Cells("MR_Date").Value.ToString & sDelimiter
-                            strLine += BPDataGridView1.Rows(k).Cells("MR_Time").Value.ToString & sDelimiter
-                            strLine += BPDataGridView1.Rows(k).Cells("MR_Value1").Value.ToString & sDelimiter
+                            strLine += CsvField(UserID) & sDelimiter
+                            strLine += CsvField(UserName) & sDelimiter
+                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Date").Value.ToString) & sDelimiter
+                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Time").Value.ToString) & sDelimiter
+                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Value1").Value.ToString) & sDelimiter
                             ' Notes are trimmed and CRLFs become spaces so each reading stays on
                             ' one output line.
-                            strLine += BPDataGridView1.Rows(k).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " ")
+                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " "))
 
                             strExportContent += strLine + Environment.NewLine '換行
                         Next
@@ -217,7 +218,7 @@ Public Class ThermoDataList
 
                         strExportContent += strLine + Environment.NewLine '換行
 
-                        For k As Int16 = 0 To BPDataGridView1.RowCount - 1
+                        For k As Integer = 0 To BPDataGridView1.RowCount - 1
                             strLine = String.Empty
                             strLine += "=""" & UserID & """" & sDelimiter
                             strLine += "=""" & UserName & """" & sDelimiter
@@ -261,6 +262,7 @@ Public Class ThermoDataList
                 l_ExportStatus.Visible = True
                 l_ExportStatus.Text = MainForm.Default.rm.GetString("Export_Fail")
             End If
+            ExportDlg.Dispose()
         Catch
             l_ExportStatus.Visible = True
             l_ExportStatus.Text = MainForm.Default.rm.GetString("Export_Fail")

@@ -186,7 +186,8 @@ Public Class UC_DownLoad
                     MessageBox.Show(MainForm.Default.rm.GetString("Msg_ComOK"), MainForm.APP_Title)
 
                     ' A new step 3 panel is made on each successful connect, so the list and count
-                    ' from an earlier meter are not carried over.
+                    ' from an earlier meter are not carried over; the earlier one is disposed.
+                    If download_step3 IsNot Nothing Then download_step3.Dispose()
                     download_step3 = New UC_Download_Step3()
 
                     panel1.Controls.Remove(Tab1_uc_Step12)

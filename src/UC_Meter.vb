@@ -214,8 +214,8 @@ Public Class UC_Meter
 
     '-----------------改變有線無線時通知-------------------------------
     Private Sub cb_Conway_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_Conway.SelectedIndexChanged
-        ' The second row is wireless only when both choices are listed.
-        If cb_Conway.SelectedIndex = 1 Then
+        ' The row's value tells the link: 2 is wireless, whether one or both choices are listed.
+        If cb_Conway.SelectedIndex >= 0 AndAlso CType(cb_Conway.SelectedItem, DataRowView)("Value").Equals(2) Then
             LoadLocalComPoer(Convert.ToInt32(dr_Now_UserProfile("MeterComPort")))
             If cb_comport.SelectedValue IsNot Nothing Then
                 RaiseEvent rtEvent_CONNECT(False, Integer.Parse(cb_comport.SelectedValue.ToString))
@@ -276,6 +276,8 @@ Public Class UC_Meter
 
         Try
             ' The path is relative to the working directory, for example image\<MeterName>.jpg.
+            ' The picture of the meter chosen before is disposed first.
+            If PB_MeterPicture.Image IsNot Nothing Then PB_MeterPicture.Image.Dispose()
             PB_MeterPicture.Image = Image.FromFile("image\" & dr("MeterName").ToString() & ".jpg")
         Catch ex As Exception
             ' A missing or unreadable picture leaves an empty box on a coloured background.
@@ -314,10 +316,10 @@ Public Class UC_Meter
             ReturnDataTable.Rows.Add("MeterUserNo", "'0'") '單人使用的machine
         End If
 
-        ' The list position is saved, not the bound value; when both choices are listed, 0 is
-        ' wired and 1 is wireless, and a saved "1" is read back as wireless on load.
-        ReturnDataTable.Rows.Add("ConWay", "'" & cb_Conway.SelectedIndex.ToString & "'") '0:有線連結(線材) 1:無線連結
-        If cb_Conway.SelectedIndex = 0 Then
+        ' The bound value less one is saved: wired (1) as 0 and wireless (2) as 1, and a saved "1"
+        ' is read back as wireless on load.
+        ReturnDataTable.Rows.Add("ConWay", "'" & (Convert.ToInt32(cb_Conway.SelectedValue) - 1).ToString & "'") '0:有線連結(線材) 1:無線連結
+        If Convert.ToInt32(cb_Conway.SelectedValue) = 1 Then
             ReturnDataTable.Rows.Add("MeterComPort", "0")
         Else
             ' The no-device row is recognised by its display text, and Nothing is returned, so

@@ -83,6 +83,7 @@ Public Class UC_MeterSet
                     System.Drawing.Drawing2D.LinearGradientMode.Vertical)
 
                 e.Graphics.FillRectangle(myLinearGradientBrush, e.ClipRectangle)
+                myLinearGradientBrush.Dispose()
 
             End If
         End If

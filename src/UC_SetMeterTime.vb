@@ -28,12 +28,10 @@ Public Class UC_SetMeterTime
             Return Date.Now
         Else
             ' Takes only the calendar date from DTP_Date and the hour, minute and second from
-            ' DTP_Time, then parses them back with Convert.ToDateTime; milliseconds are dropped,
-            ' so 09:07:30.500 becomes 09:07:30.
-            Return Convert.ToDateTime(DTP_Date.Value.Year.ToString + "/" + _
-            DTP_Date.Value.Month.ToString + "/" + DTP_Date.Value.Day.ToString + " " + _
-            DTP_Time.Value.Hour.ToString + ":" + DTP_Time.Value.Minute.ToString + ":" + _
-            DTP_Time.Value.Second.ToString)
+            ' DTP_Time, whatever the culture's calendar; milliseconds are dropped, so
+            ' 09:07:30.500 becomes 09:07:30.
+            Return New Date(DTP_Date.Value.Year, DTP_Date.Value.Month, DTP_Date.Value.Day, _
+            DTP_Time.Value.Hour, DTP_Time.Value.Minute, DTP_Time.Value.Second)
         End If
     End Function
 

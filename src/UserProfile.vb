@@ -219,10 +219,13 @@ Public Class UserProfile
         Dim DBValue2 As String
         For i As Integer = 0 To Me.dataGridView1.Rows.Count - 1
             k = Convert.ToInt32(Me.dataGridView1.Rows(i).Cells(0).Tag.ToString)
-            DBValue = PublicFunction.ValueChangeByUnit(Convert.ToInt32(Me.dataGridView1.Rows(i).Cells(1).Tag.ToString), Me.dataGridView1.Rows(i).Cells(1).Value.ToString)
-            ' Commas become dots, so the stored number uses a dot whatever the current culture.
-            DBValue = DBValue.Replace(",", ".")
-            table.Rows.Add(New Object() {PublicFunction.getUserProfileLoAndUp(k, False), DBValue})
+            ' The blank lower cell of k = 1 holds no limit, and the stored one is kept.
+            If Me.dataGridView1.Rows(i).Cells(1).Value.ToString <> String.Empty Then
+                DBValue = PublicFunction.ValueChangeByUnit(Convert.ToInt32(Me.dataGridView1.Rows(i).Cells(1).Tag.ToString), Me.dataGridView1.Rows(i).Cells(1).Value.ToString)
+                ' Commas become dots, so the stored number uses a dot whatever the current culture.
+                DBValue = DBValue.Replace(",", ".")
+                table.Rows.Add(New Object() {PublicFunction.getUserProfileLoAndUp(k, False), DBValue})
+            End If
 
             DBValue2 = PublicFunction.ValueChangeByUnit(Convert.ToInt32(Me.dataGridView1.Rows(i).Cells(2).Tag.ToString), Me.dataGridView1.Rows(i).Cells(2).Value.ToString)
             DBValue2 = DBValue2.Replace(",", ".")
@@ -257,11 +260,11 @@ Public Class UserProfile
 
     Private Sub PB_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PB_Save.Click
         ' Moving focus and the current cell commits any open edit, so CellValidating runs before
-        ' values are read. If that edit is rejected, or the grid has no rows, setting CurrentCell
-        ' throws and the save is dropped.
+        ' values are read. If that edit is rejected, setting CurrentCell throws and the save is
+        ' dropped. A grid with no rows has no edit to commit.
         Me.dataGridView1.Focus()
         Try
-            Me.dataGridView1.CurrentCell = Me.dataGridView1.Rows(0).Cells(0)
+            If Me.dataGridView1.Rows.Count > 0 Then Me.dataGridView1.CurrentCell = Me.dataGridView1.Rows(0).Cells(0)
         Catch
             PB_Save.Image = My.Resources.Button_Save
             Exit Sub
@@ -290,7 +293,7 @@ Public Class UserProfile
         'Check Int Or Float
         For i As Integer = 0 To dataGridView1.Rows.Count - 1
             For c As Integer = 1 To 2
-                If Not check_intFloat(dataGridView1.Rows(i).Cells(c).Value.ToString, Convert.ToInt32(dataGridView1.Rows(i).Cells(c).Tag.ToString)) Then
+                If dataGridView1.Rows(i).Cells(c).Value.ToString <> String.Empty AndAlso Not check_intFloat(dataGridView1.Rows(i).Cells(c).Value.ToString, Convert.ToInt32(dataGridView1.Rows(i).Cells(c).Tag.ToString)) Then
                     dataGridView1.Focus()
                     dataGridView1.CurrentCell = dataGridView1.Item(c, i)
                     bIsShowMessageBox = True
@@ -316,7 +319,7 @@ Public Class UserProfile
             MsgBox(MainForm.Default.rm.GetString("SoftwareSet_SaveFail"), MsgBoxStyle.OkOnly, MainForm.APP_Title)
         End If
         bIsShowMessageBox = True
-        Console.WriteLine("save button" + dataGridView1.Rows(0).Cells(1).Value.ToString)
+        If dataGridView1.Rows.Count > 0 Then Console.WriteLine("save button" + dataGridView1.Rows(0).Cells(1).Value.ToString)
     End Sub
 
     ''' <summary>
@@ -350,8 +353,8 @@ Public Class UserProfile
     Private Function Check_TargetSetting() As Boolean
         For i As Integer = 0 To Me.dataGridView1.Rows.Count - 1
             ' The limits are parsed with the current culture. Lower equal to upper is accepted,
-            ' and only lower greater than upper fails.
-            If Convert.ToSingle(Me.dataGridView1.Rows(i).Cells(1).Value.ToString) > Convert.ToSingle(Me.dataGridView1.Rows(i).Cells(2).Value.ToString) Then
+            ' and only lower greater than upper fails. The blank lower cell of k = 1 is no limit.
+            If Me.dataGridView1.Rows(i).Cells(1).Value.ToString <> String.Empty AndAlso Convert.ToSingle(Me.dataGridView1.Rows(i).Cells(1).Value.ToString) > Convert.ToSingle(Me.dataGridView1.Rows(i).Cells(2).Value.ToString) Then
                 MsgBox(MainForm.Default.rm.GetString("MSG_Upper_Lower"), MsgBoxStyle.OkOnly, MainForm.APP_Title)
                 Me.dataGridView1.Focus()
                 Me.dataGridView1.CurrentCell = Me.dataGridView1.Rows(i).Cells(1)
@@ -362,8 +365,9 @@ Public Class UserProfile
     End Function
 
     Private Sub TabPage1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles TabPage1.Paint
-        Dim g As LinearGradientBrush = New LinearGradientBrush(e.ClipRectangle, Color.White, Color.SteelBlue, LinearGradientMode.Vertical)
-        e.Graphics.FillRectangle(g, e.ClipRectangle)
+        Using g As LinearGradientBrush = New LinearGradientBrush(e.ClipRectangle, Color.White, Color.SteelBlue, LinearGradientMode.Vertical)
+            e.Graphics.FillRectangle(g, e.ClipRectangle)
+        End Using
     End Sub
 
     Private Function Compare2Num(ByVal low As String, ByVal height As String) As String
@@ -384,8 +388,8 @@ Public Class UserProfile
             Exit Sub
         End If
 
-        ' This skips the lower cell of grid row index 1, which is a row position, not a k value.
-        If e.RowIndex = 1 AndAlso e.ColumnIndex = 1 Then
+        ' This skips the blank lower cell of the k = 1 row, wherever that row stands.
+        If Convert.ToInt32(dataGridView1.Item(0, e.RowIndex).Tag.ToString) = 1 AndAlso e.ColumnIndex = 1 Then
             Exit Sub
         End If
 

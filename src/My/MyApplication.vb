@@ -22,8 +22,7 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateSplashScreen()
-            ' ActiveForm may be Nothing here, and then no splash screen is shown.
-            Me.SplashScreen = Global.System.Windows.Forms.Form.ActiveForm
+            Me.SplashScreen = New Global.Teldalor.SplashScreen1
         End Sub
 
 

@@ -14,14 +14,14 @@ Class Teldalor_AutoUpdate
     Private HT As New System.Collections.Hashtable
     Public Function AutoUpdate(ByVal sRemotePath As String, ByVal sProductName As String) As Integer
         myWebClient = New System.Net.WebClient
-        sRemotePath.ToLower()
+        sRemotePath = sRemotePath.ToLower()
         sRemotePath = sRemotePath.Replace("http://", "")
         sRemoteUri = "http://" + sRemotePath + "/" + sProductName + "/"
 
         Try
             HT.Clear()
             'Teldalor_Update 
-            myWebClient.DownloadFile(sRemoteUri + sfile, sfile)
+            myWebClient.DownloadFile(sRemoteUri + sfile, Application.StartupPath + "/" + sfile)
 
             doc_Update.XmlResolver = Nothing
             doc_Update.Load(Application.StartupPath + "/" + sfile)
@@ -73,16 +73,17 @@ Class Teldalor_AutoUpdate
 
         If System.IO.File.Exists(Application.StartupPath + "\Teldalor_AutoUpdate_EXE.exe") = True Then
             Dim sBackup As String = ""
-            sBackup = "Teldalor_AutoUpdate_EXE.exe_"
+            sBackup = Application.StartupPath + "\Teldalor_AutoUpdate_EXE.exe_"
             sBackup += System.DateTime.Now.Year.ToString() + System.DateTime.Now.Month.ToString() + System.DateTime.Now.Day.ToString()
             sBackup += System.DateTime.Now.Hour.ToString() + System.DateTime.Now.Minute.ToString() + System.DateTime.Now.Second.ToString()
 
             Try
                 System.IO.File.Move(Application.StartupPath + "\Teldalor_AutoUpdate_EXE.exe", sBackup)
-                myWebClient.DownloadFile(sRemoteUri + "\Teldalor_AutoUpdate_EXE.exe", "Teldalor_AutoUpdate_EXE.exe")
+                myWebClient.DownloadFile(sRemoteUri + "\Teldalor_AutoUpdate_EXE.exe", Application.StartupPath + "\Teldalor_AutoUpdate_EXE.exe")
 
             Catch
-                System.IO.File.Move(sBackup, Application.StartupPath + "\Teldalor_AutoUpdate_EXE.exe")
+                ' The backup goes back only where the old updater was moved away.
+                If Not System.IO.File.Exists(Application.StartupPath + "\Teldalor_AutoUpdate_EXE.exe") Then System.IO.File.Move(sBackup, Application.StartupPath + "\Teldalor_AutoUpdate_EXE.exe")
                 MessageBox.Show("AutoUpdate 程式下載失敗")
 
 
@@ -91,7 +92,7 @@ Class Teldalor_AutoUpdate
             System.IO.File.Delete(sBackup)
         Else
             Try
-                myWebClient.DownloadFile(sRemoteUri + "\Teldalor_AutoUpdate_EXE.exe", "Teldalor_AutoUpdate_EXE.exe")
+                myWebClient.DownloadFile(sRemoteUri + "\Teldalor_AutoUpdate_EXE.exe", Application.StartupPath + "\Teldalor_AutoUpdate_EXE.exe")
 
             Catch
                 MessageBox.Show("AutoUpdate 程式下載失敗")
