@@ -31,6 +31,14 @@ Public Class DatabaseTests
         Assert.Equal(123.0, CDbl(dt.Rows(0)("PValue1")))
         Assert.Equal("2024/05/01", dt.Rows(0)("MDate"))
 
+        ' A profile edit may name the user last; a failed query is reported, not returned empty.
+        Dim edit As New DataTable
+        edit.Columns.Add("Name") : edit.Columns.Add("Value")
+        edit.Rows.Add("UserName", "'Renamed'") : edit.Rows.Add("UserNo", sUserNo)
+        Assert.True(db.EditUserProfile(edit))
+        Assert.Equal("Renamed", PublicFunction.getUserProfile_ALL().Rows(0)("UserName"))
+        Assert.Throws(Of Data.SQLite.SQLiteException)(Function() PublicFunction.findData_MResult(" where NoSuchColumn = 1"))
+
         Assert.True(db.delMResultbyUserNo(sUserNo))
         Assert.True(db.delUserProfile(sUserNo))
         Assert.Equal(0, db.getUserCount())

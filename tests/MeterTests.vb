@@ -166,7 +166,14 @@ Public Class MeterTests
         setTime.RB_SetTime.Checked = True
         setTime.DTP_Date.Value = New Date(2023, 2, 3)
         setTime.DTP_Time.Value = New Date(2024, 1, 1, 14, 5, 6)
-        Assert.Empty(Click(setTime.PB_Next))
+        ' Under a culture with another calendar the meter still gets the date picked.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("th-TH")
+        Try
+            Assert.Empty(Click(setTime.PB_Next))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
         Assert.Equal({"project=4227", "clock=2023/02/03 14:05:06", "reading=2024/05/01 08:15;glucose;123"}, IO.File.ReadAllLines(sFile))
         Assert.Equal(Msg("UpdateMeterTime_Finish"), setTime.tb_MSG.Text)
     End Sub

@@ -198,9 +198,19 @@ Public Class PressureAndTemperatureTests
         TestSupport.ClickOn(screen.PB_OK)
         ' 37.2 °C = 98.96 °F and 38.1 °C = 100.58 °F, cut to one decimal; newest first.
         Assert.Equal({"2026/11/05 11:59 100.5", "2026/11/02 00:00 98.9"}, GridRows(screen.BPDataGridView1, 3))
-        Assert.IsType(Of ThermoResultEditForm1)(EditNote(Sub() TestSupport.CallPrivate(screen, "BPDataGridView1_CellDoubleClick", screen.BPDataGridView1, New DataGridViewCellEventArgs(0, 0)), "fever"))
-        Assert.Equal("2026/11/05 11:59 100.5 fever", GridRows(screen.BPDataGridView1, 4)(0))
-        Assert.Equal(1, PublicFunction.findData_MResult(" where Note = 'fever' and MDate = '2026/11/05'").Rows.Count)
+        Assert.IsType(Of ThermoResultEditForm1)(EditNote(Sub() TestSupport.CallPrivate(screen, "BPDataGridView1_CellDoubleClick", screen.BPDataGridView1, New DataGridViewCellEventArgs(0, 0)), "fever, shivers"))
+        Assert.Equal("2026/11/05 11:59 100.5 fever, shivers", GridRows(screen.BPDataGridView1, 4)(0))
+        Assert.Equal(1, PublicFunction.findData_MResult(" where Note = 'fever, shivers' and MDate = '2026/11/05'").Rows.Count)
+
+        ' A .txt export keeps a note with a comma in one column.
+        Dim sFile As String = IO.Path.GetTempFileName() & ".txt"
+        TestSupport.AnswerDialogs(Sub() TestSupport.ClickOn(screen.PB_Export),
+            Sub(dlg)
+                DirectCast(dlg, Export).tb_Path.Text = sFile
+                TestSupport.ClickOn(DirectCast(dlg, Export).PB_Next)
+            End Sub)
+        Assert.Equal("u1,Name of u1,2026/11/05,11:59,100.5,""fever, shivers""", IO.File.ReadAllLines(sFile)(1))
+        IO.File.Delete(sFile)
     End Sub
 
     ''' <summary>The first n cells of each grid row, joined by spaces.</summary>

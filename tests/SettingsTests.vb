@@ -71,4 +71,50 @@ Public Class SettingsTests
         Assert.Single(TestSupport.AnswerDialogs(Sub() TestSupport.ClickOn(p.PB_Save), AddressOf TestSupport.CloseDialog))
         Assert.Equal(sLower, PublicFunction.getUserProfil_TargerRange(GetDBData.MeasureType.Glucose, False))
     End Sub
+
+    <Fact>
+    Public Sub UserProfileWithKetoneFirstLeavesItsBlankLowerLimitAndSaves()
+        Dim f As MainForm = TestSupport.StartWithUser("u1")
+        ' Ketone to hematocrit, without glucose: the ketone row, with no lower limit, comes first.
+        TestSupport.SetSoftwareSetting("MPShow", 126)
+        Dim p As UserProfile = TestSupport.Screen(Of UserProfile)(f, 10)
+        Dim grid As DataGridView = DirectCast(TestSupport.GetPrivate(p, "_dataGridView1"), DataGridView)
+        Assert.Equal("1", grid.Rows(0).Cells(0).Tag)
+        Edit(grid, grid.Rows(0).Cells(2)).Text = "2"
+        Assert.Single(TestSupport.AnswerDialogs(Sub() TestSupport.ClickOn(p.PB_Save), AddressOf TestSupport.CloseDialog))
+        Assert.Equal(60.0, CDbl(PublicFunction.dr_Now_UserProfile(PublicFunction.getUserProfileLoAndUp(GetDBData.MeasureType.Ketone, True))))
+    End Sub
+
+    <Fact>
+    Public Sub AUnitTypeWithNoUnitsIsLeftOutAndTheTypesAfterItStay()
+        Dim f As MainForm = TestSupport.StartWithUser()
+        TestSupport.SetSoftwareSetting("CHOLUnit", 0)
+        Dim s As SoftwareSet = TestSupport.Screen(Of SoftwareSet)(f, 9)
+        Dim units As DataGridView = DirectCast(TestSupport.GetPrivate(s, "dataGridView1"), DataGridView)
+        ' Glucose, then uric acid to temperature: only cholesterol (2) is left out.
+        Assert.Equal({"0", "3", "4", "5", "6", "7", "8"}, units.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Tag.ToString))
+    End Sub
+
+    <Fact>
+    Public Sub AWirelessOnlyLinkShowsThePortsAndIsSavedAsWireless()
+        TestSupport.FreshDatabase()
+        TestSupport.AddUser("u1", {{"ConWay", "1"}})
+        Dim f As New MainForm
+        f.Show()
+        Application.DoEvents()
+        TestSupport.SetSoftwareSetting("ConWayShow", 2)
+        Dim s As SoftwareSet = TestSupport.Screen(Of SoftwareSet)(f, 9)
+        Dim m As UC_Meter = DirectCast(TestSupport.GetPrivate(s, "ucMeter"), UC_Meter)
+        Assert.True(m.cb_comport.Visible)
+        ' Saved, or refused where this machine has no serial port; never turned into a cable link.
+        TestSupport.AnswerDialogs(Sub() TestSupport.ClickOn(s.PB_Save), AddressOf TestSupport.CloseDialog)
+        Assert.Equal("1", PublicFunction.dr_Now_UserProfile("ConWay").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub HeightInFeetAndInchesShowsTheWholeFeet()
+        TestSupport.Settings.SHeightUnit = PublicFunction.UnitType.Feet_Inch
+        ' 182 cm is 71.65 in: 5 ft 11 in.
+        Assert.Equal({5.0F, 11.0F}, {PublicFunction.chFormValue_Height_Feet(182), PublicFunction.chFormValue_Height_Inch(182)})
+    End Sub
 End Class

@@ -53,6 +53,12 @@ Friend Module TestSupport
         Assert.True(PublicFunction.addUserProfile(dt))
     End Sub
 
+    ''' <summary>Changes the program's seed settings in its database and reloads them, as a setup other than the default.</summary>
+    Friend Sub SetSoftwareSetting(ByVal sColumn As String, ByVal value As Object)
+        Assert.True(CBool(CallPrivate(New GetDBData, "Execute2DB", "update SoftwareSetting set " & sColumn & " = @v", New Data.SQLite.SQLiteParameter() {New Data.SQLite.SQLiteParameter("@v", value)})))
+        PublicFunction.dt_SoftSetting = PublicFunction.getSoftwareSetting_ALL()
+    End Sub
+
     ''' <summary>Clicks a control as the mouse does (its Click handlers run).</summary>
     Friend Sub ClickOn(ByVal c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {EventArgs.Empty})
