@@ -35,8 +35,8 @@ Public Class BPDataCondition
         CB_TimeRange.SelectedValue = 1 'Select Am
         ' The pickers show only the hour, so they start at the whole day, as the first (all) entry
         ' sets them; a user-defined range then changes only their hours.
-        DateTimePicker1.Value = Convert.ToDateTime("2006/10/20 00:00")
-        DateTimePicker2.Value = Convert.ToDateTime("2006/10/20 23:59")
+        DateTimePicker1.Value = New Date(2006, 10, 20, 0, 0, 0)
+        DateTimePicker2.Value = New Date(2006, 10, 20, 23, 59, 0)
         DateTimePicker1.Enabled = False
         DateTimePicker2.Enabled = False
 
@@ -149,14 +149,14 @@ Public Class BPDataCondition
             Case 0
                 ' The pickers show only "tt HH", so only the time part is meant. Ends at minute
                 ' 59, so AM covers 00:00–11:59 and PM covers 12:00–23:59.
-                DateTimePicker1.Value = Convert.ToDateTime("2006/10/20 00:00") 'cAll
-                DateTimePicker2.Value = Convert.ToDateTime("2006/10/20 23:59") 'cAll
+                DateTimePicker1.Value = New Date(2006, 10, 20, 0, 0, 0) 'cAll
+                DateTimePicker2.Value = New Date(2006, 10, 20, 23, 59, 0) 'cAll
             Case 1
-                DateTimePicker1.Value = Convert.ToDateTime("2006/10/20 00:00") 'AM
-                DateTimePicker2.Value = Convert.ToDateTime("2006/10/20 11:59")
+                DateTimePicker1.Value = New Date(2006, 10, 20, 0, 0, 0) 'AM
+                DateTimePicker2.Value = New Date(2006, 10, 20, 11, 59, 0)
             Case 2
-                DateTimePicker1.Value = Convert.ToDateTime("2006/10/20 12:00") 'PM
-                DateTimePicker2.Value = Convert.ToDateTime("2006/10/20 23:59")
+                DateTimePicker1.Value = New Date(2006, 10, 20, 12, 0, 0) 'PM
+                DateTimePicker2.Value = New Date(2006, 10, 20, 23, 59, 0)
             Case 3
                 DateTimePicker1.Enabled = True
                 DateTimePicker2.Enabled = True
