@@ -613,9 +613,6 @@ Public Class GetDBData
                              New SQLiteParameter("@PMeterSlotType", item("PMeterSlotType").ToString), _
                              New SQLiteParameter("@SMPType", item("SMPType").ToString), _
                              New SQLiteParameter("@SValue1", item("SValue1").ToString))
-        If dt Is Nothing Then
-            Return False
-        End If
         For Each row As DataRow In dt.Rows
             If Integer.TryParse(row(0).ToString, iResult) Then
                 Exit For
@@ -693,7 +690,7 @@ Public Class GetDBData
         Dim tmpString As String = "select * from UserProfile where UserNo = @UserNo"
         Dim dt As DataTable
         dt = Connect2DB(tmpString, New SQLiteParameter("@UserNo", UserNo))
-        If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
+        If dt.Rows.Count > 0 Then
             Return dt.Rows(0)
         Else
             Return Nothing
