@@ -31,7 +31,7 @@ Public Class MainForm
                 MenuItem.MenuItemType.ThermoDataList, MenuItem.MenuItemType.ThermoChart, MenuItem.MenuItemType.ThermoReport, _
                 MenuItem.MenuItemType.SetUserProfile, MenuItem.MenuItemType.SetMeter, MenuItem.MenuItemType.SetSoftware}
             Dim item As New MenuItem
-            item.MenuItem_Renamed = t
+            item.ItemType = t
             item.Margin = New Padding(0, 0, 0, 6)
             Panel_Menu.Controls.Add(item)
         Next
@@ -68,7 +68,7 @@ Public Class MainForm
             .BT_AddUser.Text = rm.GetString("Main_AddUser")
             .BT_DelUser.Text = rm.GetString("Main_DelUser")
             For Each item As MenuItem In .Panel_Menu.Controls
-                item.LabelStr = rm.GetString("Menu_" & item.MenuItem_Renamed.ToString)
+                item.LabelStr = rm.GetString("Menu_" & item.ItemType.ToString)
                 item.ClearImage()
             Next
         End With

@@ -24,16 +24,16 @@ Public Class MenuItem
         SetSoftware = 12
 
     End Enum
-    Private WType As MenuItemType
+    Private mItemType As MenuItemType
     Public LabelStr As String
 
     <Category("資料"), DefaultValueAttribute(MenuItemType.DownLoadData)> _
-    Public Property MenuItem_Renamed() As MenuItemType
+    Public Property ItemType() As MenuItemType
         Get
-            Return WType
+            Return mItemType
         End Get
         Set(ByVal value As MenuItemType)
-            WType = value
+            mItemType = value
         End Set
     End Property
 
@@ -174,7 +174,7 @@ Public Class MenuItem
         ' Panel numbers follow this case list, not the enum values: BGChar (4) opens panel 3 and
         ' BPDataList (2) opens panel 5. Renumbering the enum leaves the screens unchanged, but a
         ' new member needs its own case here.
-        Select Case WType
+        Select Case mItemType
             Case MenuItemType.DownLoadData
                 MainForm.OpenPanel(1)
             Case MenuItemType.BGDataList

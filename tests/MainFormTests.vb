@@ -19,7 +19,7 @@ Public Class MainFormTests
         Assert.Equal("first", TestSupport.Settings.SUserID)
         Assert.Equal("Alice", f.lb_UserName.Text)
         Assert.IsType(Of BGDataList)(Assert.Single(f.Panel_Main.Controls.Cast(Of Control)))
-        Assert.Equal("Glucose list", f.Panel_Menu.Controls.Cast(Of MenuItem).First(Function(m) m.MenuItem_Renamed = MenuItem.MenuItemType.BGDataList).LabelStr)
+        Assert.Equal("Glucose list", f.Panel_Menu.Controls.Cast(Of MenuItem).First(Function(m) m.ItemType = MenuItem.MenuItemType.BGDataList).LabelStr)
     End Sub
 
     <Fact>
