@@ -53,7 +53,7 @@ Public Class MenuItem
 
 
         Dim LabelFont As Font
-        LabelFont = New Font("Arial", Cover(LabelStr), FontStyle.Regular)
+        LabelFont = New Font("Arial", GetLabelFontSize(LabelStr), FontStyle.Regular)
         Dim LabelBrush As New SolidBrush(Color.Navy)
         Dim LabelX As Single = GHigh.MeasureString(LabelStr, LabelFont).Height
         ' Top offset that centres the caption vertically. With Height 38 and a text height of 14,
@@ -99,7 +99,7 @@ Public Class MenuItem
 
         Dim LabelBrush As New SolidBrush(Color.Navy)
         Dim LabelFont As Font
-        LabelFont = New Font("Arial", Cover(LabelStr), FontStyle.Regular)
+        LabelFont = New Font("Arial", GetLabelFontSize(LabelStr), FontStyle.Regular)
         Dim LabelX As Single = GHigh.MeasureString(LabelStr, LabelFont).Height
         LabelX = Me.Height \ 2 - LabelX / 2
         GHigh.DrawString(LabelStr, LabelFont, LabelBrush, 0, LabelX)
@@ -136,7 +136,7 @@ Public Class MenuItem
         GHigh.Flush()
         Me.Invalidate()
         Dim LabelFont As Font
-        LabelFont = New Font("Arial", Cover(LabelStr), FontStyle.Regular)
+        LabelFont = New Font("Arial", GetLabelFontSize(LabelStr), FontStyle.Regular)
         Dim LabelBrush As New SolidBrush(Color.Navy)
         Dim LabelX As Single = GHigh.MeasureString(LabelStr, LabelFont).Height
         LabelX = Me.Height \ 2 - LabelX / 2
@@ -212,7 +212,7 @@ Public Class MenuItem
     ''' Font size in points depends only on My.Settings.SLang: 6 for language 5, 7, 8 or 9 for the
     ''' listed groups, and 10 for any other value.
     ''' </summary>
-    Function Cover(ByVal LabelStr As String) As Integer
+    Function GetLabelFontSize(ByVal LabelStr As String) As Integer
         Dim LabelFontSize As Integer = 0
         Select Case My.Settings.SLang
             Case 5
