@@ -55,12 +55,12 @@ Public Class MenuItem
         Dim LabelFont As Font
         LabelFont = New Font("Arial", GetLabelFontSize(LabelStr), FontStyle.Regular)
         Dim LabelBrush As New SolidBrush(Color.Navy)
-        Dim LabelX As Single = GHigh.MeasureString(LabelStr, LabelFont).Height
+        Dim LabelY As Single = GHigh.MeasureString(LabelStr, LabelFont).Height
         ' Top offset that centres the caption vertically. With Height 38 and a text height of 14,
         ' this gives 38 \ 2 - 7 = 12. An odd height rounds down first, so 37 gives 18 - 7 = 11.
-        LabelX = Me.Height \ 2 - LabelX / 2
+        LabelY = Me.Height \ 2 - LabelY / 2
         ' The caption is drawn at x = 0, so it is always left-aligned.
-        GHigh.DrawString(LabelStr, LabelFont, LabelBrush, 0, LabelX)
+        GHigh.DrawString(LabelStr, LabelFont, LabelBrush, 0, LabelY)
         GHigh.Dispose()
         LabelFont.Dispose()
         LabelBrush.Dispose()
@@ -100,9 +100,9 @@ Public Class MenuItem
         Dim LabelBrush As New SolidBrush(Color.Navy)
         Dim LabelFont As Font
         LabelFont = New Font("Arial", GetLabelFontSize(LabelStr), FontStyle.Regular)
-        Dim LabelX As Single = GHigh.MeasureString(LabelStr, LabelFont).Height
-        LabelX = Me.Height \ 2 - LabelX / 2
-        GHigh.DrawString(LabelStr, LabelFont, LabelBrush, 0, LabelX)
+        Dim LabelY As Single = GHigh.MeasureString(LabelStr, LabelFont).Height
+        LabelY = Me.Height \ 2 - LabelY / 2
+        GHigh.DrawString(LabelStr, LabelFont, LabelBrush, 0, LabelY)
         GHigh.Dispose()
         gPath.Dispose()
         TopGrad.Dispose()
@@ -138,9 +138,9 @@ Public Class MenuItem
         Dim LabelFont As Font
         LabelFont = New Font("Arial", GetLabelFontSize(LabelStr), FontStyle.Regular)
         Dim LabelBrush As New SolidBrush(Color.Navy)
-        Dim LabelX As Single = GHigh.MeasureString(LabelStr, LabelFont).Height
-        LabelX = Me.Height \ 2 - LabelX / 2
-        GHigh.DrawString(LabelStr, LabelFont, LabelBrush, 0, LabelX)
+        Dim LabelY As Single = GHigh.MeasureString(LabelStr, LabelFont).Height
+        LabelY = Me.Height \ 2 - LabelY / 2
+        GHigh.DrawString(LabelStr, LabelFont, LabelBrush, 0, LabelY)
         GHigh.Dispose()
         LabelFont.Dispose()
         LabelBrush.Dispose()
