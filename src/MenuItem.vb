@@ -45,8 +45,8 @@ Public Class MenuItem
         Me.Panel1.Location = New Point(0, 0)
         Me.Panel1.BackgroundImage = Nothing
 
-        Dim NIngImage As Bitmap = New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
-        Dim GHigh As Graphics = Graphics.FromImage(NIngImage)
+        Dim ItemImage As Bitmap = New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
+        Dim GHigh As Graphics = Graphics.FromImage(ItemImage)
         GHigh.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
         GHigh.Flush()
         Me.Invalidate()
@@ -64,7 +64,7 @@ Public Class MenuItem
         GHigh.Dispose()
         LabelFont.Dispose()
         LabelBrush.Dispose()
-        Panel1.BackgroundImage = NIngImage
+        Panel1.BackgroundImage = ItemImage
         Panel1.Refresh()
         Me.Panel1.BringToFront()
     End Sub
@@ -75,8 +75,8 @@ Public Class MenuItem
     ''' </summary>
     Public Sub DrawImage()
 
-        Dim NIngImage As Bitmap = New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
-        Dim GHigh As Graphics = Graphics.FromImage(NIngImage)
+        Dim ItemImage As Bitmap = New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
+        Dim GHigh As Graphics = Graphics.FromImage(ItemImage)
         GHigh.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
         GHigh.Flush()
 
@@ -111,7 +111,7 @@ Public Class MenuItem
 
         ' The image replaced is disposed once the panel no longer shows it.
         Dim oldImage As Image = Panel1.BackgroundImage
-        Panel1.BackgroundImage = NIngImage
+        Panel1.BackgroundImage = ItemImage
         If oldImage IsNot Nothing Then oldImage.Dispose()
         Panel1.Refresh()
         Me.Panel1.BringToFront()
@@ -130,8 +130,8 @@ Public Class MenuItem
         Panel1.BackgroundImage = Nothing
         If oldImage IsNot Nothing Then oldImage.Dispose()
 
-        Dim NIngImage As Bitmap = New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
-        Dim GHigh As Graphics = Graphics.FromImage(NIngImage)
+        Dim ItemImage As Bitmap = New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
+        Dim GHigh As Graphics = Graphics.FromImage(ItemImage)
         GHigh.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
         GHigh.Flush()
         Me.Invalidate()
@@ -144,7 +144,7 @@ Public Class MenuItem
         GHigh.Dispose()
         LabelFont.Dispose()
         LabelBrush.Dispose()
-        Panel1.BackgroundImage = NIngImage
+        Panel1.BackgroundImage = ItemImage
         Panel1.Refresh()
         Me.Panel1.BringToFront()
 
