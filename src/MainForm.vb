@@ -75,25 +75,25 @@ Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Puts screen n (numbered as in MenuItem.Panel1_MouseClick) in the content area.
+    ''' Puts screen n (a Main_Panel value, as MenuItem.Panel1_MouseClick gives it) in the content area.
     ''' </summary>
     Public Shared Sub OpenPanel(ByVal n As Integer)
         Dim sUserID As String = dr_Now_UserProfile("UserID").ToString
         Dim uc As Control = Nothing
         Select Case n
-            Case 1 : uc = New UC_DownLoad(sUserID)
-            Case 2 : uc = New BGDataList()
-            Case 3 : uc = New BGChartScatter()
-            Case 4 : uc = New BGPrintReport()
-            Case 5 : uc = New BPDataList()
-            Case 6 : uc = New BPChart(ParasType.BP)
-            Case 7 : uc = New BPPrintReport(ParasType.BP)
-            Case 8 : uc = New UC_MeterSet(sUserID)
-            Case 9 : uc = New SoftwareSet()
-            Case 10 : uc = New UserProfile()
-            Case 11 : uc = New ThermoDataList()
-            Case 12 : uc = New BPChart(ParasType.IRT)
-            Case 13 : uc = New BPPrintReport(ParasType.IRT)
+            Case Main_Panel.DownLoad : uc = New UC_DownLoad(sUserID)
+            Case Main_Panel.Result : uc = New BGDataList()
+            Case Main_Panel.BGChart : uc = New BGChartScatter()
+            Case Main_Panel.BGReport : uc = New BGPrintReport()
+            Case Main_Panel.BPResult : uc = New BPDataList()
+            Case Main_Panel.BPChart : uc = New BPChart(ParasType.BP)
+            Case Main_Panel.BPReport : uc = New BPPrintReport(ParasType.BP)
+            Case Main_Panel.SetMeter : uc = New UC_MeterSet(sUserID)
+            Case Main_Panel.SetSoftware : uc = New SoftwareSet()
+            Case Main_Panel.UserProfile : uc = New UserProfile()
+            Case Main_Panel.ThermoResult : uc = New ThermoDataList()
+            Case Main_Panel.ThermoChart : uc = New BPChart(ParasType.IRT)
+            Case Main_Panel.ThermoReport : uc = New BPPrintReport(ParasType.IRT)
             Case Else : Return
         End Select
         With _Default.Panel_Main

@@ -176,31 +176,31 @@ Public Class MenuItem
         ' new member needs its own case here.
         Select Case mItemType
             Case MenuItemType.DownLoadData
-                MainForm.OpenPanel(1)
+                MainForm.OpenPanel(Main_Panel.DownLoad)
             Case MenuItemType.BGDataList
-                MainForm.OpenPanel(2)
+                MainForm.OpenPanel(Main_Panel.Result)
             Case MenuItemType.BGChar
-                MainForm.OpenPanel(3)
+                MainForm.OpenPanel(Main_Panel.BGChart)
             Case MenuItemType.BGReport
-                MainForm.OpenPanel(4)
+                MainForm.OpenPanel(Main_Panel.BGReport)
             Case MenuItemType.BPDataList
-                MainForm.OpenPanel(5)
+                MainForm.OpenPanel(Main_Panel.BPResult)
             Case MenuItemType.BPChar
-                MainForm.OpenPanel(6)
+                MainForm.OpenPanel(Main_Panel.BPChart)
             Case MenuItemType.BPReport
-                MainForm.OpenPanel(7)
+                MainForm.OpenPanel(Main_Panel.BPReport)
             Case MenuItemType.SetMeter
-                MainForm.OpenPanel(8)
+                MainForm.OpenPanel(Main_Panel.SetMeter)
             Case MenuItemType.SetSoftware
-                MainForm.OpenPanel(9)
+                MainForm.OpenPanel(Main_Panel.SetSoftware)
             Case MenuItemType.SetUserProfile
-                MainForm.OpenPanel(10)
+                MainForm.OpenPanel(Main_Panel.UserProfile)
             Case MenuItemType.ThermoDataList
-                MainForm.OpenPanel(11)
+                MainForm.OpenPanel(Main_Panel.ThermoResult)
             Case MenuItemType.ThermoChart
-                MainForm.OpenPanel(12)
+                MainForm.OpenPanel(Main_Panel.ThermoChart)
             Case MenuItemType.ThermoReport
-                MainForm.OpenPanel(13)
+                MainForm.OpenPanel(Main_Panel.ThermoReport)
 
 
             Case Else
