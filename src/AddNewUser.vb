@@ -49,7 +49,7 @@ Public Class AddNewUser
                 bSaved = True
                 My.Settings.SUserID = sUserID
                 Me.Close()
-                MainForm.Default.REflashCombo()
+                MainForm.Default.RefreshCombo()
             End If
         End If
     End Sub

@@ -150,7 +150,7 @@ Public Class DeleteUser
 
     Private Sub PB_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PB_Cancel.Click
 
-        MainForm.Default.REflashCombo()
+        MainForm.Default.RefreshCombo()
         Me.Close()
 
 
@@ -183,7 +183,7 @@ Public Class DeleteUser
         ' When no profiles remain, the user must create one before this form closes.
         If dt_ALL_UserProfile.Rows.Count > 0 Then
             MainForm.Default.P_Panel = Main_Panel.Result
-            MainForm.Default.REflashCombo()
+            MainForm.Default.RefreshCombo()
         Else
             If IsNoUser() Then
                 Dim F As New AddNewUser(AddNewUser.FType.InitialApp)

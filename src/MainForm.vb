@@ -48,7 +48,7 @@ Public Class MainForm
             Dim F As New AddNewUser(AddNewUser.FType.InitialApp)
             F.ShowDialog()
         Else
-            REflashCombo()
+            RefreshCombo()
         End If
     End Sub
 
@@ -109,8 +109,8 @@ Public Class MainForm
     ''' Refreshes the user picker after the user list changed, selects the last chosen user (or
     ''' the first one) and re-opens the current panel.
     ''' </summary>
-    Public Sub REflashCombo()
-        REflashUserName()
+    Public Sub RefreshCombo()
+        RefreshUserName()
         Dim iIndex As Integer = 0
         For i As Integer = 0 To dt_ALL_UserProfile.Rows.Count - 1
             If dt_ALL_UserProfile.Rows(i)("UserID").ToString = My.Settings.SUserID Then iIndex = i
@@ -123,7 +123,7 @@ Public Class MainForm
     ''' <summary>
     ''' Re-reads the user list into the picker and the shown name, keeping the current user.
     ''' </summary>
-    Public Sub REflashUserName()
+    Public Sub RefreshUserName()
         bLoading = True
         dt_ALL_UserProfile = getUserProfile_ALL()
         CB_User.DataSource = dt_ALL_UserProfile

@@ -314,7 +314,7 @@ Public Class UserProfile
             My.Settings.SUserID = TB_UserID.Text.Trim
             MsgBox(MainForm.Default.rm.GetString("SoftwareSet_SaveOK"), MsgBoxStyle.OkOnly, MainForm.APP_Title)
             AdjustObj()
-            MainForm.Default.REflashUserName()
+            MainForm.Default.RefreshUserName()
         Else
             MsgBox(MainForm.Default.rm.GetString("SoftwareSet_SaveFail"), MsgBoxStyle.OkOnly, MainForm.APP_Title)
         End If

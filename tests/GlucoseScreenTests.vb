@@ -123,7 +123,7 @@ Public Class GlucoseScreenTests
     Public Sub MmolUserSeesConvertedValuesAndTargetOnListChartAndReport()
         Dim f As MainForm = TestSupport.StartWithUser()
         TestSupport.AddUser("u2", New String(,) {{"GlucoseUnit", "2"}})
-        f.REflashUserName()
+        f.RefreshUserName()
         f.CB_User.SelectedIndex = 1
         Application.DoEvents()
         AddReading(1, "08:15", 123)

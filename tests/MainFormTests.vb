@@ -65,7 +65,7 @@ Public Class MainFormTests
     Public Sub SwitchingUserLoadsThatUsersProfileAndSettings()
         Dim f As MainForm = TestSupport.StartWithUser("u1")
         TestSupport.AddUser("u2", New String(,) {{"GlucoseUnit", "2"}, {"Date_Format", "3"}})
-        f.REflashUserName()
+        f.RefreshUserName()
         Assert.Equal(1, TestSupport.Settings.GlucoseUnit)
         f.CB_User.SelectedIndex = 1
         Application.DoEvents()
@@ -82,7 +82,7 @@ Public Class MainFormTests
     Public Sub DeleteUserRemovesTheProfileAndItsReadings()
         Dim f As MainForm = TestSupport.StartWithUser("u1")
         TestSupport.AddUser("u2", New String(,) {})
-        f.REflashCombo()
+        f.RefreshCombo()
         Dim sUserNo2 As String = PublicFunction.getUserProfile_ALL().Select("UserID = 'u2'")(0)("UserNo").ToString
         Dim reading As DataRow = PublicFunction.findData_MResult(" where 1 = 0").NewRow
         For Each col As DataColumn In reading.Table.Columns
