@@ -22,7 +22,7 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateSplashScreen()
-            Me.SplashScreen = New Global.Teldalor.SplashScreen1
+            Me.SplashScreen = New Global.Teldalor.SplashScreen
         End Sub
 
 
@@ -43,7 +43,7 @@ Namespace My
       Shared Sub Main()
             System.Windows.Forms.Application.EnableVisualStyles()
 
-            Dim frmstart As New SplashScreen1
+            Dim frmstart As New Global.Teldalor.SplashScreen
             ' Run returns only after the splash form closes, so the main window opens afterward.
             System.Windows.Forms.Application.Run(frmstart)
 

@@ -1,4 +1,4 @@
-Public NotInheritable Class SplashScreen1
+Public NotInheritable Class SplashScreen
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -10,7 +10,7 @@ Public NotInheritable Class SplashScreen1
         Me.Close()
     End Sub
 
-    Private Sub SplashScreen1_Load_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SplashScreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.adjustForm()
     End Sub
 
