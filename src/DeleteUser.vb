@@ -46,9 +46,7 @@ Public Class DeleteUser
         myGraphics.CloseAllFigures()
 
         ' Truncates the borders of the form so that the form takes a new shape ( a rounded rectangle in our case )
-        Dim myRegion As New System.Drawing.Region(myGraphics)
-
-        Me.Region = myRegion
+        Me.Region = New System.Drawing.Region(myGraphics)
 
         myGraphics.Dispose()
 

@@ -28,8 +28,7 @@ Public NotInheritable Class SplashScreen
         gp.AddArc(W - D, H - R, D, R, 0, 90)
         gp.AddArc(X, H - R, D, R, 90, 90)
         gp.CloseAllFigures()
-        Dim rg As New Drawing.Region(gp)
-        Me.Region = rg
+        Me.Region = New Drawing.Region(gp)
         gp.Dispose()
     End Sub
 End Class

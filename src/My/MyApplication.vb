@@ -43,9 +43,8 @@ Namespace My
       Shared Sub Main()
             System.Windows.Forms.Application.EnableVisualStyles()
 
-            Dim frmstart As New Global.Teldalor.SplashScreen
             ' Run returns only after the splash form closes, so the main window opens afterward.
-            System.Windows.Forms.Application.Run(frmstart)
+            System.Windows.Forms.Application.Run(New Global.Teldalor.SplashScreen)
 
             ' A second message loop; the program ends when this window closes.
             System.Windows.Forms.Application.Run(New Global.Teldalor.MainForm)
