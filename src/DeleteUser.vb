@@ -29,7 +29,7 @@ Public Class DeleteUser
     ''' </summary>
     Private Sub adjustForm()
 
-        Dim myGraphics As New System.Drawing.Drawing2D.GraphicsPath()
+        Dim myPath As New System.Drawing.Drawing2D.GraphicsPath()
         Dim x_LT As Single = 0
         Dim y_LT As Single = 0
         Dim x_RD As Single = Me.Size.Width
@@ -38,17 +38,17 @@ Public Class DeleteUser
         Dim Radiu_y As Single = 30
 
 
-        myGraphics.AddArc(x_LT, y_LT, Radiu_x, Radiu_y, 180.0F, 90.0F)
-        myGraphics.AddArc(x_RD - Radiu_x, y_LT, Radiu_x, Radiu_y, 270.0F, 90.0F)
-        myGraphics.AddArc(x_RD - Radiu_x, y_RD - Radiu_y, Radiu_x, Radiu_y, 0.0F, 90.0F)
-        myGraphics.AddArc(x_LT, y_RD - Radiu_y, Radiu_x, Radiu_y, 90.0F, 90.0F)
+        myPath.AddArc(x_LT, y_LT, Radiu_x, Radiu_y, 180.0F, 90.0F)
+        myPath.AddArc(x_RD - Radiu_x, y_LT, Radiu_x, Radiu_y, 270.0F, 90.0F)
+        myPath.AddArc(x_RD - Radiu_x, y_RD - Radiu_y, Radiu_x, Radiu_y, 0.0F, 90.0F)
+        myPath.AddArc(x_LT, y_RD - Radiu_y, Radiu_x, Radiu_y, 90.0F, 90.0F)
 
-        myGraphics.CloseAllFigures()
+        myPath.CloseAllFigures()
 
         ' Truncates the borders of the form so that the form takes a new shape ( a rounded rectangle in our case )
-        Me.Region = New System.Drawing.Region(myGraphics)
+        Me.Region = New System.Drawing.Region(myPath)
 
-        myGraphics.Dispose()
+        myPath.Dispose()
 
     End Sub
     Private Sub ShowUserID()
