@@ -34,14 +34,14 @@ Public Class DeleteUser
         Dim y_LT As Single = 0
         Dim x_RD As Single = Me.Size.Width
         Dim y_RD As Single = Me.Size.Height
-        Dim Radiu_x As Single = 30
-        Dim Radiu_y As Single = 30
+        Dim ArcSize_x As Single = 30
+        Dim ArcSize_y As Single = 30
 
 
-        myPath.AddArc(x_LT, y_LT, Radiu_x, Radiu_y, 180.0F, 90.0F)
-        myPath.AddArc(x_RD - Radiu_x, y_LT, Radiu_x, Radiu_y, 270.0F, 90.0F)
-        myPath.AddArc(x_RD - Radiu_x, y_RD - Radiu_y, Radiu_x, Radiu_y, 0.0F, 90.0F)
-        myPath.AddArc(x_LT, y_RD - Radiu_y, Radiu_x, Radiu_y, 90.0F, 90.0F)
+        myPath.AddArc(x_LT, y_LT, ArcSize_x, ArcSize_y, 180.0F, 90.0F)
+        myPath.AddArc(x_RD - ArcSize_x, y_LT, ArcSize_x, ArcSize_y, 270.0F, 90.0F)
+        myPath.AddArc(x_RD - ArcSize_x, y_RD - ArcSize_y, ArcSize_x, ArcSize_y, 0.0F, 90.0F)
+        myPath.AddArc(x_LT, y_RD - ArcSize_y, ArcSize_x, ArcSize_y, 90.0F, 90.0F)
 
         myPath.CloseAllFigures()
 
