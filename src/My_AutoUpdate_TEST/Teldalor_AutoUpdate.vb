@@ -7,7 +7,7 @@ Class Teldalor_AutoUpdate
     Private sfile As String = "Teldalor_Update.xml"
     Private sRemoteUri As String = ""
     Private myWebClient As System.Net.WebClient
-    Private LsitOfArgs As List(Of String)
+    Private ListOfArgs As List(Of String)
 
 
     Private doc_Update As New System.Xml.XmlDocument
@@ -49,10 +49,10 @@ Class Teldalor_AutoUpdate
                     Try
                         Dim sAutoUpdateLocation As String = Application.StartupPath + "\Teldalor_AutoUpdate_EXE.exe"
 
-                        Dim mStatupProcess As System.Diagnostics.Process
+                        Dim mStartupProcess As System.Diagnostics.Process
 
-                        mStatupProcess = System.Diagnostics.Process.Start(sAutoUpdateLocation)
-                        mStatupProcess.PriorityBoostEnabled = True
+                        mStartupProcess = System.Diagnostics.Process.Start(sAutoUpdateLocation)
+                        mStartupProcess.PriorityBoostEnabled = True
 
                         Return 2
                     Catch ex As Exception
@@ -105,7 +105,7 @@ Class Teldalor_AutoUpdate
     End Function
 
 #Region "Useless Function"
-    Private Function CoverStringTOList(ByVal temp() As String, ByVal TempList As List(Of String)) As List(Of String)
+    Private Function ConvertStringToList(ByVal temp() As String, ByVal TempList As List(Of String)) As List(Of String)
         Dim i As Integer = 0
         i = 0
         While i < temp.Length
