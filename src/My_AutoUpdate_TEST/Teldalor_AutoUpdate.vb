@@ -38,9 +38,9 @@ Class Teldalor_AutoUpdate
         If (HT.Count = 0) Then
             Return 0
         Else
-            Dim dVersionServer As String = HT("Version").ToString()
-            Dim dVersionMy As String = Application.ProductVersion.ToString
-            If dVersionServer = dVersionMy Then
+            Dim sVersionServer As String = HT("Version").ToString()
+            Dim sVersionMy As String = Application.ProductVersion.ToString
+            If sVersionServer = sVersionMy Then
                 Return 1
             Else
 
