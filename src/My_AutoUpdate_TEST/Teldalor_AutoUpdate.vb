@@ -39,7 +39,7 @@ Class Teldalor_AutoUpdate
             Return 0
         Else
             Dim sVersionServer As String = HT("Version").ToString()
-            Dim sVersionMy As String = Application.ProductVersion.ToString
+            Dim sVersionMy As String = Application.ProductVersion
             If sVersionServer = sVersionMy Then
                 Return 1
             Else
