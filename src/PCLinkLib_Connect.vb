@@ -61,7 +61,7 @@ Class PCLinkLib_Connect
 
 
     Private Function ConnectByRS232(ByVal ComPort As Integer) As Boolean
-        Dim myBoolean As Boolean = False
+        Dim bConnected As Boolean = False
         Dim portNumber As Integer = 0
         Dim portName As String = "COM" & ComPort
         ' A port of zero or less means every serial port is scanned. "COM12" becomes 12 after
@@ -84,16 +84,16 @@ Class PCLinkLib_Connect
             For i As Integer = 0 To ComPorts_list.Count - 1
                 portName = "COM" & ComPorts_list(i)
                 If connectRS232(portName, MeterID) Then
-                    myBoolean = True
+                    bConnected = True
                     Exit For
                 End If
             Next
         Else
-            myBoolean = connectRS232(portName, MeterID)
+            bConnected = connectRS232(portName, MeterID)
         End If
         ' The winning portName is used only when the probe succeeded. After a failed scan it holds
         ' the last port tried.
-        If myBoolean Then
+        If bConnected Then
             Try
                 Dim bHaveUseConnected As Boolean
                 Select Case MeterID
@@ -101,7 +101,7 @@ Class PCLinkLib_Connect
                         ' Reuses the baud rate that the probe in connectRS232 found.
                         myRSConn = New RS232Connection(portName, CType(connectBaudRateType, BaudRateType))
                         myMeter = New TeldaLor.PcLink.Meter.Td4243(myRSConn, 7, 50, 500, iretry)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "4231"
                         ' If GetConnectedMeter succeeds at 9600, the 19200 attempt is skipped even
                         ' when the fixed frame that follows fails. In that case only the Td4243
@@ -113,7 +113,7 @@ Class PCLinkLib_Connect
                             myMeter = MeterManager.GetConnectedMeter(myRSConn)
                             bHaveUseConnected = True
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myRSConn.DisconnectMeter()
                         End Try
                         If bHaveUseConnected Then
@@ -122,58 +122,58 @@ Class PCLinkLib_Connect
                                 ' Sends the fixed 7-byte frame and expects an 8-byte reply. Any
                                 ' exception marks the link as failed.
                                 myRSConn.SendAndReceive(buffer, 8)
-                                myBoolean = True
+                                bConnected = True
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
 
-                        If myBoolean = False AndAlso bHaveUseConnected = False Then
+                        If bConnected = False AndAlso bHaveUseConnected = False Then
                             myRSConn = ConnectionManager.CreateRS232Connection(portName, BaudRateType.BaudRate19200)
                             Try
                                 myMeter = MeterManager.GetConnectedMeter(myRSConn)
-                                myBoolean = True
+                                bConnected = True
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
 
-                        If myBoolean = False Then
+                        If bConnected = False Then
                             myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                             Try
                                 myMeter = New TeldaLor.PcLink.Meter.Td4243(myRSConn, 7, 50, 500, iretry)
-                                myBoolean = myMeter.Connect()
+                                bConnected = myMeter.Connect()
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
                     Case "4223"
                         myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                         myMeter = New TeldaLor.PcLink.Meter.Td4243(myRSConn, 7, 50, 500, iretry)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "4225"
                         myRSConn = New RS232Connection(portName, TeldaLor.PcLink.Connection.BaudRateType.BaudRate19200)
                         Try
                             myMeter = New GenBgmMeter(myRSConn)
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                         Catch
                             myMeter.Disconnect()
-                            myBoolean = False
+                            bConnected = False
                         End Try
 
                         ' In this fallback, any Connect result counts as success. Only an
                         ' exception marks failure.
-                        If myBoolean = False Then
+                        If bConnected = False Then
                             myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                             myMeter = New TeldaLor.PcLink.Meter.Td4222(myRSConn, 1, 50, 1000, iretry)
                             Try
-                                myBoolean = myMeter.Connect()
-                                myBoolean = True
+                                bConnected = myMeter.Connect()
+                                bConnected = True
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
@@ -181,65 +181,65 @@ Class PCLinkLib_Connect
                         myRSConn = New RS232Connection(portName, TeldaLor.PcLink.Connection.BaudRateType.BaudRate9600)
                         myMeter = New TeldaLor.PcLink.Meter.Td4227(myRSConn, 7, 50, 500, iretry)
 
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "4222", "4209", "4207"
                         myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                         myMeter = New TeldaLor.PcLink.Meter.Td4222(myRSConn, 1, 50, 1000, iretry)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "4238", "4253", "4255"
                         myRSConn = New RS232Connection(portName, BaudRateType.BaudRate19200)
                         myMeter = New GenBgmMeter(myRSConn, 1, 50, 500, iretry)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     ' Meter 4261 always uses the ST HID vendor and product IDs. The serial port
                     ' found above plays no part in this case.
                     Case "4261"
                         Dim stConnection As New ST_HIDConnection(MeterVID_ST, MeterPID_ST)
                         myMeter = New GenBgmMeter(stConnection, 1, 50, 500, iretry)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "3213", "3215"
                         myRSConn = New RS232Connection(portName, BaudRateType.BaudRate19200)
                         Try
                             myMeter = New TeldaLor.PcLink.Meter.Record.Td3213(myRSConn, 7, 50, 500, iretry)
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myRSConn.DisconnectMeter()
                         End Try
 
-                        If myBoolean = False Then
+                        If bConnected = False Then
                             myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                             Try
                                 myMeter = New TeldaLor.PcLink.Meter.Record.Td3213(myRSConn, 7, 50, 500, iretry)
-                                myBoolean = myMeter.Connect()
+                                bConnected = myMeter.Connect()
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
                     Case "3128"
                         myRSConn = New RS232Connection(portName, BaudRateType.BaudRate19200)
                         myMeter = New GenBpmMeter(myRSConn)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "3022", "3018", "3026"
                         myRSConn = ConnectionManager.CreateRS232Connection(portName, BaudRateType.BaudRate19200)
                         Try
                             myMeter = New GenBpmMeter(myRSConn)
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                         Catch
                             myMeter.Disconnect()
-                            myBoolean = False
+                            bConnected = False
                         End Try
 
                         ' The Td3018_527 fallback is confirmed by reading memory at address 0. An
                         ' exception there fails the connection.
-                        If myBoolean = False Then
+                        If bConnected = False Then
                             myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                             myMeter = New TeldaLor.PcLink.Meter.Td3018_527(myRSConn, 10, 50, 500, iretry)
                             Try
-                                myBoolean = myMeter.Connect()
+                                bConnected = myMeter.Connect()
                                 myMeter.GetMemoryData(&H0, &H0)
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
@@ -250,7 +250,7 @@ Class PCLinkLib_Connect
                         myRSConn = ConnectionManager.CreateRS232Connection(portName, BaudRateType.BaudRate19200)
                         If myRSConn IsNot Nothing Then
                             myMeter = MeterManager.GetConnectedMeter(myRSConn)
-                            myBoolean = True
+                            bConnected = True
                         End If
 
                 End Select
@@ -258,7 +258,7 @@ Class PCLinkLib_Connect
                 ' These three meter types are not asked for MeterInfo. Every other type must
                 ' report a project number that matches MeterID, ignoring case.
                 If Not TypeOf myMeter Is TeldaLor.PcLink.Meter.Td3018_527 AndAlso Not TypeOf myMeter Is Td4222 AndAlso Not TypeOf myMeter Is Td4243 Then
-                    If myBoolean Then
+                    If bConnected Then
                         Dim meterInfo As TeldaLor.PcLink.Meter.Record.MeterInfo = myMeter.GetMeterInfo()
                         Dim mtprojectNumber As String
                         ' "TD4231" yields "4231". A shorter ProjectNo uses its first four
@@ -275,19 +275,19 @@ Class PCLinkLib_Connect
                         ' A meter that answers but belongs to a different project is disconnected
                         ' and rejected.
                         If mtprojectNumber.ToLower() = MeterID.ToLower() Then
-                            myBoolean = True
+                            bConnected = True
                         Else
-                            myBoolean = False
+                            bConnected = False
                             Me.disConnect()
                         End If
                     End If
                 End If
             Catch
-                myBoolean = False
+                bConnected = False
             End Try
         End If
 
-        Return myBoolean
+        Return bConnected
 
     End Function
 
@@ -379,14 +379,14 @@ Class PCLinkLib_Connect
     ''' same project-number check.
     ''' </summary>
     Private Function ConnectByHID() As Boolean
-        Dim myBoolean As Boolean = False
+        Dim bConnected As Boolean = False
         Try
             Dim bHaveUseConnected As Boolean
             Select Case MeterID
                 Case "4243"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                     myMeter = New TeldaLor.PcLink.Meter.Td4243(myConn, 7, 50, 500, 3)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "4231"
                     bHaveUseConnected = False ' //1.4.29
 
@@ -395,7 +395,7 @@ Class PCLinkLib_Connect
                         myMeter = MeterManager.GetConnectedMeter(myConn)
                         bHaveUseConnected = True
                     Catch
-                        myBoolean = False
+                        bConnected = False
                         myConn.DisconnectMeter()
 
                     End Try
@@ -404,124 +404,124 @@ Class PCLinkLib_Connect
                         Dim buffer As Byte() = New Byte() {&H51, &H24, &H0, &H0, &H0, &H0, &HA3}
                         Try
                             myConn.SendAndReceive(buffer, 8)
-                            myBoolean = True
+                            bConnected = True
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
 
 
                     End If
 
-                    If myBoolean = False AndAlso bHaveUseConnected = False Then
+                    If bConnected = False AndAlso bHaveUseConnected = False Then
                         myConn = ConnectionManager.CreateSiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                         Try
                             myMeter = MeterManager.GetConnectedMeter(myConn)
-                            myBoolean = True
+                            bConnected = True
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
                     End If
 
 
-                    If myBoolean = False Then
+                    If bConnected = False Then
                         myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                         Try
                             myMeter = New TeldaLor.PcLink.Meter.Td4243(myConn, 7, 50, 500, 3)
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
                     End If
                 Case "4223"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                     myMeter = New TeldaLor.PcLink.Meter.Td4243(myConn, 7, 50, 500, 3)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "4225"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     Try
                         myMeter = New GenBgmMeter(myConn)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Catch
                         myMeter.Disconnect()
-                        myBoolean = False
+                        bConnected = False
                     End Try
 
                     ' Any Connect result counts here; only an exception fails.
-                    If myBoolean = False Then
+                    If bConnected = False Then
                         myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                         myMeter = New TeldaLor.PcLink.Meter.Td4222(myConn, 1, 50, 1000, 1)
                         Try
-                            myBoolean = myMeter.Connect()
-                            myBoolean = True
+                            bConnected = myMeter.Connect()
+                            bConnected = True
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
                     End If
                 Case "4227"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                     myMeter = New TeldaLor.PcLink.Meter.Td4227(myConn, 7, 50, 500, 3)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "4222", "4209", "4207"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                     myMeter = New TeldaLor.PcLink.Meter.Td4222(myConn, 1, 50, 1000, 1)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "4238", "4253", "4255"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     myMeter = New GenBgmMeter(myConn, 1, 50, 500, 2)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "4261"
                     Dim stConnection As New ST_HIDConnection(MeterVID_ST, MeterPID_ST)
                     myMeter = New GenBgmMeter(stConnection, 1, 50, 500, 3)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "3213", "3215"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     Try
                         myMeter = New TeldaLor.PcLink.Meter.Record.Td3213(myConn, 7, 50, 500, 3)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Catch
-                        myBoolean = False
+                        bConnected = False
                         myConn.DisconnectMeter()
                     End Try
 
-                    If myBoolean = False Then
+                    If bConnected = False Then
                         myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                         Try
                             myMeter = New TeldaLor.PcLink.Meter.Record.Td3213(myConn, 7, 50, 500, 3)
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
                     End If
                 Case "3128"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     myMeter = New GenBpmMeter(myConn)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "3022", "3018", "3026"
                     myConn = ConnectionManager.CreateSiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     Try
                         myMeter = New GenBpmMeter(myConn)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Catch
                         myMeter.Disconnect()
-                        myBoolean = False
+                        bConnected = False
                     End Try
 
                     ' Reading address 0 confirms the Td3018_527. After that read succeeds,
-                    ' myBoolean is set True whatever Connect returned.
-                    If myBoolean = False Then
+                    ' bConnected is set True whatever Connect returned.
+                    If bConnected = False Then
                         myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                         myMeter = New TeldaLor.PcLink.Meter.Td3018_527(myConn, 10, 50, 500, 1)
                         Try
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                             myMeter.GetMemoryData(&H0, &H0)
-                            myBoolean = True
+                            bConnected = True
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
 
@@ -532,7 +532,7 @@ Class PCLinkLib_Connect
                     myConn = ConnectionManager.CreateSiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     If myConn IsNot Nothing Then
                         myMeter = MeterManager.GetConnectedMeter(myConn)
-                        myBoolean = True
+                        bConnected = True
                     End If
 
 
@@ -541,7 +541,7 @@ Class PCLinkLib_Connect
             ' Same project check as the serial path. Td3018_527, Td4222 and Td4243 skip it.
             If Not TypeOf myMeter Is TeldaLor.PcLink.Meter.Td3018_527 AndAlso Not TypeOf myMeter Is Td4222 AndAlso Not TypeOf myMeter Is Td4243 Then
 
-                If myBoolean Then
+                If bConnected Then
                     Dim meterInfo As TeldaLor.PcLink.Meter.Record.MeterInfo = myMeter.GetMeterInfo()
                     Dim mtprojectNumber As String
                     If meterInfo.ProjectNo.Length >= 6 Then
@@ -553,19 +553,19 @@ Class PCLinkLib_Connect
                     Console.WriteLine(mtprojectNumber.ToLower())
                     Console.WriteLine(MeterID.ToLower())
                     If mtprojectNumber.ToLower() = MeterID.ToLower() Then
-                        myBoolean = True
+                        bConnected = True
                     Else
-                        myBoolean = False
+                        bConnected = False
                         Me.disConnect()
                     End If
 
                 End If
             End If
         Catch
-            myBoolean = False
+            bConnected = False
             disConnect()
         End Try
-        Return myBoolean
+        Return bConnected
 
     End Function
 
