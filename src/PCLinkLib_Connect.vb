@@ -691,8 +691,8 @@ Class PCLinkLib_Connect
     ''' dialog in both cases.
     ''' </summary>
     Public Function getLastNRecord(ByVal N As Int16, ByVal userNo As Int16) As DataTable
-        Dim bIsMPMeter_3i1 As Boolean = True
-        Dim FDlg2 As DownLoadState = New DownLoadState()
+        Dim bKnownRecord As Boolean = True
+        Dim progressDialog As DownLoadState = New DownLoadState()
         Dim mtuserNo As MeterUserNo
         mtuserNo = CType(userNo, MeterUserNo)
         Dim bIsEmotionMeter As Boolean = False
@@ -758,10 +758,10 @@ Class PCLinkLib_Connect
                 iRecord_sp = Math.Min(iRecord_sp, N)
 
 
-                FDlg2.Owner = Form.ActiveForm
-                FDlg2.Label1.Text = "abc"
-                FDlg2.ProgressBar1.Maximum = amount
-                FDlg2.Show()
+                progressDialog.Owner = Form.ActiveForm
+                progressDialog.Label1.Text = "abc"
+                progressDialog.ProgressBar1.Maximum = amount
+                progressDialog.Show()
                 Dim iLoadingNumber As Integer = 0
                 For j As Integer = 1 To 2
                     ' On the second pass, iRecord_mp is reused as the loop bound for user 2.
@@ -771,7 +771,7 @@ Class PCLinkLib_Connect
 
                     For i As Integer = 0 To iRecord_mp - 1
                         iLoadingNumber += 1
-                        FDlg2.setContent(MainForm.Default.rm.GetString("Download") & "...")
+                        progressDialog.setContent(MainForm.Default.rm.GetString("Download") & "...")
                         row = dtData.NewRow
 
                         ' A status of 3 marks a row that has not yet received a secondary reading.
@@ -785,30 +785,30 @@ Class PCLinkLib_Connect
                         row("SaveDTime") = " "
                         row("PMeasuredStatus") = 3
                         row("SMeasuredStatus") = 3
-                        Dim file As AbstractRecord = myMeter.GetRecord(i, CType(j, MeterUserNo))
-                        If file IsNot Nothing Then
+                        Dim meterRecord As AbstractRecord = myMeter.GetRecord(i, CType(j, MeterUserNo))
+                        If meterRecord IsNot Nothing Then
 
 
                             ' The record type is chosen by substring of the type name.
                             ' "BloodGlucose2in1" must be tested before "BloodGlucose", because the
                             ' shorter name also matches the longer one.
-                            If file.[GetType]().ToString().Contains("BloodGlucose2in1") Then
-                                Dim bgl_3i1 As BloodGlucose2in1 = CType(file, BloodGlucose2in1)
-                                Dim MeasureDateTime As Date = bgl_3i1.MeasureDateTime
+                            If meterRecord.[GetType]().ToString().Contains("BloodGlucose2in1") Then
+                                Dim bgl2in1 As BloodGlucose2in1 = CType(meterRecord, BloodGlucose2in1)
+                                Dim MeasureDateTime As Date = bgl2in1.MeasureDateTime
                                 ' The en-US culture fixes the date separator to "/", so MDate text
                                 ' does not depend on the PC's regional settings.
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
                                 row("PParasType") = 3
-                                row("PParasSubType") = CInt(bgl_3i1.BloodPara2).ToString()
-                                row("PMeasuredStatus") = CInt(bgl_3i1.MeasuredStatus)
-                                row("PValue1") = bgl_3i1.Glucose.ToString()
+                                row("PParasSubType") = CInt(bgl2in1.BloodPara2).ToString()
+                                row("PMeasuredStatus") = CInt(bgl2in1.MeasuredStatus)
+                                row("PValue1") = bgl2in1.Glucose.ToString()
                                 row("PValue2") = "0"
                                 row("PValue3") = "0"
-                                row("PMeterSlotType") = CInt(bgl_3i1.BloodPara1).ToString()
+                                row("PMeterSlotType") = CInt(bgl2in1.BloodPara1).ToString()
 
-                            ElseIf file.[GetType]().ToString().Contains("BloodGlucose") Then
-                                Dim bgl As BloodGlucose = CType(file, BloodGlucose)
+                            ElseIf meterRecord.[GetType]().ToString().Contains("BloodGlucose") Then
+                                Dim bgl As BloodGlucose = CType(meterRecord, BloodGlucose)
                                 Dim MeasureDateTime As Date = bgl.MeasureDateTime
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
@@ -819,8 +819,8 @@ Class PCLinkLib_Connect
                                 row("PValue2") = "0"
                                 row("PValue3") = "0"
                                 row("PMeterSlotType") = CInt(bgl.BloodPara1).ToString()
-                            ElseIf file.[GetType]().ToString().Contains("BloodPressure") Then
-                                Dim bpress As BloodPressure = CType(file, BloodPressure)
+                            ElseIf meterRecord.[GetType]().ToString().Contains("BloodPressure") Then
+                                Dim bpress As BloodPressure = CType(meterRecord, BloodPressure)
                                 Dim MeasureDateTime As Date = bpress.MeasureDateTime
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
@@ -830,9 +830,9 @@ Class PCLinkLib_Connect
                                 row("PValue2") = bpress.Diastolic.ToString()
                                 row("PValue3") = bpress.Pulse.ToString()
                                 row("PMeterSlotType") = "0"
-                            ElseIf file.[GetType]().ToString().Contains("Temperature") Then
+                            ElseIf meterRecord.[GetType]().ToString().Contains("Temperature") Then
 
-                                Dim temperature As Temperature = CType(file, Temperature)
+                                Dim temperature As Temperature = CType(meterRecord, Temperature)
                                 Dim MeasureDateTime As Date = temperature.MeasureDateTime
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
@@ -847,9 +847,9 @@ Class PCLinkLib_Connect
                             Else
                                 ' Once an unknown record type is seen, the flag stays False. Every
                                 ' later record is then also rejected and reading stops.
-                                bIsMPMeter_3i1 = False
+                                bKnownRecord = False
                             End If
-                            If bIsMPMeter_3i1 Then
+                            If bKnownRecord Then
                                 dtData.Rows.Add(row)
                             Else
                                 MessageBox.Show(MainForm.Default.rm.GetString("Msg_ReadMeterData"), MainForm.APP_Title)
@@ -888,10 +888,10 @@ Class PCLinkLib_Connect
                 End If
                 ' Reads at most N records, counting from index 0.
                 amount = Math.Min(amount, N)
-                FDlg2.Owner = Form.ActiveForm
-                FDlg2.Label1.Text = "abc"
-                FDlg2.ProgressBar1.Maximum = amount
-                FDlg2.Show()
+                progressDialog.Owner = Form.ActiveForm
+                progressDialog.Label1.Text = "abc"
+                progressDialog.ProgressBar1.Maximum = amount
+                progressDialog.Show()
 
                 ' These casts require myMeter to be a GenBgmMeter. Any other type throws and ends
                 ' in the Catch, which returns Nothing.
@@ -912,7 +912,7 @@ Class PCLinkLib_Connect
                 DirectCast(myMeter, GenBgmMeter).SpecHCTLow = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecHCTLow").ToString.Replace(",", ".")))
                 DirectCast(myMeter, GenBgmMeter).SpecHCTHigh = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecHCTHigh").ToString.Replace(",", ".")))
                 For i As Integer = 0 To amount - 1
-                    FDlg2.setContent(MainForm.Default.rm.GetString("Download") & "...")
+                    progressDialog.setContent(MainForm.Default.rm.GetString("Download") & "...")
                     row = dtData.NewRow
 
                     row("UserNo") = 0
@@ -924,27 +924,27 @@ Class PCLinkLib_Connect
                     row("SaveDTime") = " "
                     row("PMeasuredStatus") = 3
                     row("SMeasuredStatus") = 3
-                    Dim file As AbstractRecord = myMeter.GetRecord(i, mtuserNo)
-                    If file IsNot Nothing Then
+                    Dim meterRecord As AbstractRecord = myMeter.GetRecord(i, mtuserNo)
+                    If meterRecord IsNot Nothing Then
 
 
                         ' "BloodGlucose2in1" has to stay ahead of "BloodGlucose", since both type
                         ' names contain "BloodGlucose".
-                        If file.[GetType]().ToString().Contains("BloodGlucose2in1") Then
-                            Dim bgl_3i1 As BloodGlucose2in1 = CType(file, BloodGlucose2in1)
-                            Dim MeasureDateTime As Date = bgl_3i1.MeasureDateTime
+                        If meterRecord.[GetType]().ToString().Contains("BloodGlucose2in1") Then
+                            Dim bgl2in1 As BloodGlucose2in1 = CType(meterRecord, BloodGlucose2in1)
+                            Dim MeasureDateTime As Date = bgl2in1.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
                             row("PParasType") = 3
-                            row("PParasSubType") = CInt(bgl_3i1.BloodPara2).ToString()
-                            row("PMeasuredStatus") = CInt(bgl_3i1.MeasuredStatus)
-                            row("PValue1") = bgl_3i1.Glucose.ToString()
+                            row("PParasSubType") = CInt(bgl2in1.BloodPara2).ToString()
+                            row("PMeasuredStatus") = CInt(bgl2in1.MeasuredStatus)
+                            row("PValue1") = bgl2in1.Glucose.ToString()
                             row("PValue2") = "0"
                             row("PValue3") = "0"
-                            row("PMeterSlotType") = CInt(bgl_3i1.BloodPara1).ToString()
+                            row("PMeterSlotType") = CInt(bgl2in1.BloodPara1).ToString()
 
-                        ElseIf file.[GetType]().ToString().Contains("BloodGlucose") Then
-                            Dim bgl As BloodGlucose = CType(file, BloodGlucose)
+                        ElseIf meterRecord.[GetType]().ToString().Contains("BloodGlucose") Then
+                            Dim bgl As BloodGlucose = CType(meterRecord, BloodGlucose)
                             Dim MeasureDateTime As Date = bgl.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
@@ -961,8 +961,8 @@ Class PCLinkLib_Connect
                             row("PValue2") = "0"
                             row("PValue3") = "0"
                             row("PMeterSlotType") = CInt(bgl.BloodPara1).ToString()
-                        ElseIf file.[GetType]().ToString().Contains("BloodPressure") Then
-                            Dim bpress As BloodPressure = CType(file, BloodPressure)
+                        ElseIf meterRecord.[GetType]().ToString().Contains("BloodPressure") Then
+                            Dim bpress As BloodPressure = CType(meterRecord, BloodPressure)
                             Dim MeasureDateTime As Date = bpress.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
@@ -972,9 +972,9 @@ Class PCLinkLib_Connect
                             row("PValue2") = bpress.Diastolic.ToString()
                             row("PValue3") = bpress.Pulse.ToString()
                             row("PMeterSlotType") = "0"
-                        ElseIf file.[GetType]().ToString().Contains("Temperature") Then
+                        ElseIf meterRecord.[GetType]().ToString().Contains("Temperature") Then
 
-                            Dim temperature As Temperature = CType(file, Temperature)
+                            Dim temperature As Temperature = CType(meterRecord, Temperature)
                             Dim MeasureDateTime As Date = temperature.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
@@ -988,9 +988,9 @@ Class PCLinkLib_Connect
                             row("PValue3") = "0"
                             row("PMeterSlotType") = "0"
                         Else
-                            bIsMPMeter_3i1 = False
+                            bKnownRecord = False
                         End If
-                        If bIsMPMeter_3i1 Then
+                        If bKnownRecord Then
                             dtData.Rows.Add(row)
                         Else
                             MessageBox.Show(MainForm.Default.rm.GetString("Msg_ReadMeterData"), MainForm.APP_Title)
@@ -1014,12 +1014,12 @@ Class PCLinkLib_Connect
                 Next i
             End If
             disConnect()
-            FDlg2.Close()
+            progressDialog.Close()
             Return dtData
         Catch ex As Exception
             MessageBox.Show(MainForm.Default.rm.GetString("Msg_ReadMeterData"), MainForm.APP_Title)
             disConnect()
-            FDlg2.Close()
+            progressDialog.Close()
             Return Nothing
         End Try
     End Function
