@@ -799,7 +799,7 @@ Class PCLinkLib_Connect
                                 ' does not depend on the PC's regional settings.
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
-                                row("PParasType") = 3
+                                row("PParasType") = CInt(ParasType.Is2in1)
                                 row("PParasSubType") = CInt(bgl2in1.BloodPara2).ToString()
                                 row("PMeasuredStatus") = CInt(bgl2in1.MeasuredStatus)
                                 row("PValue1") = bgl2in1.Glucose.ToString()
@@ -812,7 +812,7 @@ Class PCLinkLib_Connect
                                 Dim MeasureDateTime As Date = bgl.MeasureDateTime
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
-                                row("PParasType") = 0
+                                row("PParasType") = CInt(ParasType.MP)
                                 row("PParasSubType") = CInt(bgl.BloodPara2).ToString()
                                 row("PMeasuredStatus") = CInt(bgl.MeasuredStatus)
                                 row("PValue1") = bgl.Value.ToString()
@@ -824,7 +824,7 @@ Class PCLinkLib_Connect
                                 Dim MeasureDateTime As Date = bpress.MeasureDateTime
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
-                                row("PParasType") = 1
+                                row("PParasType") = CInt(ParasType.BP)
                                 row("PParasSubType") = "0"
                                 row("PValue1") = bpress.Systolic.ToString()
                                 row("PValue2") = bpress.Diastolic.ToString()
@@ -836,7 +836,7 @@ Class PCLinkLib_Connect
                                 Dim MeasureDateTime As Date = temperature.MeasureDateTime
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
-                                row("PParasType") = 2
+                                row("PParasType") = CInt(ParasType.IRT)
                                 row("PParasSubType") = CInt(temperature.ObjectType).ToString()
                                 ' Temperatures are stored as tenths, so 38.4 becomes "384".
                                 ' Convert.ToInt32 rounds to even: 372.5 becomes 372.
@@ -935,7 +935,7 @@ Class PCLinkLib_Connect
                             Dim MeasureDateTime As Date = bgl2in1.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
-                            row("PParasType") = 3
+                            row("PParasType") = CInt(ParasType.Is2in1)
                             row("PParasSubType") = CInt(bgl2in1.BloodPara2).ToString()
                             row("PMeasuredStatus") = CInt(bgl2in1.MeasuredStatus)
                             row("PValue1") = bgl2in1.Glucose.ToString()
@@ -948,7 +948,7 @@ Class PCLinkLib_Connect
                             Dim MeasureDateTime As Date = bgl.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
-                            row("PParasType") = 0
+                            row("PParasType") = CInt(ParasType.MP)
                             ' A TD-4235 always reports subtype 7 for glucose records.
                             If mtinfo.ProjectNo = "4235" Then 'TD-4235 2B
                                 row("PParasSubType") = 7.ToString()
@@ -966,7 +966,7 @@ Class PCLinkLib_Connect
                             Dim MeasureDateTime As Date = bpress.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
-                            row("PParasType") = 1
+                            row("PParasType") = CInt(ParasType.BP)
                             row("PParasSubType") = "0"
                             row("PValue1") = bpress.Systolic.ToString()
                             row("PValue2") = bpress.Diastolic.ToString()
@@ -978,7 +978,7 @@ Class PCLinkLib_Connect
                             Dim MeasureDateTime As Date = temperature.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
-                            row("PParasType") = 2
+                            row("PParasType") = CInt(ParasType.IRT)
                             row("PParasSubType") = CInt(temperature.ObjectType).ToString()
                             ' In this path temperature rows get status 0. In the two-user path
                             ' they keep the default 3.
