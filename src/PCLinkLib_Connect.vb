@@ -99,7 +99,7 @@ Class PCLinkLib_Connect
                 Select Case MeterID
                     Case "4243"
                         ' Reuses the baud rate that the probe in connectRS232 found.
-                        myRSConn = New RS232Connection(portName, CType(connectBaudRateType, BaudRateType))
+                        myRSConn = New RS232Connection(portName, connectBaudRateType)
                         myMeter = New TeldaLor.PcLink.Meter.Td4243(myRSConn, 7, 50, 500, iretry)
                         bConnected = myMeter.Connect()
                     Case "4231"
@@ -951,7 +951,7 @@ Class PCLinkLib_Connect
                             row("PParasType") = CInt(ParasType.MP)
                             ' A TD-4235 always reports subtype 7 for glucose records.
                             If mtinfo.ProjectNo = "4235" Then 'TD-4235 2B
-                                row("PParasSubType") = 7.ToString()
+                                row("PParasSubType") = "7"
                             Else
                                 row("PParasSubType") = CInt(bgl.BloodPara2).ToString()
                             End If

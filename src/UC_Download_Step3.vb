@@ -158,8 +158,7 @@ Public Class UC_Download_Step3
                 ' rows, so 5 rows with one of type 3 are numbered 1 to 4.
                 If Convert.ToInt32(eachRow.Item("PMeterSlotType").ToString()) <> 3 Then
                     iCount += 1
-                    Dim sSN As String = iCount.ToString()
-                    DGView1.Rows.Add(sSN, sStr0, sStr1, sText1, sText2, sText3)
+                    DGView1.Rows.Add(iCount.ToString(), sStr0, sStr1, sText1, sText2, sText3)
                 End If
                 ' The loop runs on the UI thread, so the grid is repainted after each row to show
                 ' progress.

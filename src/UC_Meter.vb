@@ -324,7 +324,7 @@ Public Class UC_Meter
         Else
             ' The no-device row is recognised by its display text, and Nothing is returned, so
             ' callers must handle a missing table.
-            If cb_comport.Text.ToString = MainForm.rm.GetString("ComPort_Non") Then
+            If cb_comport.Text = MainForm.rm.GetString("ComPort_Non") Then
                 MessageBox.Show(MainForm.rm.GetString("Msg_ComError"), MainForm.APP_Title)
                 Return Nothing
             Else

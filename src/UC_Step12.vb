@@ -144,8 +144,7 @@ Partial Public Class UC_Step12
         getConnectInfo.bisCable = bisCable
         getConnectInfo.iCOM_Port = iCOM_Port
         getConnectInfo.bMultiUser = MultiUser
-        ' Convert.ToInt32 throws if the SUserNo setting is not an integer string.
-        getConnectInfo.iMeterUserNo = Convert.ToInt32(My.Settings.SUserNo.ToString)
+        getConnectInfo.iMeterUserNo = My.Settings.SUserNo
     End Function
 
 #Region "下一步"
