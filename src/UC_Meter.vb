@@ -6,10 +6,10 @@ Public Class UC_Meter
     Private ShowPicture As Boolean
     Private bShowUserNo As Boolean
     Private DT_MeterInfo As DataTable
-    Friend Delegate Sub returnEvent(ByVal tmp As String, ByVal bMultiUser As Boolean, ByVal Meter_AutoNo As String)
-    Friend Delegate Sub returnEvent2(ByVal bIsCable As Boolean, ByVal iCOM As Integer)
-    Friend Event rtEvent_MeterID As returnEvent
-    Friend Event rtEvent_CONNECT As returnEvent2
+    Friend Delegate Sub returnMeterEvent(ByVal MeterID As String, ByVal bMultiUser As Boolean, ByVal Meter_AutoNo As String)
+    Friend Delegate Sub returnConnectEvent(ByVal bIsCable As Boolean, ByVal iCOM As Integer)
+    Friend Event rtEvent_MeterID As returnMeterEvent
+    Friend Event rtEvent_CONNECT As returnConnectEvent
     Private UC_Mode As UC_Step12.setMode
 
     Public Sub New(ByVal bShowPicture As Boolean, ByVal textColor As Color, ByVal MODE As UC_Step12.setMode)
@@ -54,13 +54,13 @@ Public Class UC_Meter
         cb_Conway.Location = New Point(lbConway.Location.X + 155, lbConway.Location.Y)
         cb_comport.Location = New Point(lb_comport.Location.X + 155, lb_comport.Location.Y)
     End Sub
-    Private Sub showUserNo(ByVal p As Boolean)
-        l_UserNo.Visible = p
-        cb_UserNo.Visible = p
-        cb_UserNo.Enabled = p
+    Private Sub showUserNo(ByVal bShow As Boolean)
+        l_UserNo.Visible = bShow
+        cb_UserNo.Visible = bShow
+        cb_UserNo.Enabled = bShow
 
         ' Rows stack 33 pixels apart; hiding the user row moves the link rows up one step.
-        If Not p Then
+        If Not bShow Then
             '隱藏userno
             cb_Conway.Location = New Point(CB_Meter.Location.X, CB_Meter.Location.Y + 33)
             cb_comport.Location = New Point(cb_Conway.Location.X, cb_Conway.Location.Y + 33)
@@ -155,51 +155,51 @@ Public Class UC_Meter
         ' Only "1" means wireless; any other profile value falls back to wired.
         If dr_Now_UserProfile("ConWay").ToString() = "1" Then '無線連結
             cb_Conway.SelectedValue = 2
-            LoadLocalComPoer(Convert.ToInt32(dr_Now_UserProfile("MeterComPort")))
+            LoadLocalComPort(Convert.ToInt32(dr_Now_UserProfile("MeterComPort")))
         Else '有線連結
             cb_Conway.SelectedValue = 1
         End If
         PB_MeterPicture.BackgroundImageLayout = ImageLayout.Stretch
     End Sub
-    Private Sub LoadLocalComPoer(ByVal i As Integer)
+    Private Sub LoadLocalComPort(ByVal iSavedPort As Integer)
         cb_comport.DataSource = Nothing
         cb_comport.Items.Clear()
-        Dim ModeDataTable As New DataTable
-        ModeDataTable.Columns.Add("Display", GetType(String))
-        ModeDataTable.Columns.Add("Value", GetType(String))
+        Dim PortDataTable As New DataTable
+        PortDataTable.Columns.Add("Display", GetType(String))
+        PortDataTable.Columns.Add("Value", GetType(String))
         Dim comports As String() = System.IO.Ports.SerialPort.GetPortNames() '取得所有可用com port
         Dim iDefaultComPort As Integer = 0
         For Each s As String In comports
             ' Keeps only the digits, so "COM3" becomes "3".
-            Dim g_MeterComPort As String = Regex.Replace(s, "[^0-9]", "") '取得comport編號
-            If g_MeterComPort = i.ToString Then
-                iDefaultComPort = i
+            Dim sPortNumber As String = Regex.Replace(s, "[^0-9]", "") '取得comport編號
+            If sPortNumber = iSavedPort.ToString Then
+                iDefaultComPort = iSavedPort
             End If
-            Dim tmpRow As DataRow = ModeDataTable.NewRow
-            tmpRow("Display") = "COM" & g_MeterComPort
-            tmpRow("Value") = g_MeterComPort
-            ModeDataTable.Rows.Add(tmpRow)
+            Dim tmpRow As DataRow = PortDataTable.NewRow
+            tmpRow("Display") = "COM" & sPortNumber
+            tmpRow("Value") = sPortNumber
+            PortDataTable.Rows.Add(tmpRow)
         Next
 
         ' Value is a string column, so the order is textual and "COM10" lists before "COM2".
-        ModeDataTable.DefaultView.Sort = "Value ASC"
+        PortDataTable.DefaultView.Sort = "Value ASC"
 
         If comports.Length <= 0 Then '當找不到任何com port
-            Dim tmpRow2 As DataRow = ModeDataTable.NewRow
+            Dim tmpRow2 As DataRow = PortDataTable.NewRow
             tmpRow2("Display") = MainForm.rm.GetString("ComPort_Non") '沒有可用設備
             ' Placeholder shown only when no serial port exists.
             tmpRow2("Value") = -1 ' value = -1
-            ModeDataTable.Rows.Add(tmpRow2)
+            PortDataTable.Rows.Add(tmpRow2)
         End If
 
-        cb_comport.DataSource = ModeDataTable
+        cb_comport.DataSource = PortDataTable
         cb_comport.DisplayMember = "Display"
         cb_comport.ValueMember = "Value"
         ' 0 means the saved port was not among the ports found; the first row is then chosen.
         If iDefaultComPort <> 0 Then
             cb_comport.SelectedValue = iDefaultComPort.ToString
         Else
-            If ModeDataTable.Rows.Count >= 1 Then cb_comport.SelectedValue = ModeDataTable.Rows(0)("Value").ToString
+            If PortDataTable.Rows.Count >= 1 Then cb_comport.SelectedValue = PortDataTable.Rows(0)("Value").ToString
         End If
     End Sub
     '-----------------發出com port及有線無線--------------
@@ -216,7 +216,7 @@ Public Class UC_Meter
     Private Sub cb_Conway_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_Conway.SelectedIndexChanged
         ' The row's value tells the link: 2 is wireless, whether one or both choices are listed.
         If cb_Conway.SelectedIndex >= 0 AndAlso CType(cb_Conway.SelectedItem, DataRowView)("Value").Equals(2) Then
-            LoadLocalComPoer(Convert.ToInt32(dr_Now_UserProfile("MeterComPort")))
+            LoadLocalComPort(Convert.ToInt32(dr_Now_UserProfile("MeterComPort")))
             If cb_comport.SelectedValue IsNot Nothing Then
                 RaiseEvent rtEvent_CONNECT(False, Integer.Parse(cb_comport.SelectedValue.ToString))
             End If
@@ -229,9 +229,9 @@ Public Class UC_Meter
     End Sub
     Private Sub cb_Conway_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_Conway.SelectionChangeCommitted
     End Sub
-    Private Sub showComPort(ByVal p As Boolean)
-        lb_comport.Visible = p
-        cb_comport.Visible = p
+    Private Sub showComPort(ByVal bShow As Boolean)
+        lb_comport.Visible = bShow
+        cb_comport.Visible = bShow
     End Sub
     Private Sub CB_Meter_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CB_Meter.SelectedIndexChanged
         Dim dr As DataRow = Nothing
