@@ -27,8 +27,8 @@ Public Class UC_ClearMeterRecord
     ''' Shows the final result. The title and both buttons are hidden, so the step cannot be
     ''' navigated until reLoadUI runs. OK selects navy text, failure selects red.
     ''' </summary>
-    Friend Sub setMessage(p As String, OK As Boolean)
-        lb_MSG.Text = p
+    Friend Sub setMessage(sMessage As String, OK As Boolean)
+        lb_MSG.Text = sMessage
         If OK Then
             lb_MSG.ForeColor = Color.Navy
         Else

@@ -46,8 +46,8 @@ Public Class UC_SetMeterTime
     ''' <summary>
     ''' Hides the options and both buttons; only reLoadUI shows them again.
     ''' </summary>
-    Friend Sub setMSG(p As String, OK As Boolean)
-        tb_MSG.Text = p
+    Friend Sub setMSG(sMessage As String, OK As Boolean)
+        tb_MSG.Text = sMessage
         If OK Then
             tb_MSG.ForeColor = Color.Navy
         Else
