@@ -80,45 +80,45 @@ Public Class UC_Download_Step3
             DGView1.Columns(2).DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
             DGView1.Visible = True
             Dim iCount As Integer = 0
-            Dim SDATA As String
+            Dim sSaveDTime As String
             For Each eachRow As DataRow In DT.Rows
                 ' Taken again for every row and passed to the save call, so rows saved in one
                 ' download can carry save times a second or more apart.
-                SDATA = DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss") 
-                Dim sStr0 As String = PublicFunction.DateFormat(eachRow.Item("MDate").ToString(), MainForm.sDateFormat)
-                Dim sStr1 As String = PublicFunction.TimeFormat(eachRow.Item("MTime").ToString(), MainForm.sTimeFormat)
-                Dim sText1 As String = ""
-                Dim sText2 As String = ""
-                Dim sText3 As String = ""
+                sSaveDTime = DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss") 
+                Dim sDate As String = PublicFunction.DateFormat(eachRow.Item("MDate").ToString(), MainForm.sDateFormat)
+                Dim sTime As String = PublicFunction.TimeFormat(eachRow.Item("MTime").ToString(), MainForm.sTimeFormat)
+                Dim sValue As String = ""
+                Dim sSecondValue As String = ""
+                Dim sState As String = ""
                 Select Case Convert.ToInt16(eachRow.Item("PParasType").ToString())
                     Case PublicFunction.ParasType.BS_Parameter
-                        sText1 = PublicFunction.getParasTypeName(Convert.ToInt16(eachRow.Item("PParasType")), Convert.ToInt16(eachRow.Item("PParasSubType"))) + ":"
+                        sValue = PublicFunction.getParasTypeName(Convert.ToInt16(eachRow.Item("PParasType")), Convert.ToInt16(eachRow.Item("PParasSubType"))) + ":"
 
                         ' Status 1 shows the low text and 2 the high text; only 0 shows the
                         ' measured value. Any other status also drops the type label.
                         Select Case Convert.ToInt16(eachRow.Item("PMeasuredStatus").ToString())
                             Case 1
-                                sText1 = sText1 + MainForm.Default.rm.GetString("Meter_display_low")
+                                sValue = sValue + MainForm.Default.rm.GetString("Meter_display_low")
                             Case 2
-                                sText1 = sText1 + MainForm.Default.rm.GetString("Meter_display_Hi")
+                                sValue = sValue + MainForm.Default.rm.GetString("Meter_display_Hi")
                             Case 0
-                                sText1 = sText1 + PublicFunction.MP_Value(sMeterNo, eachRow.Item("PParasSubType").ToString(), eachRow.Item("PValue1"), CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))
+                                sValue = sValue + PublicFunction.MP_Value(sMeterNo, eachRow.Item("PParasSubType").ToString(), eachRow.Item("PValue1"), CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))
                             Case Else
-                                sText1 = ""
+                                sValue = ""
                         End Select
                      
-                        sText2 = ""
+                        sSecondValue = ""
                         ' The second value is formatted with SMPType as its sub type but with the
                         ' row's primary PParasType.
                         Select Case Convert.ToInt16(eachRow.Item("SMeasuredStatus").ToString())
                             Case 1
-                                sText2 = sText2 + MainForm.Default.rm.GetString("Meter_display_low")
+                                sSecondValue = sSecondValue + MainForm.Default.rm.GetString("Meter_display_low")
                             Case 2
-                                sText2 = sText2 + MainForm.Default.rm.GetString("Meter_display_Hi")
+                                sSecondValue = sSecondValue + MainForm.Default.rm.GetString("Meter_display_Hi")
                             Case 0
-                                sText2 = sText2 + PublicFunction.MP_Value(sMeterNo, eachRow.Item("SMPType").ToString(), eachRow.Item("SValue1"), CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))
+                                sSecondValue = sSecondValue + PublicFunction.MP_Value(sMeterNo, eachRow.Item("SMPType").ToString(), eachRow.Item("SValue1"), CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))
                             Case Else
-                                sText2 = ""
+                                sSecondValue = ""
                         End Select
                         ' This changes the DataRow itself and has to happen before the save below,
                         ' so the stored record holds the slot derived from MTime. Only blood sugar
@@ -126,23 +126,23 @@ Public Class UC_Download_Step3
                         eachRow.Item("PAPSlot") = PublicFunction.findTimeSlot(eachRow.Item("MTime").ToString()).ToString()
                     Case PublicFunction.ParasType.BP_Parameter
                         ' Systolic and diastolic are rounded per meter; pulse is shown as stored.
-                        sText1 = MainForm.Default.rm.GetString("DataGridView_Sys") & "：" & PublicFunction.BPValueTransfer(Convert.ToSingle(eachRow.Item("PValue1")), PublicFunction.getMeterRound(sMeterNo, CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))) & " " _
+                        sValue = MainForm.Default.rm.GetString("DataGridView_Sys") & "：" & PublicFunction.BPValueTransfer(Convert.ToSingle(eachRow.Item("PValue1")), PublicFunction.getMeterRound(sMeterNo, CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))) & " " _
                        & MainForm.Default.rm.GetString("DataGridView_Dia") & "：" & PublicFunction.BPValueTransfer(Convert.ToSingle(eachRow.Item("PValue2")), PublicFunction.getMeterRound(sMeterNo, CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))) & " " _
                        & MainForm.Default.rm.GetString("Pulse") & "：" & eachRow.Item("PValue3")
 
                     Case PublicFunction.ParasType.TEMP_Parameter
-                        sText1 = PublicFunction.ThermoValueTransfer(Convert.ToSingle(eachRow.Item("PValue1")), PublicFunction.getMeterRound(sMeterNo, CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))).ToString()
+                        sValue = PublicFunction.ThermoValueTransfer(Convert.ToSingle(eachRow.Item("PValue1")), PublicFunction.getMeterRound(sMeterNo, CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))).ToString()
                     Case PublicFunction.ParasType.UA_Parameter
-                        sText1 = PublicFunction.getParasTypeName(Convert.ToInt16(eachRow.Item("PParasType")), Convert.ToInt16(eachRow.Item("PParasSubType"))) + ":"
+                        sValue = PublicFunction.getParasTypeName(Convert.ToInt16(eachRow.Item("PParasType")), Convert.ToInt16(eachRow.Item("PParasSubType"))) + ":"
                         Select Case Convert.ToInt16(eachRow.Item("PMeasuredStatus").ToString())
                             Case 1
-                                sText1 = sText1 + MainForm.Default.rm.GetString("Meter_display_low")
+                                sValue = sValue + MainForm.Default.rm.GetString("Meter_display_low")
                             Case 2
-                                sText1 = sText1 + MainForm.Default.rm.GetString("Meter_display_Hi")
+                                sValue = sValue + MainForm.Default.rm.GetString("Meter_display_Hi")
                             Case 0
-                                sText1 = sText1 + PublicFunction.MP_Value(sMeterNo, eachRow.Item("PParasSubType").ToString(), eachRow.Item("PValue1"), CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))
+                                sValue = sValue + PublicFunction.MP_Value(sMeterNo, eachRow.Item("PParasSubType").ToString(), eachRow.Item("PValue1"), CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))
                             Case Else
-                                sText1 = ""
+                                sValue = ""
                         End Select
                     ' Other types show no value text but are still checked and saved below.
                     Case Else
@@ -150,15 +150,15 @@ Public Class UC_Download_Step3
                 ' A reading already stored for this user and meter is marked as existing and not
                 ' saved again. If the save returns False, the status cell stays empty.
                 If PublicFunction.ifDataExist(eachRow, PublicFunction.dr_Now_UserProfile("UserNo").ToString(), sMeterNo) Then
-                    sText3 = MainForm.Default.rm.GetString("SExist")
-                ElseIf PublicFunction.AddRecoed2DB(eachRow, PublicFunction.dr_Now_UserProfile("UserNo").ToString(), sMeterNo, SDATA) Then
-                    sText3 = MainForm.Default.rm.GetString("SSaved")
+                    sState = MainForm.Default.rm.GetString("SExist")
+                ElseIf PublicFunction.AddRecoed2DB(eachRow, PublicFunction.dr_Now_UserProfile("UserNo").ToString(), sMeterNo, sSaveDTime) Then
+                    sState = MainForm.Default.rm.GetString("SSaved")
                 End If
                 ' Rows of slot type 3 are saved but not listed. The number counts only listed
                 ' rows, so 5 rows with one of type 3 are numbered 1 to 4.
                 If Convert.ToInt32(eachRow.Item("PMeterSlotType").ToString()) <> 3 Then
                     iCount += 1
-                    DGView1.Rows.Add(iCount.ToString(), sStr0, sStr1, sText1, sText2, sText3)
+                    DGView1.Rows.Add(iCount.ToString(), sDate, sTime, sValue, sSecondValue, sState)
                 End If
                 ' The loop runs on the UI thread, so the grid is repainted after each row to show
                 ' progress.
