@@ -95,7 +95,7 @@ Class PCLinkLib_Connect
         ' the last port tried.
         If bConnected Then
             Try
-                Dim bHaveUseConnected As Boolean
+                Dim bGotConnectedMeter As Boolean
                 Select Case MeterID
                     Case "4243"
                         ' Reuses the baud rate that the probe in connectRS232 found.
@@ -106,17 +106,17 @@ Class PCLinkLib_Connect
                         ' If GetConnectedMeter succeeds at 9600, the 19200 attempt is skipped even
                         ' when the fixed frame that follows fails. In that case only the Td4243
                         ' fallback remains.
-                        bHaveUseConnected = False ' //1.4.29
+                        bGotConnectedMeter = False ' //1.4.29
 
                         myRSConn = ConnectionManager.CreateRS232Connection(portName, BaudRateType.BaudRate9600)
                         Try
                             myMeter = MeterManager.GetConnectedMeter(myRSConn)
-                            bHaveUseConnected = True
+                            bGotConnectedMeter = True
                         Catch
                             bConnected = False
                             myRSConn.DisconnectMeter()
                         End Try
-                        If bHaveUseConnected Then
+                        If bGotConnectedMeter Then
                             Dim buffer As Byte() = New Byte() {&H51, &H24, &H0, &H0, &H0, &H0, &HA3}
                             Try
                                 ' Sends the fixed 7-byte frame and expects an 8-byte reply. Any
@@ -129,7 +129,7 @@ Class PCLinkLib_Connect
                             End Try
                         End If
 
-                        If bConnected = False AndAlso bHaveUseConnected = False Then
+                        If bConnected = False AndAlso bGotConnectedMeter = False Then
                             myRSConn = ConnectionManager.CreateRS232Connection(portName, BaudRateType.BaudRate19200)
                             Try
                                 myMeter = MeterManager.GetConnectedMeter(myRSConn)
@@ -381,26 +381,26 @@ Class PCLinkLib_Connect
     Private Function ConnectByHID() As Boolean
         Dim bConnected As Boolean = False
         Try
-            Dim bHaveUseConnected As Boolean
+            Dim bGotConnectedMeter As Boolean
             Select Case MeterID
                 Case "4243"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                     myMeter = New TeldaLor.PcLink.Meter.Td4243(myConn, 7, 50, 500, 3)
                     bConnected = myMeter.Connect()
                 Case "4231"
-                    bHaveUseConnected = False ' //1.4.29
+                    bGotConnectedMeter = False ' //1.4.29
 
                     myConn = ConnectionManager.CreateSiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                     Try
                         myMeter = MeterManager.GetConnectedMeter(myConn)
-                        bHaveUseConnected = True
+                        bGotConnectedMeter = True
                     Catch
                         bConnected = False
                         myConn.DisconnectMeter()
 
                     End Try
                     ' Same fixed 7-byte frame as the serial path, again expecting 8 bytes back.
-                    If bHaveUseConnected Then
+                    If bGotConnectedMeter Then
                         Dim buffer As Byte() = New Byte() {&H51, &H24, &H0, &H0, &H0, &H0, &HA3}
                         Try
                             myConn.SendAndReceive(buffer, 8)
@@ -413,7 +413,7 @@ Class PCLinkLib_Connect
 
                     End If
 
-                    If bConnected = False AndAlso bHaveUseConnected = False Then
+                    If bConnected = False AndAlso bGotConnectedMeter = False Then
                         myConn = ConnectionManager.CreateSiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                         Try
                             myMeter = MeterManager.GetConnectedMeter(myConn)
@@ -1043,7 +1043,7 @@ Class PCLinkLib_Connect
     ''' Matches names without regard to case. Only gen/glucose, gen/ketone, ac and pc return text;
     ''' every other pair returns an empty string.
     ''' </summary>
-    Private Function findBGType_lenght(ByVal BloodParameter_1 As String, ByVal BloodParameter_2 As String) As String
+    Private Function findBGTypeName(ByVal BloodParameter_1 As String, ByVal BloodParameter_2 As String) As String
         Dim bgType As String = String.Empty
         Select Case BloodParameter_1.ToLower()
             Case "gen"
