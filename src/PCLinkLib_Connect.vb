@@ -61,7 +61,7 @@ Class PCLinkLib_Connect
 
 
     Private Function ConnectByRS232(ByVal ComPort As Integer) As Boolean
-        Dim myBoolean As Boolean = False
+        Dim bConnected As Boolean = False
         Dim portNumber As Integer = 0
         Dim portName As String = "COM" & ComPort
         ' A port of zero or less means every serial port is scanned. "COM12" becomes 12 after
@@ -84,96 +84,96 @@ Class PCLinkLib_Connect
             For i As Integer = 0 To ComPorts_list.Count - 1
                 portName = "COM" & ComPorts_list(i)
                 If connectRS232(portName, MeterID) Then
-                    myBoolean = True
+                    bConnected = True
                     Exit For
                 End If
             Next
         Else
-            myBoolean = connectRS232(portName, MeterID)
+            bConnected = connectRS232(portName, MeterID)
         End If
         ' The winning portName is used only when the probe succeeded. After a failed scan it holds
         ' the last port tried.
-        If myBoolean Then
+        If bConnected Then
             Try
-                Dim bHaveUseConnected As Boolean
+                Dim bGotConnectedMeter As Boolean
                 Select Case MeterID
                     Case "4243"
                         ' Reuses the baud rate that the probe in connectRS232 found.
-                        myRSConn = New RS232Connection(portName, CType(connectBaudRateType, BaudRateType))
+                        myRSConn = New RS232Connection(portName, connectBaudRateType)
                         myMeter = New TeldaLor.PcLink.Meter.Td4243(myRSConn, 7, 50, 500, iretry)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "4231"
                         ' If GetConnectedMeter succeeds at 9600, the 19200 attempt is skipped even
                         ' when the fixed frame that follows fails. In that case only the Td4243
                         ' fallback remains.
-                        bHaveUseConnected = False ' //1.4.29
+                        bGotConnectedMeter = False ' //1.4.29
 
                         myRSConn = ConnectionManager.CreateRS232Connection(portName, BaudRateType.BaudRate9600)
                         Try
                             myMeter = MeterManager.GetConnectedMeter(myRSConn)
-                            bHaveUseConnected = True
+                            bGotConnectedMeter = True
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myRSConn.DisconnectMeter()
                         End Try
-                        If bHaveUseConnected Then
+                        If bGotConnectedMeter Then
                             Dim buffer As Byte() = New Byte() {&H51, &H24, &H0, &H0, &H0, &H0, &HA3}
                             Try
                                 ' Sends the fixed 7-byte frame and expects an 8-byte reply. Any
                                 ' exception marks the link as failed.
                                 myRSConn.SendAndReceive(buffer, 8)
-                                myBoolean = True
+                                bConnected = True
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
 
-                        If myBoolean = False AndAlso bHaveUseConnected = False Then
+                        If bConnected = False AndAlso bGotConnectedMeter = False Then
                             myRSConn = ConnectionManager.CreateRS232Connection(portName, BaudRateType.BaudRate19200)
                             Try
                                 myMeter = MeterManager.GetConnectedMeter(myRSConn)
-                                myBoolean = True
+                                bConnected = True
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
 
-                        If myBoolean = False Then
+                        If bConnected = False Then
                             myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                             Try
                                 myMeter = New TeldaLor.PcLink.Meter.Td4243(myRSConn, 7, 50, 500, iretry)
-                                myBoolean = myMeter.Connect()
+                                bConnected = myMeter.Connect()
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
                     Case "4223"
                         myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                         myMeter = New TeldaLor.PcLink.Meter.Td4243(myRSConn, 7, 50, 500, iretry)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "4225"
                         myRSConn = New RS232Connection(portName, TeldaLor.PcLink.Connection.BaudRateType.BaudRate19200)
                         Try
                             myMeter = New GenBgmMeter(myRSConn)
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                         Catch
                             myMeter.Disconnect()
-                            myBoolean = False
+                            bConnected = False
                         End Try
 
                         ' In this fallback, any Connect result counts as success. Only an
                         ' exception marks failure.
-                        If myBoolean = False Then
+                        If bConnected = False Then
                             myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                             myMeter = New TeldaLor.PcLink.Meter.Td4222(myRSConn, 1, 50, 1000, iretry)
                             Try
-                                myBoolean = myMeter.Connect()
-                                myBoolean = True
+                                bConnected = myMeter.Connect()
+                                bConnected = True
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
@@ -181,65 +181,65 @@ Class PCLinkLib_Connect
                         myRSConn = New RS232Connection(portName, TeldaLor.PcLink.Connection.BaudRateType.BaudRate9600)
                         myMeter = New TeldaLor.PcLink.Meter.Td4227(myRSConn, 7, 50, 500, iretry)
 
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "4222", "4209", "4207"
                         myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                         myMeter = New TeldaLor.PcLink.Meter.Td4222(myRSConn, 1, 50, 1000, iretry)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "4238", "4253", "4255"
                         myRSConn = New RS232Connection(portName, BaudRateType.BaudRate19200)
                         myMeter = New GenBgmMeter(myRSConn, 1, 50, 500, iretry)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     ' Meter 4261 always uses the ST HID vendor and product IDs. The serial port
                     ' found above plays no part in this case.
                     Case "4261"
                         Dim stConnection As New ST_HIDConnection(MeterVID_ST, MeterPID_ST)
                         myMeter = New GenBgmMeter(stConnection, 1, 50, 500, iretry)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "3213", "3215"
                         myRSConn = New RS232Connection(portName, BaudRateType.BaudRate19200)
                         Try
                             myMeter = New TeldaLor.PcLink.Meter.Record.Td3213(myRSConn, 7, 50, 500, iretry)
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myRSConn.DisconnectMeter()
                         End Try
 
-                        If myBoolean = False Then
+                        If bConnected = False Then
                             myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                             Try
                                 myMeter = New TeldaLor.PcLink.Meter.Record.Td3213(myRSConn, 7, 50, 500, iretry)
-                                myBoolean = myMeter.Connect()
+                                bConnected = myMeter.Connect()
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
                     Case "3128"
                         myRSConn = New RS232Connection(portName, BaudRateType.BaudRate19200)
                         myMeter = New GenBpmMeter(myRSConn)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Case "3022", "3018", "3026"
                         myRSConn = ConnectionManager.CreateRS232Connection(portName, BaudRateType.BaudRate19200)
                         Try
                             myMeter = New GenBpmMeter(myRSConn)
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                         Catch
                             myMeter.Disconnect()
-                            myBoolean = False
+                            bConnected = False
                         End Try
 
                         ' The Td3018_527 fallback is confirmed by reading memory at address 0. An
                         ' exception there fails the connection.
-                        If myBoolean = False Then
+                        If bConnected = False Then
                             myRSConn = New RS232Connection(portName, BaudRateType.BaudRate9600)
                             myMeter = New TeldaLor.PcLink.Meter.Td3018_527(myRSConn, 10, 50, 500, iretry)
                             Try
-                                myBoolean = myMeter.Connect()
+                                bConnected = myMeter.Connect()
                                 myMeter.GetMemoryData(&H0, &H0)
                             Catch
-                                myBoolean = False
+                                bConnected = False
                                 myRSConn.DisconnectMeter()
                             End Try
                         End If
@@ -250,7 +250,7 @@ Class PCLinkLib_Connect
                         myRSConn = ConnectionManager.CreateRS232Connection(portName, BaudRateType.BaudRate19200)
                         If myRSConn IsNot Nothing Then
                             myMeter = MeterManager.GetConnectedMeter(myRSConn)
-                            myBoolean = True
+                            bConnected = True
                         End If
 
                 End Select
@@ -258,7 +258,7 @@ Class PCLinkLib_Connect
                 ' These three meter types are not asked for MeterInfo. Every other type must
                 ' report a project number that matches MeterID, ignoring case.
                 If Not TypeOf myMeter Is TeldaLor.PcLink.Meter.Td3018_527 AndAlso Not TypeOf myMeter Is Td4222 AndAlso Not TypeOf myMeter Is Td4243 Then
-                    If myBoolean Then
+                    If bConnected Then
                         Dim meterInfo As TeldaLor.PcLink.Meter.Record.MeterInfo = myMeter.GetMeterInfo()
                         Dim mtprojectNumber As String
                         ' "TD4231" yields "4231". A shorter ProjectNo uses its first four
@@ -275,19 +275,19 @@ Class PCLinkLib_Connect
                         ' A meter that answers but belongs to a different project is disconnected
                         ' and rejected.
                         If mtprojectNumber.ToLower() = MeterID.ToLower() Then
-                            myBoolean = True
+                            bConnected = True
                         Else
-                            myBoolean = False
+                            bConnected = False
                             Me.disConnect()
                         End If
                     End If
                 End If
             Catch
-                myBoolean = False
+                bConnected = False
             End Try
         End If
 
-        Return myBoolean
+        Return bConnected
 
     End Function
 
@@ -379,149 +379,149 @@ Class PCLinkLib_Connect
     ''' same project-number check.
     ''' </summary>
     Private Function ConnectByHID() As Boolean
-        Dim myBoolean As Boolean = False
+        Dim bConnected As Boolean = False
         Try
-            Dim bHaveUseConnected As Boolean
+            Dim bGotConnectedMeter As Boolean
             Select Case MeterID
                 Case "4243"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                     myMeter = New TeldaLor.PcLink.Meter.Td4243(myConn, 7, 50, 500, 3)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "4231"
-                    bHaveUseConnected = False ' //1.4.29
+                    bGotConnectedMeter = False ' //1.4.29
 
                     myConn = ConnectionManager.CreateSiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                     Try
                         myMeter = MeterManager.GetConnectedMeter(myConn)
-                        bHaveUseConnected = True
+                        bGotConnectedMeter = True
                     Catch
-                        myBoolean = False
+                        bConnected = False
                         myConn.DisconnectMeter()
 
                     End Try
                     ' Same fixed 7-byte frame as the serial path, again expecting 8 bytes back.
-                    If bHaveUseConnected Then
+                    If bGotConnectedMeter Then
                         Dim buffer As Byte() = New Byte() {&H51, &H24, &H0, &H0, &H0, &H0, &HA3}
                         Try
                             myConn.SendAndReceive(buffer, 8)
-                            myBoolean = True
+                            bConnected = True
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
 
 
                     End If
 
-                    If myBoolean = False AndAlso bHaveUseConnected = False Then
+                    If bConnected = False AndAlso bGotConnectedMeter = False Then
                         myConn = ConnectionManager.CreateSiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                         Try
                             myMeter = MeterManager.GetConnectedMeter(myConn)
-                            myBoolean = True
+                            bConnected = True
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
                     End If
 
 
-                    If myBoolean = False Then
+                    If bConnected = False Then
                         myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                         Try
                             myMeter = New TeldaLor.PcLink.Meter.Td4243(myConn, 7, 50, 500, 3)
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
                     End If
                 Case "4223"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                     myMeter = New TeldaLor.PcLink.Meter.Td4243(myConn, 7, 50, 500, 3)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "4225"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     Try
                         myMeter = New GenBgmMeter(myConn)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Catch
                         myMeter.Disconnect()
-                        myBoolean = False
+                        bConnected = False
                     End Try
 
                     ' Any Connect result counts here; only an exception fails.
-                    If myBoolean = False Then
+                    If bConnected = False Then
                         myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                         myMeter = New TeldaLor.PcLink.Meter.Td4222(myConn, 1, 50, 1000, 1)
                         Try
-                            myBoolean = myMeter.Connect()
-                            myBoolean = True
+                            bConnected = myMeter.Connect()
+                            bConnected = True
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
                     End If
                 Case "4227"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                     myMeter = New TeldaLor.PcLink.Meter.Td4227(myConn, 7, 50, 500, 3)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "4222", "4209", "4207"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                     myMeter = New TeldaLor.PcLink.Meter.Td4222(myConn, 1, 50, 1000, 1)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "4238", "4253", "4255"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     myMeter = New GenBgmMeter(myConn, 1, 50, 500, 2)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "4261"
                     Dim stConnection As New ST_HIDConnection(MeterVID_ST, MeterPID_ST)
                     myMeter = New GenBgmMeter(stConnection, 1, 50, 500, 3)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "3213", "3215"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     Try
                         myMeter = New TeldaLor.PcLink.Meter.Record.Td3213(myConn, 7, 50, 500, 3)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Catch
-                        myBoolean = False
+                        bConnected = False
                         myConn.DisconnectMeter()
                     End Try
 
-                    If myBoolean = False Then
+                    If bConnected = False Then
                         myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                         Try
                             myMeter = New TeldaLor.PcLink.Meter.Record.Td3213(myConn, 7, 50, 500, 3)
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
                     End If
                 Case "3128"
                     myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     myMeter = New GenBpmMeter(myConn)
-                    myBoolean = myMeter.Connect()
+                    bConnected = myMeter.Connect()
                 Case "3022", "3018", "3026"
                     myConn = ConnectionManager.CreateSiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     Try
                         myMeter = New GenBpmMeter(myConn)
-                        myBoolean = myMeter.Connect()
+                        bConnected = myMeter.Connect()
                     Catch
                         myMeter.Disconnect()
-                        myBoolean = False
+                        bConnected = False
                     End Try
 
                     ' Reading address 0 confirms the Td3018_527. After that read succeeds,
-                    ' myBoolean is set True whatever Connect returned.
-                    If myBoolean = False Then
+                    ' bConnected is set True whatever Connect returned.
+                    If bConnected = False Then
                         myConn = New SiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate9600)
                         myMeter = New TeldaLor.PcLink.Meter.Td3018_527(myConn, 10, 50, 500, 1)
                         Try
-                            myBoolean = myMeter.Connect()
+                            bConnected = myMeter.Connect()
                             myMeter.GetMemoryData(&H0, &H0)
-                            myBoolean = True
+                            bConnected = True
                         Catch
-                            myBoolean = False
+                            bConnected = False
                             myConn.DisconnectMeter()
                         End Try
 
@@ -532,7 +532,7 @@ Class PCLinkLib_Connect
                     myConn = ConnectionManager.CreateSiliconLabHIDConnection(MeterVID, MeterPID, BaudRateType.BaudRate19200)
                     If myConn IsNot Nothing Then
                         myMeter = MeterManager.GetConnectedMeter(myConn)
-                        myBoolean = True
+                        bConnected = True
                     End If
 
 
@@ -541,7 +541,7 @@ Class PCLinkLib_Connect
             ' Same project check as the serial path. Td3018_527, Td4222 and Td4243 skip it.
             If Not TypeOf myMeter Is TeldaLor.PcLink.Meter.Td3018_527 AndAlso Not TypeOf myMeter Is Td4222 AndAlso Not TypeOf myMeter Is Td4243 Then
 
-                If myBoolean Then
+                If bConnected Then
                     Dim meterInfo As TeldaLor.PcLink.Meter.Record.MeterInfo = myMeter.GetMeterInfo()
                     Dim mtprojectNumber As String
                     If meterInfo.ProjectNo.Length >= 6 Then
@@ -553,19 +553,19 @@ Class PCLinkLib_Connect
                     Console.WriteLine(mtprojectNumber.ToLower())
                     Console.WriteLine(MeterID.ToLower())
                     If mtprojectNumber.ToLower() = MeterID.ToLower() Then
-                        myBoolean = True
+                        bConnected = True
                     Else
-                        myBoolean = False
+                        bConnected = False
                         Me.disConnect()
                     End If
 
                 End If
             End If
         Catch
-            myBoolean = False
+            bConnected = False
             disConnect()
         End Try
-        Return myBoolean
+        Return bConnected
 
     End Function
 
@@ -691,8 +691,8 @@ Class PCLinkLib_Connect
     ''' dialog in both cases.
     ''' </summary>
     Public Function getLastNRecord(ByVal N As Int16, ByVal userNo As Int16) As DataTable
-        Dim bIsMPMeter_3i1 As Boolean = True
-        Dim FDlg2 As DownLoadState = New DownLoadState()
+        Dim bKnownRecord As Boolean = True
+        Dim progressDialog As DownLoadState = New DownLoadState()
         Dim mtuserNo As MeterUserNo
         mtuserNo = CType(userNo, MeterUserNo)
         Dim bIsEmotionMeter As Boolean = False
@@ -758,10 +758,10 @@ Class PCLinkLib_Connect
                 iRecord_sp = Math.Min(iRecord_sp, N)
 
 
-                FDlg2.Owner = Form.ActiveForm
-                FDlg2.Label1.Text = "abc"
-                FDlg2.ProgressBar1.Maximum = amount
-                FDlg2.Show()
+                progressDialog.Owner = Form.ActiveForm
+                progressDialog.Label1.Text = "abc"
+                progressDialog.ProgressBar1.Maximum = amount
+                progressDialog.Show()
                 Dim iLoadingNumber As Integer = 0
                 For j As Integer = 1 To 2
                     ' On the second pass, iRecord_mp is reused as the loop bound for user 2.
@@ -771,7 +771,7 @@ Class PCLinkLib_Connect
 
                     For i As Integer = 0 To iRecord_mp - 1
                         iLoadingNumber += 1
-                        FDlg2.setContent(MainForm.Default.rm.GetString("Download") & "...")
+                        progressDialog.setContent(MainForm.Default.rm.GetString("Download") & "...")
                         row = dtData.NewRow
 
                         ' A status of 3 marks a row that has not yet received a secondary reading.
@@ -785,58 +785,58 @@ Class PCLinkLib_Connect
                         row("SaveDTime") = " "
                         row("PMeasuredStatus") = 3
                         row("SMeasuredStatus") = 3
-                        Dim file As AbstractRecord = myMeter.GetRecord(i, CType(j, MeterUserNo))
-                        If file IsNot Nothing Then
+                        Dim meterRecord As AbstractRecord = myMeter.GetRecord(i, CType(j, MeterUserNo))
+                        If meterRecord IsNot Nothing Then
 
 
                             ' The record type is chosen by substring of the type name.
                             ' "BloodGlucose2in1" must be tested before "BloodGlucose", because the
                             ' shorter name also matches the longer one.
-                            If file.[GetType]().ToString().Contains("BloodGlucose2in1") Then
-                                Dim bgl_3i1 As BloodGlucose2in1 = CType(file, BloodGlucose2in1)
-                                Dim MeasureDateTime As Date = bgl_3i1.MeasureDateTime
+                            If meterRecord.[GetType]().ToString().Contains("BloodGlucose2in1") Then
+                                Dim bgl2in1 As BloodGlucose2in1 = CType(meterRecord, BloodGlucose2in1)
+                                Dim MeasureDateTime As Date = bgl2in1.MeasureDateTime
                                 ' The en-US culture fixes the date separator to "/", so MDate text
                                 ' does not depend on the PC's regional settings.
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
-                                row("PParasType") = 3
-                                row("PParasSubType") = CInt(bgl_3i1.BloodPara2).ToString()
-                                row("PMeasuredStatus") = CInt(bgl_3i1.MeasuredStatus)
-                                row("PValue1") = bgl_3i1.Glucose.ToString()
+                                row("PParasType") = CInt(ParasType.Is2in1)
+                                row("PParasSubType") = CInt(bgl2in1.BloodPara2).ToString()
+                                row("PMeasuredStatus") = CInt(bgl2in1.MeasuredStatus)
+                                row("PValue1") = bgl2in1.Glucose.ToString()
                                 row("PValue2") = "0"
                                 row("PValue3") = "0"
-                                row("PMeterSlotType") = CInt(bgl_3i1.BloodPara1).ToString()
+                                row("PMeterSlotType") = CInt(bgl2in1.BloodPara1).ToString()
 
-                            ElseIf file.[GetType]().ToString().Contains("BloodGlucose") Then
-                                Dim bgl As BloodGlucose = CType(file, BloodGlucose)
+                            ElseIf meterRecord.[GetType]().ToString().Contains("BloodGlucose") Then
+                                Dim bgl As BloodGlucose = CType(meterRecord, BloodGlucose)
                                 Dim MeasureDateTime As Date = bgl.MeasureDateTime
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
-                                row("PParasType") = 0
+                                row("PParasType") = CInt(ParasType.MP)
                                 row("PParasSubType") = CInt(bgl.BloodPara2).ToString()
                                 row("PMeasuredStatus") = CInt(bgl.MeasuredStatus)
                                 row("PValue1") = bgl.Value.ToString()
                                 row("PValue2") = "0"
                                 row("PValue3") = "0"
                                 row("PMeterSlotType") = CInt(bgl.BloodPara1).ToString()
-                            ElseIf file.[GetType]().ToString().Contains("BloodPressure") Then
-                                Dim bpress As BloodPressure = CType(file, BloodPressure)
+                            ElseIf meterRecord.[GetType]().ToString().Contains("BloodPressure") Then
+                                Dim bpress As BloodPressure = CType(meterRecord, BloodPressure)
                                 Dim MeasureDateTime As Date = bpress.MeasureDateTime
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
-                                row("PParasType") = 1
+                                row("PParasType") = CInt(ParasType.BP)
                                 row("PParasSubType") = "0"
                                 row("PValue1") = bpress.Systolic.ToString()
                                 row("PValue2") = bpress.Diastolic.ToString()
                                 row("PValue3") = bpress.Pulse.ToString()
                                 row("PMeterSlotType") = "0"
-                            ElseIf file.[GetType]().ToString().Contains("Temperature") Then
+                            ElseIf meterRecord.[GetType]().ToString().Contains("Temperature") Then
 
-                                Dim temperature As Temperature = CType(file, Temperature)
+                                Dim temperature As Temperature = CType(meterRecord, Temperature)
                                 Dim MeasureDateTime As Date = temperature.MeasureDateTime
                                 row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                                 row("MTime") = MeasureDateTime.ToString("HH:mm")
-                                row("PParasType") = 2
+                                row("PParasType") = CInt(ParasType.IRT)
                                 row("PParasSubType") = CInt(temperature.ObjectType).ToString()
                                 ' Temperatures are stored as tenths, so 38.4 becomes "384".
                                 ' Convert.ToInt32 rounds to even: 372.5 becomes 372.
@@ -847,9 +847,9 @@ Class PCLinkLib_Connect
                             Else
                                 ' Once an unknown record type is seen, the flag stays False. Every
                                 ' later record is then also rejected and reading stops.
-                                bIsMPMeter_3i1 = False
+                                bKnownRecord = False
                             End If
-                            If bIsMPMeter_3i1 Then
+                            If bKnownRecord Then
                                 dtData.Rows.Add(row)
                             Else
                                 MessageBox.Show(MainForm.Default.rm.GetString("Msg_ReadMeterData"), MainForm.APP_Title)
@@ -888,10 +888,10 @@ Class PCLinkLib_Connect
                 End If
                 ' Reads at most N records, counting from index 0.
                 amount = Math.Min(amount, N)
-                FDlg2.Owner = Form.ActiveForm
-                FDlg2.Label1.Text = "abc"
-                FDlg2.ProgressBar1.Maximum = amount
-                FDlg2.Show()
+                progressDialog.Owner = Form.ActiveForm
+                progressDialog.Label1.Text = "abc"
+                progressDialog.ProgressBar1.Maximum = amount
+                progressDialog.Show()
 
                 ' These casts require myMeter to be a GenBgmMeter. Any other type throws and ends
                 ' in the Catch, which returns Nothing.
@@ -912,7 +912,7 @@ Class PCLinkLib_Connect
                 DirectCast(myMeter, GenBgmMeter).SpecHCTLow = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecHCTLow").ToString.Replace(",", ".")))
                 DirectCast(myMeter, GenBgmMeter).SpecHCTHigh = System.Convert.ToInt16(Val(PublicFunction.dt_SoftSetting.Rows(0)("SpecHCTHigh").ToString.Replace(",", ".")))
                 For i As Integer = 0 To amount - 1
-                    FDlg2.setContent(MainForm.Default.rm.GetString("Download") & "...")
+                    progressDialog.setContent(MainForm.Default.rm.GetString("Download") & "...")
                     row = dtData.NewRow
 
                     row("UserNo") = 0
@@ -924,34 +924,34 @@ Class PCLinkLib_Connect
                     row("SaveDTime") = " "
                     row("PMeasuredStatus") = 3
                     row("SMeasuredStatus") = 3
-                    Dim file As AbstractRecord = myMeter.GetRecord(i, mtuserNo)
-                    If file IsNot Nothing Then
+                    Dim meterRecord As AbstractRecord = myMeter.GetRecord(i, mtuserNo)
+                    If meterRecord IsNot Nothing Then
 
 
                         ' "BloodGlucose2in1" has to stay ahead of "BloodGlucose", since both type
                         ' names contain "BloodGlucose".
-                        If file.[GetType]().ToString().Contains("BloodGlucose2in1") Then
-                            Dim bgl_3i1 As BloodGlucose2in1 = CType(file, BloodGlucose2in1)
-                            Dim MeasureDateTime As Date = bgl_3i1.MeasureDateTime
+                        If meterRecord.[GetType]().ToString().Contains("BloodGlucose2in1") Then
+                            Dim bgl2in1 As BloodGlucose2in1 = CType(meterRecord, BloodGlucose2in1)
+                            Dim MeasureDateTime As Date = bgl2in1.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
-                            row("PParasType") = 3
-                            row("PParasSubType") = CInt(bgl_3i1.BloodPara2).ToString()
-                            row("PMeasuredStatus") = CInt(bgl_3i1.MeasuredStatus)
-                            row("PValue1") = bgl_3i1.Glucose.ToString()
+                            row("PParasType") = CInt(ParasType.Is2in1)
+                            row("PParasSubType") = CInt(bgl2in1.BloodPara2).ToString()
+                            row("PMeasuredStatus") = CInt(bgl2in1.MeasuredStatus)
+                            row("PValue1") = bgl2in1.Glucose.ToString()
                             row("PValue2") = "0"
                             row("PValue3") = "0"
-                            row("PMeterSlotType") = CInt(bgl_3i1.BloodPara1).ToString()
+                            row("PMeterSlotType") = CInt(bgl2in1.BloodPara1).ToString()
 
-                        ElseIf file.[GetType]().ToString().Contains("BloodGlucose") Then
-                            Dim bgl As BloodGlucose = CType(file, BloodGlucose)
+                        ElseIf meterRecord.[GetType]().ToString().Contains("BloodGlucose") Then
+                            Dim bgl As BloodGlucose = CType(meterRecord, BloodGlucose)
                             Dim MeasureDateTime As Date = bgl.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
-                            row("PParasType") = 0
+                            row("PParasType") = CInt(ParasType.MP)
                             ' A TD-4235 always reports subtype 7 for glucose records.
                             If mtinfo.ProjectNo = "4235" Then 'TD-4235 2B
-                                row("PParasSubType") = 7.ToString()
+                                row("PParasSubType") = "7"
                             Else
                                 row("PParasSubType") = CInt(bgl.BloodPara2).ToString()
                             End If
@@ -961,24 +961,24 @@ Class PCLinkLib_Connect
                             row("PValue2") = "0"
                             row("PValue3") = "0"
                             row("PMeterSlotType") = CInt(bgl.BloodPara1).ToString()
-                        ElseIf file.[GetType]().ToString().Contains("BloodPressure") Then
-                            Dim bpress As BloodPressure = CType(file, BloodPressure)
+                        ElseIf meterRecord.[GetType]().ToString().Contains("BloodPressure") Then
+                            Dim bpress As BloodPressure = CType(meterRecord, BloodPressure)
                             Dim MeasureDateTime As Date = bpress.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
-                            row("PParasType") = 1
+                            row("PParasType") = CInt(ParasType.BP)
                             row("PParasSubType") = "0"
                             row("PValue1") = bpress.Systolic.ToString()
                             row("PValue2") = bpress.Diastolic.ToString()
                             row("PValue3") = bpress.Pulse.ToString()
                             row("PMeterSlotType") = "0"
-                        ElseIf file.[GetType]().ToString().Contains("Temperature") Then
+                        ElseIf meterRecord.[GetType]().ToString().Contains("Temperature") Then
 
-                            Dim temperature As Temperature = CType(file, Temperature)
+                            Dim temperature As Temperature = CType(meterRecord, Temperature)
                             Dim MeasureDateTime As Date = temperature.MeasureDateTime
                             row("MDate") = MeasureDateTime.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                             row("MTime") = MeasureDateTime.ToString("HH:mm")
-                            row("PParasType") = 2
+                            row("PParasType") = CInt(ParasType.IRT)
                             row("PParasSubType") = CInt(temperature.ObjectType).ToString()
                             ' In this path temperature rows get status 0. In the two-user path
                             ' they keep the default 3.
@@ -988,9 +988,9 @@ Class PCLinkLib_Connect
                             row("PValue3") = "0"
                             row("PMeterSlotType") = "0"
                         Else
-                            bIsMPMeter_3i1 = False
+                            bKnownRecord = False
                         End If
-                        If bIsMPMeter_3i1 Then
+                        If bKnownRecord Then
                             dtData.Rows.Add(row)
                         Else
                             MessageBox.Show(MainForm.Default.rm.GetString("Msg_ReadMeterData"), MainForm.APP_Title)
@@ -1014,12 +1014,12 @@ Class PCLinkLib_Connect
                 Next i
             End If
             disConnect()
-            FDlg2.Close()
+            progressDialog.Close()
             Return dtData
         Catch ex As Exception
             MessageBox.Show(MainForm.Default.rm.GetString("Msg_ReadMeterData"), MainForm.APP_Title)
             disConnect()
-            FDlg2.Close()
+            progressDialog.Close()
             Return Nothing
         End Try
     End Function
@@ -1043,7 +1043,7 @@ Class PCLinkLib_Connect
     ''' Matches names without regard to case. Only gen/glucose, gen/ketone, ac and pc return text;
     ''' every other pair returns an empty string.
     ''' </summary>
-    Private Function findBGType_lenght(ByVal BloodParameter_1 As String, ByVal BloodParameter_2 As String) As String
+    Private Function findBGTypeName(ByVal BloodParameter_1 As String, ByVal BloodParameter_2 As String) As String
         Dim bgType As String = String.Empty
         Select Case BloodParameter_1.ToLower()
             Case "gen"
