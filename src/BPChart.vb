@@ -50,11 +50,11 @@ Public Class BPChart
     End Sub
 
     ''' <summary>
-    ''' True unless a concrete date range (anything but 99, the whole range) starts after it ends;
+    ''' True unless a concrete date range (anything but All, the whole range) starts after it ends;
     ''' then the user is told and False is returned.
     ''' </summary>
     Friend Shared Function CheckDateRange(ByVal cond As BPDataCondition) As Boolean
-        If CInt(cond.CB_DataRange.SelectedValue) = 99 OrElse checkTimeRange(cond.DTP_BGFrom.Value.Date, cond.DTP_BGTo.Value.Date) Then
+        If CInt(cond.CB_DataRange.SelectedValue) = DateRange.All OrElse checkTimeRange(cond.DTP_BGFrom.Value.Date, cond.DTP_BGTo.Value.Date) Then
             Return True
         End If
         MessageBox.Show(MainForm.rm.GetString("DateRangeWrong"), MainForm.APP_Title)
@@ -69,10 +69,10 @@ Public Class BPChart
     ''' </summary>
     Friend Shared Function MakeChart(ByVal cond As BPDataCondition, ByVal pType As ParasType, ByRef rows As DataTable) As ChartBase
         Dim rm As Resources.ResourceManager = MainForm.rm
-        Dim bAllDates As Boolean = CInt(cond.CB_DataRange.SelectedValue) = 99
+        Dim bAllDates As Boolean = CInt(cond.CB_DataRange.SelectedValue) = DateRange.All
         Dim d1 As Date = cond.DTP_BGFrom.Value.Date
         Dim d2 As Date = cond.DTP_BGTo.Value.Date
-        Dim sWhere As String = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and PParasType = " & If(pType = ParasType.BP, 1, 2)
+        Dim sWhere As String = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and PParasType = " & If(pType = ParasType.BP, ParasType.BP, ParasType.IRT)
         If Not bAllDates Then
             sWhere &= " and MDate >= '" & DateTime2String_Date(d1) & "' and MDate <= '" & DateTime2String_Date(d2) & "'"
         End If

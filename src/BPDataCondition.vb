@@ -70,12 +70,12 @@ Public Class BPDataCondition
         dt.Columns.Add("name", GetType(System.String))
         dt.Columns.Add("value", GetType(System.Int32))
 
-        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(1), PublicFunction.DateRange.Month_1})
-        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(2), PublicFunction.DateRange.Month_2})
-        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(3), PublicFunction.DateRange.halfyear})
-        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(4), PublicFunction.DateRange.year})
-        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(99), PublicFunction.DateRange.All})
-        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(100), PublicFunction.DateRange.Userdefine})
+        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(PublicFunction.DateRange.Month_1), PublicFunction.DateRange.Month_1})
+        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(PublicFunction.DateRange.Month_2), PublicFunction.DateRange.Month_2})
+        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(PublicFunction.DateRange.halfyear), PublicFunction.DateRange.halfyear})
+        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(PublicFunction.DateRange.year), PublicFunction.DateRange.year})
+        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(PublicFunction.DateRange.All), PublicFunction.DateRange.All})
+        dt.Rows.Add(New Object() {PublicFunction.DateRange2Lang(PublicFunction.DateRange.Userdefine), PublicFunction.DateRange.Userdefine})
 
         CB_DataRange.DataSource = dt
         CB_DataRange.DisplayMember = "name"

@@ -109,9 +109,9 @@ Public Class BPDataList
         BPDataGridView1.Columns("MR_Time").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
 
         sSelectString = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and PParasType = " & ParasType.BloodPressure
-        ' Any range selection other than 99 bounds MDate by the two date pickers. With 99, dates
+        ' Any range selection other than All bounds MDate by the two date pickers. With All, dates
         ' are not filtered.
-        If Convert.ToInt16(BpDataCondition1.CB_DataRange.SelectedValue) <> 99 Then
+        If Convert.ToInt16(BpDataCondition1.CB_DataRange.SelectedValue) <> DateRange.All Then
             sSelectString &= " and MDate >= '" & DateTime2String_Date(dDatePickerFrom) & "' and MDate <= '" & DateTime2String_Date(dDatePickerTo) & "'"
         End If
         ' Index 0 leaves times unfiltered. Any other index bounds MTime by the two time pickers.

@@ -88,16 +88,16 @@ Public Class ThermoDataList
 
         ' The user number is read from the profile at query time, while UserID and UserName are
         ' fixed when the control is built. Results come newest first.
-        Dim sqlcmd As String = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and PParasType = " & 2
-        ' When the range value is 99, no date bounds are added and all dates are listed.
-        If Convert.ToInt16(BpDataCondition1.CB_DataRange.SelectedValue) <> 99 Then
+        Dim sqlcmd As String = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and PParasType = " & ParasType.IRT
+        ' When the range value is All, no date bounds are added and all dates are listed.
+        If Convert.ToInt16(BpDataCondition1.CB_DataRange.SelectedValue) <> DateRange.All Then
             sqlcmd &= " and MDate >= '" & DateTime2String_Date(Str_DateFrom) & "' and MDate <= '" & DateTime2String_Date(Str_DateTo) & "'"
         End If
         ' Index 0 of the time range combo adds no time bounds.
         If Convert.ToInt16(BpDataCondition1.CB_TimeRange.SelectedIndex) <> 0 Then
             sqlcmd &= " and MTime >= '" & DateTime2String_Time(Str_TimeFrom) & "' and MTime <= '" & DateTime2String_Time(Str_TimeTo) & "'"
         End If
-        sqlcmd &= " and PMeterSlotType != " & 3
+        sqlcmd &= " and PMeterSlotType != " & MeterSlotType.Lancet
 
         sqlcmd &= " Order by MDate Desc,MTime Desc"
 

@@ -141,14 +141,14 @@ Public Class UserProfile
         For Each dr1 As DataRow In tmp.Rows
             Dim k As Integer = Convert.ToInt32(dr1.Item("Value").ToString)
             Dim rowsCount As Integer = 1
-            ' Value 7 expands into three rows with k = 11, 12, 13, named by getProfileTypeName_BP.
+            ' BloodPressure expands into rows BP_Sys, BP_Dia, BP_HR, named by getProfileTypeName_BP.
             ' Every other value gives one row showing its Display text.
-            If k = 7 Then
+            If k = GetDBData.MeasureType.BloodPressure Then
                 rowsCount = 3
             End If
             For w As Integer = 0 To rowsCount - 1
                 If rowsCount = 3 Then
-                    k = w + 11
+                    k = w + GetDBData.MeasureType.BP_Sys
                 End If
 
                 Dim strUnitName As String = PublicFunction.getUserSetting_Unit_Name(k)
@@ -168,12 +168,12 @@ Public Class UserProfile
                 cell1.Value = PublicFunction.getUserProfil_TargerRange(k, False)
                 Me.dataGridView1.Rows(Me.dataGridView1.Rows.Count - 1).Cells(1) = cell1
                 Me.dataGridView1.Rows(Me.dataGridView1.Rows.Count - 1).Cells(1).Tag = k
-                ' For k = 1 and 2 the lower limit cannot be edited. For k = 1 it is also shown
+                ' Ketone and Cholesterol lower limits cannot be edited; Ketone's is also shown
                 ' blank.
-                If k = 1 OrElse k = 2 Then
+                If k = GetDBData.MeasureType.Ketone OrElse k = GetDBData.MeasureType.Cholesterol Then
                     Me.dataGridView1.Rows(Me.dataGridView1.Rows.Count - 1).Cells(1).ReadOnly = True
                 End If
-                If k = 1 Then
+                If k = GetDBData.MeasureType.Ketone Then
                     Me.dataGridView1.Rows(Me.dataGridView1.Rows.Count - 1).Cells(1).Value = String.Empty
                 End If
 
@@ -219,7 +219,7 @@ Public Class UserProfile
         Dim DBValue2 As String
         For i As Integer = 0 To Me.dataGridView1.Rows.Count - 1
             k = Convert.ToInt32(Me.dataGridView1.Rows(i).Cells(0).Tag.ToString)
-            ' The blank lower cell of k = 1 holds no limit, and the stored one is kept.
+            ' The blank lower cell of the Ketone row holds no limit, and the stored one is kept.
             If Me.dataGridView1.Rows(i).Cells(1).Value.ToString <> String.Empty Then
                 DBValue = PublicFunction.ValueChangeByUnit(Convert.ToInt32(Me.dataGridView1.Rows(i).Cells(1).Tag.ToString), Me.dataGridView1.Rows(i).Cells(1).Value.ToString)
                 ' Commas become dots, so the stored number uses a dot whatever the current culture.
@@ -353,7 +353,7 @@ Public Class UserProfile
     Private Function Check_TargetSetting() As Boolean
         For i As Integer = 0 To Me.dataGridView1.Rows.Count - 1
             ' The limits are parsed with the current culture. Lower equal to upper is accepted,
-            ' and only lower greater than upper fails. The blank lower cell of k = 1 is no limit.
+            ' and only lower greater than upper fails. The blank Ketone lower cell is no limit.
             If Me.dataGridView1.Rows(i).Cells(1).Value.ToString <> String.Empty AndAlso Convert.ToSingle(Me.dataGridView1.Rows(i).Cells(1).Value.ToString) > Convert.ToSingle(Me.dataGridView1.Rows(i).Cells(2).Value.ToString) Then
                 MsgBox(MainForm.Default.rm.GetString("MSG_Upper_Lower"), MsgBoxStyle.OkOnly, MainForm.APP_Title)
                 Me.dataGridView1.Focus()
@@ -388,8 +388,8 @@ Public Class UserProfile
             Exit Sub
         End If
 
-        ' This skips the blank lower cell of the k = 1 row, wherever that row stands.
-        If Convert.ToInt32(dataGridView1.Item(0, e.RowIndex).Tag.ToString) = 1 AndAlso e.ColumnIndex = 1 Then
+        ' This skips the blank lower cell of the Ketone row, wherever that row stands.
+        If Convert.ToInt32(dataGridView1.Item(0, e.RowIndex).Tag.ToString) = GetDBData.MeasureType.Ketone AndAlso e.ColumnIndex = 1 Then
             Exit Sub
         End If
 
