@@ -115,7 +115,7 @@ Public Class BPDataList
             sSelectString &= " and MDate >= '" & DateTime2String_Date(dDatePickerFrom) & "' and MDate <= '" & DateTime2String_Date(dDatePickerTo) & "'"
         End If
         ' Index 0 leaves times unfiltered. Any other index bounds MTime by the two time pickers.
-        If Convert.ToInt16(BpDataCondition1.CB_TimeRange.SelectedIndex) <> 0 Then
+        If BpDataCondition1.CB_TimeRange.SelectedIndex <> 0 Then
             sSelectString &= " and MTime >= '" & DateTime2String_Time(conditionDateFrom) & "' and MTime <= '" & DateTime2String_Time(conditionDateTo) & "'"
         End If
         ' Lancet entries never appear in this list.

@@ -524,7 +524,6 @@ Public Class SoftwareSet
     End Sub
 
     Private Sub LastColumnComboSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim currentcell As Point = Me.dataGridView1.CurrentCellAddress
         Dim sendingCombo As DataGridViewComboBoxEditingControl = TryCast(sender, DataGridViewComboBoxEditingControl)
 
         Dim dt As DataTable = PublicFunction.getSoftwareSettingSupportUnit(GetDBData.MeasureType.Date_Format)

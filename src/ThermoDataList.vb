@@ -94,7 +94,7 @@ Public Class ThermoDataList
             sqlcmd &= " and MDate >= '" & DateTime2String_Date(Str_DateFrom) & "' and MDate <= '" & DateTime2String_Date(Str_DateTo) & "'"
         End If
         ' Index 0 of the time range combo adds no time bounds.
-        If Convert.ToInt16(BpDataCondition1.CB_TimeRange.SelectedIndex) <> 0 Then
+        If BpDataCondition1.CB_TimeRange.SelectedIndex <> 0 Then
             sqlcmd &= " and MTime >= '" & DateTime2String_Time(Str_TimeFrom) & "' and MTime <= '" & DateTime2String_Time(Str_TimeTo) & "'"
         End If
         sqlcmd &= " and PMeterSlotType != " & MeterSlotType.Lancet

@@ -229,7 +229,7 @@ Public Class UserProfile
 
             DBValue2 = PublicFunction.ValueChangeByUnit(Convert.ToInt32(Me.dataGridView1.Rows(i).Cells(2).Tag.ToString), Me.dataGridView1.Rows(i).Cells(2).Value.ToString)
             DBValue2 = DBValue2.Replace(",", ".")
-            table.Rows.Add(New Object() {PublicFunction.getUserProfileLoAndUp(k, True), DBValue2.ToString()})
+            table.Rows.Add(New Object() {PublicFunction.getUserProfileLoAndUp(k, True), DBValue2})
         Next
 
         Return table
