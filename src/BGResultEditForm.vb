@@ -4,7 +4,7 @@
 ''' value, when the row has one, follows the first.
 ''' </summary>
 Public Class BGResultEditForm
-    Inherits ThermoResultEditForm1
+    Inherits ThermoResultEditForm
 
     Private sParasType, sValue2 As String
 

@@ -129,7 +129,7 @@ Public Class ThermoDataList
 
     Private Sub BPDataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles BPDataGridView1.CellDoubleClick
         If e.RowIndex >= 0 Then
-            Dim BpDEF As New ThermoResultEditForm1(BPDataGridView1.Rows(e.RowIndex))
+            Dim BpDEF As New ThermoResultEditForm(BPDataGridView1.Rows(e.RowIndex))
             BpDEF.ShowDialog()
             BpDEF.Dispose()
         End If

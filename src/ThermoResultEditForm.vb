@@ -1,7 +1,7 @@
 Imports System.Data.sqlite
 Imports Teldalor.MainForm
 
-Public Class ThermoResultEditForm1
+Public Class ThermoResultEditForm
 
     Dim AutoNo As String = String.Empty
     Dim sDataTime, sValue1, sNote As String

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ThermoResultEditForm1
+Partial Class ThermoResultEditForm
     Inherits System.Windows.Forms.Form
 
     'Form 覆寫 Dispose 以清除元件清單。
@@ -20,7 +20,7 @@ Partial Class ThermoResultEditForm1
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ThermoResultEditForm1))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ThermoResultEditForm))
         Me.lb_hDateTime = New System.Windows.Forms.Label()
         Me.PB_Cancel = New System.Windows.Forms.PictureBox()
         Me.TT_BGResultEditForm = New System.Windows.Forms.ToolTip(Me.components)
@@ -135,7 +135,7 @@ Partial Class ThermoResultEditForm1
         Me.TB_Note.Size = New System.Drawing.Size(481, 53)
         Me.TB_Note.TabIndex = 24
         '
-        'ThermoResultEditForm1
+        'ThermoResultEditForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -150,7 +150,7 @@ Partial Class ThermoResultEditForm1
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
-        Me.Name = "ThermoResultEditForm1"
+        Me.Name = "ThermoResultEditForm"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "FENVELIA Pet Glucose Management System"
         Me.TransparencyKey = System.Drawing.Color.FromArgb(CType(CType(200, Byte), Integer), CType(CType(200, Byte), Integer), CType(CType(0, Byte), Integer))
