@@ -23,7 +23,7 @@ Partial Class ThermoResultEditForm
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ThermoResultEditForm))
         Me.lb_hDateTime = New System.Windows.Forms.Label()
         Me.PB_Cancel = New System.Windows.Forms.PictureBox()
-        Me.TT_BGResultEditForm = New System.Windows.Forms.ToolTip(Me.components)
+        Me.TT_ThermoResultEditForm = New System.Windows.Forms.ToolTip(Me.components)
         Me.PB_Save = New System.Windows.Forms.PictureBox()
         Me.tableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.lb_DateTime = New System.Windows.Forms.Label()
@@ -164,7 +164,7 @@ Partial Class ThermoResultEditForm
     End Sub
     Friend WithEvents lb_hDateTime As System.Windows.Forms.Label
     Friend WithEvents PB_Cancel As System.Windows.Forms.PictureBox
-    Friend WithEvents TT_BGResultEditForm As System.Windows.Forms.ToolTip
+    Friend WithEvents TT_ThermoResultEditForm As System.Windows.Forms.ToolTip
     Friend WithEvents PB_Save As System.Windows.Forms.PictureBox
     Private WithEvents tableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents lb_DateTime As System.Windows.Forms.Label

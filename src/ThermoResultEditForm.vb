@@ -23,7 +23,7 @@ Public Class ThermoResultEditForm
 
     End Sub
 
-    Private Sub BGResultEditForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ThermoResultEditForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = MainForm.APP_Title
 
         lb_hDateTime.Text = MainForm.Default.rm.GetString("Date") + "/" + MainForm.Default.rm.GetString("Time")
@@ -67,8 +67,8 @@ Public Class ThermoResultEditForm
     End Sub
 
     Private Sub setToolTip()
-        TT_BGResultEditForm.SetToolTip(PB_Cancel, MainForm.Default.rm.GetString("Button_Cancel"))
-        TT_BGResultEditForm.SetToolTip(PB_Save, MainForm.Default.rm.GetString("Save"))
+        TT_ThermoResultEditForm.SetToolTip(PB_Cancel, MainForm.Default.rm.GetString("Button_Cancel"))
+        TT_ThermoResultEditForm.SetToolTip(PB_Save, MainForm.Default.rm.GetString("Save"))
     End Sub
 
     Private Sub BGResultFormCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -108,11 +108,11 @@ Public Class ThermoResultEditForm
     ''' Stores the negated click point inside the form. Only clicks on the form surface, not on its
     ''' child controls, start a drag.
     ''' </summary>
-    Private Sub BGResultEditForm_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub ThermoResultEditForm_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         mouse_offset = New Point(-e.X, -e.Y)
     End Sub
 
-    Private Sub BGResultEditForm_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub ThermoResultEditForm_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' Adding that offset to the screen cursor gives the new top-left. A click at (40, 10)
             ' with the cursor at (500, 300) moves the form to (460, 290).
