@@ -24,12 +24,12 @@ Partial Class ThermoDataList
         Me.l_ExportStatus = New System.Windows.Forms.Label()
         Me.PB_Export = New System.Windows.Forms.PictureBox()
         Me.PB_OK = New System.Windows.Forms.PictureBox()
-        Me.TT_BPDataList = New System.Windows.Forms.ToolTip(Me.components)
-        Me.BPDataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.TT_ThermoDataList = New System.Windows.Forms.ToolTip(Me.components)
+        Me.ThermoDataGridView1 = New System.Windows.Forms.DataGridView()
         Me.BpDataCondition1 = New Teldalor.BPDataCondition()
         CType(Me.PB_Export, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PB_OK, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.BPDataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ThermoDataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'l_ExportStatus
@@ -66,15 +66,15 @@ Partial Class ThermoDataList
         Me.PB_OK.TabIndex = 17
         Me.PB_OK.TabStop = False
         '
-        'BPDataGridView1
+        'ThermoDataGridView1
         '
-        Me.BPDataGridView1.AllowUserToAddRows = False
-        Me.BPDataGridView1.AllowUserToDeleteRows = False
-        Me.BPDataGridView1.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
-        Me.BPDataGridView1.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.BPDataGridView1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.BPDataGridView1.CellBorderStyle = System.Windows.Forms.DataGridViewCellBorderStyle.SingleVertical
-        Me.BPDataGridView1.ColumnHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.Sunken
+        Me.ThermoDataGridView1.AllowUserToAddRows = False
+        Me.ThermoDataGridView1.AllowUserToDeleteRows = False
+        Me.ThermoDataGridView1.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.ThermoDataGridView1.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.ThermoDataGridView1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.ThermoDataGridView1.CellBorderStyle = System.Windows.Forms.DataGridViewCellBorderStyle.SingleVertical
+        Me.ThermoDataGridView1.ColumnHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.Sunken
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle1.Font = New System.Drawing.Font("Arial", 9.0!)
@@ -82,18 +82,18 @@ Partial Class ThermoDataList
         DataGridViewCellStyle1.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.BPDataGridView1.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
-        Me.BPDataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.BPDataGridView1.Location = New System.Drawing.Point(17, 129)
-        Me.BPDataGridView1.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
-        Me.BPDataGridView1.MultiSelect = False
-        Me.BPDataGridView1.Name = "BPDataGridView1"
-        Me.BPDataGridView1.ReadOnly = True
-        Me.BPDataGridView1.RowHeadersVisible = False
-        Me.BPDataGridView1.RowTemplate.Height = 24
-        Me.BPDataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.BPDataGridView1.Size = New System.Drawing.Size(687, 428)
-        Me.BPDataGridView1.TabIndex = 13
+        Me.ThermoDataGridView1.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
+        Me.ThermoDataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.ThermoDataGridView1.Location = New System.Drawing.Point(17, 129)
+        Me.ThermoDataGridView1.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ThermoDataGridView1.MultiSelect = False
+        Me.ThermoDataGridView1.Name = "ThermoDataGridView1"
+        Me.ThermoDataGridView1.ReadOnly = True
+        Me.ThermoDataGridView1.RowHeadersVisible = False
+        Me.ThermoDataGridView1.RowTemplate.Height = 24
+        Me.ThermoDataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.ThermoDataGridView1.Size = New System.Drawing.Size(687, 428)
+        Me.ThermoDataGridView1.TabIndex = 13
         '
         'BpDataCondition1
         '
@@ -112,7 +112,7 @@ Partial Class ThermoDataList
         Me.Controls.Add(Me.l_ExportStatus)
         Me.Controls.Add(Me.PB_Export)
         Me.Controls.Add(Me.PB_OK)
-        Me.Controls.Add(Me.BPDataGridView1)
+        Me.Controls.Add(Me.ThermoDataGridView1)
         Me.Controls.Add(Me.BpDataCondition1)
         Me.Font = New System.Drawing.Font("Arial", 9.0!)
         Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
@@ -120,7 +120,7 @@ Partial Class ThermoDataList
         Me.Size = New System.Drawing.Size(718, 584)
         CType(Me.PB_Export, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PB_OK, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.BPDataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ThermoDataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -128,8 +128,8 @@ Partial Class ThermoDataList
     Private WithEvents l_ExportStatus As System.Windows.Forms.Label
     Friend WithEvents PB_Export As System.Windows.Forms.PictureBox
     Friend WithEvents PB_OK As System.Windows.Forms.PictureBox
-    Friend WithEvents TT_BPDataList As System.Windows.Forms.ToolTip
-    Friend WithEvents BPDataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents TT_ThermoDataList As System.Windows.Forms.ToolTip
+    Friend WithEvents ThermoDataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents BpDataCondition1 As Teldalor.BPDataCondition
 
 End Class

@@ -36,8 +36,8 @@ Public Class ThermoDataList
     End Sub
 
     Private Sub setToolTip()
-        TT_BPDataList.SetToolTip(PB_OK, MainForm.Default.rm.GetString("Button_Query"))
-        TT_BPDataList.SetToolTip(PB_Export, MainForm.Default.rm.GetString("Button_Export"))
+        TT_ThermoDataList.SetToolTip(PB_OK, MainForm.Default.rm.GetString("Button_Query"))
+        TT_ThermoDataList.SetToolTip(PB_Export, MainForm.Default.rm.GetString("Button_Export"))
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -51,11 +51,11 @@ Public Class ThermoDataList
             Exit Sub
         End If
         Cursor = Cursors.WaitCursor
-        BPDataGridView1.Rows.Clear()
+        ThermoDataGridView1.Rows.Clear()
         ' Columns are rebuilt on every call so header text follows the current resources and the
         ' unit setting.
-        BPDataGridView1.Columns.Clear()
-        BPDataGridView1.Visible = bShow
+        ThermoDataGridView1.Columns.Clear()
+        ThermoDataGridView1.Visible = bShow
         Dim Str_DateFrom As Date
         Dim Str_DateTo As Date
         Dim Str_TimeFrom As Date
@@ -74,16 +74,16 @@ Public Class ThermoDataList
         hThermo = MainForm.Default.rm.GetString("DownLoad_DataGridView_Value") & "(" & getUnitString(My.Settings.SThermoUnit) & ")"
         hNote = MainForm.Default.rm.GetString("Note")
 
-        BPDataGridView1.Columns.Add("MR_Date", hDate)
-        BPDataGridView1.Columns.Add("MR_Time", hTime)
-        BPDataGridView1.Columns.Add("MR_Value1", hThermo)
-        BPDataGridView1.Columns.Add("MR_Note", hNote)
+        ThermoDataGridView1.Columns.Add("MR_Date", hDate)
+        ThermoDataGridView1.Columns.Add("MR_Time", hTime)
+        ThermoDataGridView1.Columns.Add("MR_Value1", hThermo)
+        ThermoDataGridView1.Columns.Add("MR_Note", hNote)
 
 
-        BPDataGridView1.Columns("MR_Date").DefaultCellStyle.Format = getOSDateFormat()
-        BPDataGridView1.Columns("MR_Time").DefaultCellStyle.Format = getOSTimeFormat()
-        BPDataGridView1.Columns("MR_Date").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
-        BPDataGridView1.Columns("MR_Time").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
+        ThermoDataGridView1.Columns("MR_Date").DefaultCellStyle.Format = getOSDateFormat()
+        ThermoDataGridView1.Columns("MR_Time").DefaultCellStyle.Format = getOSTimeFormat()
+        ThermoDataGridView1.Columns("MR_Date").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
+        ThermoDataGridView1.Columns("MR_Time").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
 
 
         ' The user number is read from the profile at query time, while UserID and UserName are
@@ -118,18 +118,18 @@ Public Class ThermoDataList
                 str_Value = ThermoValueTransfer(Convert.ToSingle(rgData("PValue1")), getMeterRound(rgData("MeterNo").ToString(), Convert.ToInt16(rgData("PParasType").ToString()))).ToString()
                 str_Note = rgData("Note").ToString()
 
-                BPDataGridView1.Rows.Add(str_Date, str_Time, str_Value, str_Note)
+                ThermoDataGridView1.Rows.Add(str_Date, str_Time, str_Value, str_Note)
                 ' The row's Tag holds the record's AutoNo as a string, and the whole row goes to
                 ' the edit form on double-click.
-                BPDataGridView1.Rows(BPDataGridView1.Rows.Count - 1).Tag = rgData("AutoNo").ToString
+                ThermoDataGridView1.Rows(ThermoDataGridView1.Rows.Count - 1).Tag = rgData("AutoNo").ToString
             Next
         End If
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub BPDataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles BPDataGridView1.CellDoubleClick
+    Private Sub ThermoDataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ThermoDataGridView1.CellDoubleClick
         If e.RowIndex >= 0 Then
-            Dim BpDEF As New ThermoResultEditForm(BPDataGridView1.Rows(e.RowIndex))
+            Dim BpDEF As New ThermoResultEditForm(ThermoDataGridView1.Rows(e.RowIndex))
             BpDEF.ShowDialog()
             BpDEF.Dispose()
         End If
@@ -197,16 +197,16 @@ Public Class ThermoDataList
 
                         strExportContent += strLine + Environment.NewLine '換行
                         '內容資料
-                        For k As Integer = 0 To BPDataGridView1.RowCount - 1
+                        For k As Integer = 0 To ThermoDataGridView1.RowCount - 1
                             strLine = String.Empty
                             strLine += CsvField(UserID) & sDelimiter
                             strLine += CsvField(UserName) & sDelimiter
-                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Date").Value.ToString) & sDelimiter
-                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Time").Value.ToString) & sDelimiter
-                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Value1").Value.ToString) & sDelimiter
+                            strLine += CsvField(ThermoDataGridView1.Rows(k).Cells("MR_Date").Value.ToString) & sDelimiter
+                            strLine += CsvField(ThermoDataGridView1.Rows(k).Cells("MR_Time").Value.ToString) & sDelimiter
+                            strLine += CsvField(ThermoDataGridView1.Rows(k).Cells("MR_Value1").Value.ToString) & sDelimiter
                             ' Notes are trimmed and CRLFs become spaces so each reading stays on
                             ' one output line.
-                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " "))
+                            strLine += CsvField(ThermoDataGridView1.Rows(k).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " "))
 
                             strExportContent += strLine + Environment.NewLine '換行
                         Next
@@ -218,14 +218,14 @@ Public Class ThermoDataList
 
                         strExportContent += strLine + Environment.NewLine '換行
 
-                        For k As Integer = 0 To BPDataGridView1.RowCount - 1
+                        For k As Integer = 0 To ThermoDataGridView1.RowCount - 1
                             strLine = String.Empty
                             strLine += "=""" & UserID & """" & sDelimiter
                             strLine += "=""" & UserName & """" & sDelimiter
-                            strLine += "=""" & BPDataGridView1.Rows(k).Cells("MR_Date").Value.ToString & """" & sDelimiter
-                            strLine += "=""" & BPDataGridView1.Rows(k).Cells("MR_Time").Value.ToString & """" & sDelimiter
-                            strLine += "=""" & BPDataGridView1.Rows(k).Cells("MR_Value1").Value.ToString & """" & sDelimiter
-                            strLine += "=""" & BPDataGridView1.Rows(k).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " ") & """" & sDelimiter
+                            strLine += "=""" & ThermoDataGridView1.Rows(k).Cells("MR_Date").Value.ToString & """" & sDelimiter
+                            strLine += "=""" & ThermoDataGridView1.Rows(k).Cells("MR_Time").Value.ToString & """" & sDelimiter
+                            strLine += "=""" & ThermoDataGridView1.Rows(k).Cells("MR_Value1").Value.ToString & """" & sDelimiter
+                            strLine += "=""" & ThermoDataGridView1.Rows(k).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " ") & """" & sDelimiter
 
                             strExportContent += strLine + Environment.NewLine '換行
                         Next

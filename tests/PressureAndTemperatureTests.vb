@@ -197,9 +197,9 @@ Public Class PressureAndTemperatureTests
         SetFilter(screen.BpDataCondition1, #11/2/2026#, #11/5/2026#, 1)
         TestSupport.ClickOn(screen.PB_OK)
         ' 37.2 °C = 98.96 °F and 38.1 °C = 100.58 °F, cut to one decimal; newest first.
-        Assert.Equal({"2026/11/05 11:59 100.5", "2026/11/02 00:00 98.9"}, GridRows(screen.BPDataGridView1, 3))
-        Assert.IsType(Of ThermoResultEditForm)(EditNote(Sub() TestSupport.CallPrivate(screen, "BPDataGridView1_CellDoubleClick", screen.BPDataGridView1, New DataGridViewCellEventArgs(0, 0)), "fever, shivers"))
-        Assert.Equal("2026/11/05 11:59 100.5 fever, shivers", GridRows(screen.BPDataGridView1, 4)(0))
+        Assert.Equal({"2026/11/05 11:59 100.5", "2026/11/02 00:00 98.9"}, GridRows(screen.ThermoDataGridView1, 3))
+        Assert.IsType(Of ThermoResultEditForm)(EditNote(Sub() TestSupport.CallPrivate(screen, "ThermoDataGridView1_CellDoubleClick", screen.ThermoDataGridView1, New DataGridViewCellEventArgs(0, 0)), "fever, shivers"))
+        Assert.Equal("2026/11/05 11:59 100.5 fever, shivers", GridRows(screen.ThermoDataGridView1, 4)(0))
         Assert.Equal(1, PublicFunction.findData_MResult(" where Note = 'fever, shivers' and MDate = '2026/11/05'").Rows.Count)
 
         ' A .txt export keeps a note with a comma in one column.
