@@ -56,16 +56,16 @@ Public Class ThermoDataList
         ' unit setting.
         ThermoDataGridView1.Columns.Clear()
         ThermoDataGridView1.Visible = bShow
-        Dim Str_DateFrom As Date
-        Dim Str_DateTo As Date
-        Dim Str_TimeFrom As Date
-        Dim Str_TimeTo As Date
+        Dim dDateFrom As Date
+        Dim dDateTo As Date
+        Dim dTimeFrom As Date
+        Dim dTimeTo As Date
 
-        Str_DateFrom = BpDataCondition1.DTP_BGFrom.Value.Date
-        Str_DateTo = BpDataCondition1.DTP_BGTo.Value.Date
+        dDateFrom = BpDataCondition1.DTP_BGFrom.Value.Date
+        dDateTo = BpDataCondition1.DTP_BGTo.Value.Date
 
-        Str_TimeFrom = BpDataCondition1.DateTimePicker1.Value
-        Str_TimeTo = BpDataCondition1.DateTimePicker2.Value
+        dTimeFrom = BpDataCondition1.DateTimePicker1.Value
+        dTimeTo = BpDataCondition1.DateTimePicker2.Value
 
         hUserID = MainForm.Default.rm.GetString("UserProfile_UserID") 'userid
         hUserName = MainForm.Default.rm.GetString("UserName") 'user_name
@@ -91,11 +91,11 @@ Public Class ThermoDataList
         Dim sqlcmd As String = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and PParasType = " & ParasType.IRT
         ' When the range value is All, no date bounds are added and all dates are listed.
         If Convert.ToInt16(BpDataCondition1.CB_DataRange.SelectedValue) <> DateRange.All Then
-            sqlcmd &= " and MDate >= '" & DateTime2String_Date(Str_DateFrom) & "' and MDate <= '" & DateTime2String_Date(Str_DateTo) & "'"
+            sqlcmd &= " and MDate >= '" & DateTime2String_Date(dDateFrom) & "' and MDate <= '" & DateTime2String_Date(dDateTo) & "'"
         End If
         ' Index 0 of the time range combo adds no time bounds.
         If BpDataCondition1.CB_TimeRange.SelectedIndex <> 0 Then
-            sqlcmd &= " and MTime >= '" & DateTime2String_Time(Str_TimeFrom) & "' and MTime <= '" & DateTime2String_Time(Str_TimeTo) & "'"
+            sqlcmd &= " and MTime >= '" & DateTime2String_Time(dTimeFrom) & "' and MTime <= '" & DateTime2String_Time(dTimeTo) & "'"
         End If
         sqlcmd &= " and PMeterSlotType != " & MeterSlotType.Lancet
 
@@ -129,9 +129,9 @@ Public Class ThermoDataList
 
     Private Sub ThermoDataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ThermoDataGridView1.CellDoubleClick
         If e.RowIndex >= 0 Then
-            Dim BpDEF As New ThermoResultEditForm(ThermoDataGridView1.Rows(e.RowIndex))
-            BpDEF.ShowDialog()
-            BpDEF.Dispose()
+            Dim EditForm As New ThermoResultEditForm(ThermoDataGridView1.Rows(e.RowIndex))
+            EditForm.ShowDialog()
+            EditForm.Dispose()
         End If
         ' Runs after any double-click, including on the header row (RowIndex -1), so edits made in
         ' the dialog show at once.
@@ -180,17 +180,17 @@ Public Class ThermoDataList
 
             If ExportDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 sExFName = ExportDlg.tb_Path.Text
-                ' bFlag is true only for a name ending ".csv". A ".txt" file gets comma-separated
+                ' bExCSV is true only for a name ending ".csv". A ".txt" file gets comma-separated
                 ' fields, quoted where they hold a comma, and a ".csv" file gets tab-separated fields
                 ' each wrapped as ="..." so a spreadsheet keeps them as literal text.
-                Dim bFlag As Boolean = sExFName.EndsWith(".csv")
+                Dim bExCSV As Boolean = sExFName.EndsWith(".csv")
                 ' AndAlso binds tighter than OrElse, so this reads (non-empty and ends ".csv") or
                 ' (non-empty and ends ".txt"). The match is case-sensitive, and a name shorter
                 ' than four characters makes Substring throw, which the outer Catch reports as
                 ' Export_Fail.
                 If sExFName <> String.Empty AndAlso sExFName.Substring(sExFName.Length - 4, 4) = ".csv" OrElse sExFName <> String.Empty AndAlso sExFName.Substring(sExFName.Length - 4, 4) = ".txt" Then
                     '標題
-                    If bFlag = False Then
+                    If bExCSV = False Then
                         sDelimiter = ","
 
                         strLine = hUserID & sDelimiter & hUserName & sDelimiter & hDate & sDelimiter & hTime & sDelimiter & hThermo & sDelimiter & hNote
