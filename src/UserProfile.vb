@@ -327,19 +327,19 @@ Public Class UserProfile
     ''' flag. If IsInteger passes but neither holds, it shows MSG_Integer and returns False. If
     ''' IsInteger fails, it returns False with no message from here.
     ''' </summary>
-    Private Function check_intFloat(ByVal p As String, ByVal p_2 As Integer) As Boolean
-        Dim bRangeError As Boolean = PublicFunction.checkUnit_Decimal(p, p_2)
-        Dim bInt As Boolean = False
-        Dim bShowMsg_Decimal As Boolean = False
+    Private Function check_intFloat(ByVal sValue As String, ByVal iType As Integer) As Boolean
+        Dim bUnitAccepts As Boolean = PublicFunction.checkUnit_Decimal(sValue, iType)
+        Dim bNumber As Boolean = False
+        Dim bInteger As Boolean = False
 
-        bInt = PublicFunction.IsInteger(p, bShowMsg_Decimal)
+        bNumber = PublicFunction.IsInteger(sValue, bInteger)
 
-        If bInt Then
-            If bRangeError Then
+        If bNumber Then
+            If bUnitAccepts Then
                 Return True
             End If
 
-            If Not bShowMsg_Decimal Then
+            If Not bInteger Then
                 MessageBox.Show(MainForm.Default.rm.GetString("MSG_Integer"), MainForm.APP_Title)
                 Return False
             Else
@@ -396,25 +396,25 @@ Public Class UserProfile
         Dim bValidation As Boolean = True
 
         If dataGridView1.Rows.Count > 0 Then
-            Dim actualSpeed As String = e.FormattedValue.ToString.Trim()
-            If PublicFunction.IsNumeric(actualSpeed) Then
+            Dim sValue As String = e.FormattedValue.ToString.Trim()
+            If PublicFunction.IsNumeric(sValue) Then
                 Dim s As Double
                 ' The number is parsed with the invariant culture, so here only a dot counts as
                 ' the decimal separator.
-                If Not Double.TryParse(actualSpeed, Globalization.NumberStyles.Any, Globalization.NumberFormatInfo.InvariantInfo, s) Then
+                If Not Double.TryParse(sValue, Globalization.NumberStyles.Any, Globalization.NumberFormatInfo.InvariantInfo, s) Then
                     MessageBox.Show(MainForm.Default.rm.GetString("MSG_Numeric"), MainForm.APP_Title)
                     bValidation = False
                 End If
 
                 If bValidation Then
-                    If Not PublicFunction.CheckTypeAndRange2(actualSpeed, 0, 999) Then
+                    If Not PublicFunction.CheckTypeAndRange2(sValue, 0, 999) Then
                         MessageBox.Show(MainForm.Default.rm.GetString("MSG_Value_0To999"), MainForm.APP_Title)
                         bValidation = False
                     End If
                 End If
 
                 If bValidation Then
-                    If Not check_intFloat(actualSpeed, Convert.ToInt32(dataGridView1.Item(0, e.RowIndex).Tag.ToString)) Then
+                    If Not check_intFloat(sValue, Convert.ToInt32(dataGridView1.Item(0, e.RowIndex).Tag.ToString)) Then
                         bValidation = False
                     End If
                 End If
