@@ -408,9 +408,9 @@ Public Class SoftwareSet
             Exit Sub
         End If
 
-        Dim bTmp As Boolean
-        bTmp = PublicFunction.SaveUserProfile(dt)
-        If bTmp Then
+        Dim bSaved As Boolean
+        bSaved = PublicFunction.SaveUserProfile(dt)
+        If bSaved Then
             MsgBox(MainForm.rm.GetString("SoftwareSet_SaveOK"), MsgBoxStyle.OkOnly, MainForm.APP_Title)
 
             ' Settings are changed only after the profile save succeeds. Names with no matching
