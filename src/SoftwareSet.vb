@@ -408,9 +408,9 @@ Public Class SoftwareSet
             Exit Sub
         End If
 
-        Dim bTmp As Boolean
-        bTmp = PublicFunction.SaveUserProfile(dt)
-        If bTmp Then
+        Dim bSaved As Boolean
+        bSaved = PublicFunction.SaveUserProfile(dt)
+        If bSaved Then
             MsgBox(MainForm.rm.GetString("SoftwareSet_SaveOK"), MsgBoxStyle.OkOnly, MainForm.APP_Title)
 
             ' Settings are changed only after the profile save succeeds. Names with no matching
@@ -524,7 +524,6 @@ Public Class SoftwareSet
     End Sub
 
     Private Sub LastColumnComboSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim currentcell As Point = Me.dataGridView1.CurrentCellAddress
         Dim sendingCombo As DataGridViewComboBoxEditingControl = TryCast(sender, DataGridViewComboBoxEditingControl)
 
         Dim dt As DataTable = PublicFunction.getSoftwareSettingSupportUnit(GetDBData.MeasureType.Date_Format)

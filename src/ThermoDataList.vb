@@ -36,8 +36,8 @@ Public Class ThermoDataList
     End Sub
 
     Private Sub setToolTip()
-        TT_BPDataList.SetToolTip(PB_OK, MainForm.Default.rm.GetString("Button_Query"))
-        TT_BPDataList.SetToolTip(PB_Export, MainForm.Default.rm.GetString("Button_Export"))
+        TT_ThermoDataList.SetToolTip(PB_OK, MainForm.Default.rm.GetString("Button_Query"))
+        TT_ThermoDataList.SetToolTip(PB_Export, MainForm.Default.rm.GetString("Button_Export"))
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -51,21 +51,21 @@ Public Class ThermoDataList
             Exit Sub
         End If
         Cursor = Cursors.WaitCursor
-        BPDataGridView1.Rows.Clear()
+        ThermoDataGridView1.Rows.Clear()
         ' Columns are rebuilt on every call so header text follows the current resources and the
         ' unit setting.
-        BPDataGridView1.Columns.Clear()
-        BPDataGridView1.Visible = bShow
-        Dim Str_DateFrom As Date
-        Dim Str_DateTo As Date
-        Dim Str_TimeFrom As Date
-        Dim Str_TimeTo As Date
+        ThermoDataGridView1.Columns.Clear()
+        ThermoDataGridView1.Visible = bShow
+        Dim dDateFrom As Date
+        Dim dDateTo As Date
+        Dim dTimeFrom As Date
+        Dim dTimeTo As Date
 
-        Str_DateFrom = BpDataCondition1.DTP_BGFrom.Value.Date
-        Str_DateTo = BpDataCondition1.DTP_BGTo.Value.Date
+        dDateFrom = BpDataCondition1.DTP_BGFrom.Value.Date
+        dDateTo = BpDataCondition1.DTP_BGTo.Value.Date
 
-        Str_TimeFrom = BpDataCondition1.DateTimePicker1.Value
-        Str_TimeTo = BpDataCondition1.DateTimePicker2.Value
+        dTimeFrom = BpDataCondition1.DateTimePicker1.Value
+        dTimeTo = BpDataCondition1.DateTimePicker2.Value
 
         hUserID = MainForm.Default.rm.GetString("UserProfile_UserID") 'userid
         hUserName = MainForm.Default.rm.GetString("UserName") 'user_name
@@ -74,30 +74,30 @@ Public Class ThermoDataList
         hThermo = MainForm.Default.rm.GetString("DownLoad_DataGridView_Value") & "(" & getUnitString(My.Settings.SThermoUnit) & ")"
         hNote = MainForm.Default.rm.GetString("Note")
 
-        BPDataGridView1.Columns.Add("MR_Date", hDate)
-        BPDataGridView1.Columns.Add("MR_Time", hTime)
-        BPDataGridView1.Columns.Add("MR_Value1", hThermo)
-        BPDataGridView1.Columns.Add("MR_Note", hNote)
+        ThermoDataGridView1.Columns.Add("MR_Date", hDate)
+        ThermoDataGridView1.Columns.Add("MR_Time", hTime)
+        ThermoDataGridView1.Columns.Add("MR_Value1", hThermo)
+        ThermoDataGridView1.Columns.Add("MR_Note", hNote)
 
 
-        BPDataGridView1.Columns("MR_Date").DefaultCellStyle.Format = getOSDateFormat()
-        BPDataGridView1.Columns("MR_Time").DefaultCellStyle.Format = getOSTimeFormat()
-        BPDataGridView1.Columns("MR_Date").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
-        BPDataGridView1.Columns("MR_Time").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
+        ThermoDataGridView1.Columns("MR_Date").DefaultCellStyle.Format = getOSDateFormat()
+        ThermoDataGridView1.Columns("MR_Time").DefaultCellStyle.Format = getOSTimeFormat()
+        ThermoDataGridView1.Columns("MR_Date").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
+        ThermoDataGridView1.Columns("MR_Time").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
 
 
         ' The user number is read from the profile at query time, while UserID and UserName are
         ' fixed when the control is built. Results come newest first.
-        Dim sqlcmd As String = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and PParasType = " & 2
-        ' When the range value is 99, no date bounds are added and all dates are listed.
-        If Convert.ToInt16(BpDataCondition1.CB_DataRange.SelectedValue) <> 99 Then
-            sqlcmd &= " and MDate >= '" & DateTime2String_Date(Str_DateFrom) & "' and MDate <= '" & DateTime2String_Date(Str_DateTo) & "'"
+        Dim sqlcmd As String = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and PParasType = " & ParasType.IRT
+        ' When the range value is All, no date bounds are added and all dates are listed.
+        If Convert.ToInt16(BpDataCondition1.CB_DataRange.SelectedValue) <> DateRange.All Then
+            sqlcmd &= " and MDate >= '" & DateTime2String_Date(dDateFrom) & "' and MDate <= '" & DateTime2String_Date(dDateTo) & "'"
         End If
         ' Index 0 of the time range combo adds no time bounds.
-        If Convert.ToInt16(BpDataCondition1.CB_TimeRange.SelectedIndex) <> 0 Then
-            sqlcmd &= " and MTime >= '" & DateTime2String_Time(Str_TimeFrom) & "' and MTime <= '" & DateTime2String_Time(Str_TimeTo) & "'"
+        If BpDataCondition1.CB_TimeRange.SelectedIndex <> 0 Then
+            sqlcmd &= " and MTime >= '" & DateTime2String_Time(dTimeFrom) & "' and MTime <= '" & DateTime2String_Time(dTimeTo) & "'"
         End If
-        sqlcmd &= " and PMeterSlotType != " & 3
+        sqlcmd &= " and PMeterSlotType != " & MeterSlotType.Lancet
 
         sqlcmd &= " Order by MDate Desc,MTime Desc"
 
@@ -118,20 +118,20 @@ Public Class ThermoDataList
                 str_Value = ThermoValueTransfer(Convert.ToSingle(rgData("PValue1")), getMeterRound(rgData("MeterNo").ToString(), Convert.ToInt16(rgData("PParasType").ToString()))).ToString()
                 str_Note = rgData("Note").ToString()
 
-                BPDataGridView1.Rows.Add(str_Date, str_Time, str_Value, str_Note)
+                ThermoDataGridView1.Rows.Add(str_Date, str_Time, str_Value, str_Note)
                 ' The row's Tag holds the record's AutoNo as a string, and the whole row goes to
                 ' the edit form on double-click.
-                BPDataGridView1.Rows(BPDataGridView1.Rows.Count - 1).Tag = rgData("AutoNo").ToString
+                ThermoDataGridView1.Rows(ThermoDataGridView1.Rows.Count - 1).Tag = rgData("AutoNo").ToString
             Next
         End If
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub BPDataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles BPDataGridView1.CellDoubleClick
+    Private Sub ThermoDataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ThermoDataGridView1.CellDoubleClick
         If e.RowIndex >= 0 Then
-            Dim BpDEF As New ThermoResultEditForm1(BPDataGridView1.Rows(e.RowIndex))
-            BpDEF.ShowDialog()
-            BpDEF.Dispose()
+            Dim EditForm As New ThermoResultEditForm(ThermoDataGridView1.Rows(e.RowIndex))
+            EditForm.ShowDialog()
+            EditForm.Dispose()
         End If
         ' Runs after any double-click, including on the header row (RowIndex -1), so edits made in
         ' the dialog show at once.
@@ -180,33 +180,33 @@ Public Class ThermoDataList
 
             If ExportDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 sExFName = ExportDlg.tb_Path.Text
-                ' bFlag is true only for a name ending ".csv". A ".txt" file gets comma-separated
+                ' bExCSV is true only for a name ending ".csv". A ".txt" file gets comma-separated
                 ' fields, quoted where they hold a comma, and a ".csv" file gets tab-separated fields
                 ' each wrapped as ="..." so a spreadsheet keeps them as literal text.
-                Dim bFlag As Boolean = sExFName.EndsWith(".csv")
+                Dim bExCSV As Boolean = sExFName.EndsWith(".csv")
                 ' AndAlso binds tighter than OrElse, so this reads (non-empty and ends ".csv") or
                 ' (non-empty and ends ".txt"). The match is case-sensitive, and a name shorter
                 ' than four characters makes Substring throw, which the outer Catch reports as
                 ' Export_Fail.
                 If sExFName <> String.Empty AndAlso sExFName.Substring(sExFName.Length - 4, 4) = ".csv" OrElse sExFName <> String.Empty AndAlso sExFName.Substring(sExFName.Length - 4, 4) = ".txt" Then
                     '標題
-                    If bFlag = False Then
+                    If bExCSV = False Then
                         sDelimiter = ","
 
                         strLine = hUserID & sDelimiter & hUserName & sDelimiter & hDate & sDelimiter & hTime & sDelimiter & hThermo & sDelimiter & hNote
 
                         strExportContent += strLine + Environment.NewLine '換行
                         '內容資料
-                        For k As Integer = 0 To BPDataGridView1.RowCount - 1
+                        For k As Integer = 0 To ThermoDataGridView1.RowCount - 1
                             strLine = String.Empty
                             strLine += CsvField(UserID) & sDelimiter
                             strLine += CsvField(UserName) & sDelimiter
-                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Date").Value.ToString) & sDelimiter
-                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Time").Value.ToString) & sDelimiter
-                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Value1").Value.ToString) & sDelimiter
+                            strLine += CsvField(ThermoDataGridView1.Rows(k).Cells("MR_Date").Value.ToString) & sDelimiter
+                            strLine += CsvField(ThermoDataGridView1.Rows(k).Cells("MR_Time").Value.ToString) & sDelimiter
+                            strLine += CsvField(ThermoDataGridView1.Rows(k).Cells("MR_Value1").Value.ToString) & sDelimiter
                             ' Notes are trimmed and CRLFs become spaces so each reading stays on
                             ' one output line.
-                            strLine += CsvField(BPDataGridView1.Rows(k).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " "))
+                            strLine += CsvField(ThermoDataGridView1.Rows(k).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " "))
 
                             strExportContent += strLine + Environment.NewLine '換行
                         Next
@@ -218,14 +218,14 @@ Public Class ThermoDataList
 
                         strExportContent += strLine + Environment.NewLine '換行
 
-                        For k As Integer = 0 To BPDataGridView1.RowCount - 1
+                        For k As Integer = 0 To ThermoDataGridView1.RowCount - 1
                             strLine = String.Empty
                             strLine += "=""" & UserID & """" & sDelimiter
                             strLine += "=""" & UserName & """" & sDelimiter
-                            strLine += "=""" & BPDataGridView1.Rows(k).Cells("MR_Date").Value.ToString & """" & sDelimiter
-                            strLine += "=""" & BPDataGridView1.Rows(k).Cells("MR_Time").Value.ToString & """" & sDelimiter
-                            strLine += "=""" & BPDataGridView1.Rows(k).Cells("MR_Value1").Value.ToString & """" & sDelimiter
-                            strLine += "=""" & BPDataGridView1.Rows(k).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " ") & """" & sDelimiter
+                            strLine += "=""" & ThermoDataGridView1.Rows(k).Cells("MR_Date").Value.ToString & """" & sDelimiter
+                            strLine += "=""" & ThermoDataGridView1.Rows(k).Cells("MR_Time").Value.ToString & """" & sDelimiter
+                            strLine += "=""" & ThermoDataGridView1.Rows(k).Cells("MR_Value1").Value.ToString & """" & sDelimiter
+                            strLine += "=""" & ThermoDataGridView1.Rows(k).Cells("MR_Note").Value.ToString.Trim.Replace(vbCrLf, " ") & """" & sDelimiter
 
                             strExportContent += strLine + Environment.NewLine '換行
                         Next
