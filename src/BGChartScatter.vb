@@ -123,12 +123,12 @@ Public Class BGChartScatter
         panel1.Controls.Clear()
         Dim sShowPara1 As String = PublicFunction.getParasTypeName2(0, Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
 
-        Dim fTarget_Min As Single = 0.0F
-        Dim fTarget_Max As Single = 0.0F
+        Dim fTarget_Upper As Single = 0.0F
+        Dim fTarget_Lower As Single = 0.0F
 
         ' Both bounds start at 0 before getTarget is called for the selected type; the result is
         ' drawn as the target band on every view.
-        PublicFunction.getTarget(fTarget_Min, fTarget_Max, Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
+        PublicFunction.getTarget(fTarget_Upper, fTarget_Lower, Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
 
 
         Dim LT As PCLinkMSChart.LinearTrend
@@ -154,7 +154,7 @@ Public Class BGChartScatter
 
                 LT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
                 LT.setShowP1Para = sShowPara1
-                LT.setPara1TargetRange(fTarget_Min, fTarget_Max, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
+                LT.setPara1TargetRange(fTarget_Upper, fTarget_Lower, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
                 ' Types 0 to 6 each have a case; any other value, including 99, runs no ExeQuery,
                 ' though the chart is still added and shown.
                 Select Case (Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
@@ -207,7 +207,7 @@ Public Class BGChartScatter
                 LByT.TimeStyle = MPTimeTrendEnum.Average
                 LByT.setShowAverage = MainForm.Default.rm.GetString("RAVG")
 
-                LByT.setPara1TargetRange(fTarget_Min, fTarget_Max, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
+                LByT.setPara1TargetRange(fTarget_Upper, fTarget_Lower, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
                 Select Case (Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
                     Case 0
                         If My.Settings.GlucoseUnit = 1 Then
@@ -265,7 +265,7 @@ Public Class BGChartScatter
                 LByW.setShowAverage = MainForm.Default.rm.GetString("RAVG")
 
 
-                LByW.setPara1TargetRange(fTarget_Min, fTarget_Max, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
+                LByW.setPara1TargetRange(fTarget_Upper, fTarget_Lower, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
 
                 Select Case (Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
                     Case 0
