@@ -405,15 +405,15 @@ Public Class BGPrintReport
         Dim Min4 As String  '最低
         Dim AVG4 As String  '平均
         Dim SD4 As String  '標準
-        Dim T_iGeneral As Integer
-        Dim AllGeneralCount As Integer = 0
+        Dim iAllCount As Integer
+        Dim iBandCount As Integer = 0
 
         PublicFunction.MPreportValue(findData, rTarget, lTarget, N1, AVG1, Max1, Min1, SD1, N2, AVG2, Max2, Min2, SD2, N3, AVG3, Max3, Min3, SD3, N4, AVG4, Max4, Min4, SD4)
 
         ' Convert.ToInt32 on a string needs a whole number, so a count such as "20.0" throws
         ' FormatException here.
-        T_iGeneral = Convert.ToInt32(N1)
-        AllGeneralCount = Convert.ToInt32(N1)
+        iAllCount = Convert.ToInt32(N1)
+        iBandCount = Convert.ToInt32(N1)
         ' Single.Parse with the invariant format reads a dot as the decimal point and, under
         ' the default style, a comma as a group separator. MPreportValue must therefore
         ' produce dot-decimal strings, because "12,5" would be read as 125.
@@ -422,31 +422,31 @@ Public Class BGPrintReport
         rpt.SetParameterValue("Max1", Single.Parse(Max1, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Min1", Single.Parse(Min1, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("SD1", Single.Parse(SD1, Globalization.CultureInfo.InvariantCulture.NumberFormat))
-        ' T_iGeneral stays at N1 for all four percentages and only the second argument
+        ' iAllCount stays at N1 for all four percentages and only the second argument
         ' changes. P1 pairs N1 with itself, and P2 to P4 pair N1 with N2, N3 and N4. With N1 =
         ' 20 and N3 = 5, P3 comes from PercentValue(20, 5).
-        rpt.SetParameterValue("P1", Teldalor.PublicFunction.PercentValue(T_iGeneral, AllGeneralCount))
-        AllGeneralCount = Convert.ToInt32(N2)
+        rpt.SetParameterValue("P1", Teldalor.PublicFunction.PercentValue(iAllCount, iBandCount))
+        iBandCount = Convert.ToInt32(N2)
         rpt.SetParameterValue("N2", Single.Parse(N2, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("AVG2", Single.Parse(AVG2, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Max2", Single.Parse(Max2, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Min2", Single.Parse(Min2, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("SD2", Single.Parse(SD2, Globalization.CultureInfo.InvariantCulture.NumberFormat))
-        rpt.SetParameterValue("P2", Teldalor.PublicFunction.PercentValue(T_iGeneral, AllGeneralCount))
-        AllGeneralCount = Convert.ToInt32(N3)
+        rpt.SetParameterValue("P2", Teldalor.PublicFunction.PercentValue(iAllCount, iBandCount))
+        iBandCount = Convert.ToInt32(N3)
         rpt.SetParameterValue("N3", Single.Parse(N3, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("AVG3", Single.Parse(AVG3, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Max3", Single.Parse(Max3, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Min3", Single.Parse(Min3, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("SD3", Single.Parse(SD3, Globalization.CultureInfo.InvariantCulture.NumberFormat))
-        rpt.SetParameterValue("P3", Teldalor.PublicFunction.PercentValue(T_iGeneral, AllGeneralCount))
-        AllGeneralCount = Convert.ToInt32(N4)
+        rpt.SetParameterValue("P3", Teldalor.PublicFunction.PercentValue(iAllCount, iBandCount))
+        iBandCount = Convert.ToInt32(N4)
         rpt.SetParameterValue("N4", Single.Parse(N4, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("AVG4", Single.Parse(AVG4, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Max4", Single.Parse(Max4, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Min4", Single.Parse(Min4, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("SD4", Single.Parse(SD4, Globalization.CultureInfo.InvariantCulture.NumberFormat))
-        rpt.SetParameterValue("P4", Teldalor.PublicFunction.PercentValue(T_iGeneral, AllGeneralCount))
+        rpt.SetParameterValue("P4", Teldalor.PublicFunction.PercentValue(iAllCount, iBandCount))
 
         rpt.SetParameterValue("TID", (MainForm.Default.rm.GetString("UserProfile_UserID")))
         If showName Then
