@@ -53,11 +53,11 @@ Public Class BGDataList
         BGDataGridView1.Columns.Clear()
         BGDataGridView1.Visible = bShow
         Dim DFrom, DTo As Date
-        Dim iSlotTpye As Integer
+        Dim iSlotType As Integer
         Dim selectSql As String
         DFrom = BgDataCondition1.DTP_BGFrom.Value.Date
         DTo = BgDataCondition1.DTP_BGTo.Value.Date
-        iSlotTpye = Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
+        iSlotType = Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
 
         hUserID = MainForm.rm.GetString("UserProfile_UserID")
         hUserName = MainForm.rm.GetString("UserName")
@@ -100,7 +100,7 @@ Public Class BGDataList
         End If
 
         ' A selected value of 99 means no slot filter.
-        If iSlotTpye <> 99 Then
+        If iSlotType <> 99 Then
             selectSql = selectSql & " and PMeterSlotType = " & Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
         End If
         selectSql = selectSql & " and PMeterSlotType != " & 3
