@@ -78,7 +78,7 @@ Public Class BGChartScatter
         ' 99 means all meal slots; the same value is passed to setSlotisAll on each chart.
         Dim nMeterSlotType As Integer = Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
         Dim sWhere As String = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString _
-            & " and (PParasType = 3 or PParasType = " & 0 & ")"
+            & " and (PParasType = 3 or PParasType = " & ParasType.MP & ")"
 
         If (Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue) <> 99) Then
             ' 99 means all types; otherwise the combo value goes through DB_MP_Convert2_DLL before
@@ -96,7 +96,7 @@ Public Class BGChartScatter
             sWhere = sWhere & " and PMeterSlotType = " & Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
         End If
         ' Slot 3 is always left out, so choosing slot 3 in the slot filter returns no rows.
-        sWhere = sWhere & " and PMeterSlotType != " & 3
+        sWhere = sWhere & " and PMeterSlotType != " & MeterSlotType.QC
         ' Date then time ascending; the whole-range case below takes the first and last rows as
         ' the chart bounds.
         sWhere &= " Order by MDate Asc,MTime Asc"

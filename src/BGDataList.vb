@@ -89,7 +89,7 @@ Public Class BGDataList
         BGDataGridView1.Columns("MR_Date").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
         BGDataGridView1.Columns("MR_Time").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
 
-        selectSql = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and (PParasType = 3 or PParasType = " & 0 & ")"
+        selectSql = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and (PParasType = 3 or PParasType = " & ParasType.MP & ")"
         ' A selected value of 99 means no measurement-type filter.
         If Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue) <> 99 Then
             selectSql = selectSql & " and PParasSubType = " & DB_MP_Convert2_DLL(Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
@@ -103,7 +103,7 @@ Public Class BGDataList
         If iSlotType <> 99 Then
             selectSql = selectSql & " and PMeterSlotType = " & Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
         End If
-        selectSql = selectSql & " and PMeterSlotType != " & 3
+        selectSql = selectSql & " and PMeterSlotType != " & MeterSlotType.QC
         selectSql = selectSql & " Order by MDate Desc,MTime Desc"
         Dim dt As DataTable
         dt = findData_MResult(selectSql)
@@ -146,7 +146,7 @@ Public Class BGDataList
                 _slot = MeterSlotType2Lang(Convert.ToInt16(dr("PMeterSlotType")))
                 _Note = dr("Note").ToString
                 ' Slot type 3 is kept out of the grid both here and in the query.
-                If Convert.ToInt16(dr("PMeterSlotType")) <> 3 Then
+                If Convert.ToInt16(dr("PMeterSlotType")) <> MeterSlotType.QC Then
                     BGDataGridView1.Rows.Add(_date, _time, _ParasType, _Value1, _Value2, _slot, dr("PMeterSlotType").ToString, _Note)
                     ' The row just added is always the last one. AutoNo is stored as the record
                     ' key.

@@ -45,7 +45,7 @@ Public Class BGPrintReport
             slotNum = CInt(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
 
             ' Every query is limited to the current profile's UserNo and to PParasType 0 or 3.
-            findString = " where UserNo = " & (dr_Now_UserProfile("UserNo").ToString()) & " and (PParasType = 3 or PParasType = " & 0 & ")"
+            findString = " where UserNo = " & (dr_Now_UserProfile("UserNo").ToString()) & " and (PParasType = 3 or PParasType = " & ParasType.MP & ")"
             ' A selected value of 99 leaves this filter out. The same 99 rule applies to the
             ' date range and slot filters below.
             If (CShort(BgDataCondition1.cb_MP_Type.SelectedValue) <> 99) Then
@@ -65,7 +65,7 @@ Public Class BGPrintReport
             End If
 
             ' Slot type 3 is left out whatever slot is chosen.
-            findString = findString & " and PMeterSlotType != " & 3
+            findString = findString & " and PMeterSlotType != " & MeterSlotType.QC
 
             ' The order chosen here decides which end of findData holds the earliest date in
             ' the block below.
@@ -310,7 +310,7 @@ Public Class BGPrintReport
         If findData IsNot Nothing Then
             For Each row As DataRow In findData.Rows
                 ' Rows with slot type 3 are skipped here as well, matching the query.
-                If Convert.ToInt16(row("PMeterSlotType")) <> 3 Then
+                If Convert.ToInt16(row("PMeterSlotType")) <> MeterSlotType.QC Then
                     Dim strDate As String = String.Empty
                     Dim strTime As String = String.Empty
                     Dim strParaType As String = String.Empty
