@@ -56,7 +56,7 @@ Public Class BGChartScatter
         Next
 
         ' check date
-        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99) Then
+        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All) Then
             ' A value of 99 means the whole date range; the pickers are only checked when a
             ' concrete range is chosen.
             If checkTimeRange(BgDataCondition1.DTP_BGFrom.Value.Date, BgDataCondition1.DTP_BGTo.Value.Date) = False Then
@@ -86,13 +86,13 @@ Public Class BGChartScatter
             sWhere = sWhere & " and PParasSubType = " & DB_MP_Convert2_DLL(Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
         End If
 
-        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99) Then
+        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All) Then
             ' Dates are compared as text with both ends inclusive; this only filters correctly if
             ' DateTime2String_Date gives text whose order matches date order.
             sWhere = sWhere & " and MDate >= '" & DateTime2String_Date(d1) & "'" _
                  & " and MDate <= '" + DateTime2String_Date(d2) & "'"
         End If
-        If (Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue) <> 99) Then
+        If (Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue) <> MeterSlotType.All) Then
             sWhere = sWhere & " and PMeterSlotType = " & Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
         End If
         ' Slot 3 is always left out, so choosing slot 3 in the slot filter returns no rows.
@@ -103,7 +103,7 @@ Public Class BGChartScatter
         ' 從 資料庫抓出 資料  轉成 stTOchart
         Dim dt As DataTable = PublicFunction.findData_MResult(sWhere)
         'check and reset the dTimeRange
-        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) = 99) Then
+        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) = DateRange.All) Then
             ' With the whole range, the bounds come from the data; with no rows the last month up
             ' to now is shown. AddMonths clamps the day, so on March 31 d1 becomes the last day of
             ' February. Unlike the picker dates, these keep the time of day.

@@ -38,7 +38,7 @@ Public Class BGDataList
         bIsShowMessageBox = False
         Me.Focus()
         ' A selected value of 99 skips the date filter, and with it this range check.
-        If Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99 Then
+        If Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All Then
             If Not checkTimeRange(BgDataCondition1.DTP_BGFrom.Value.Date, BgDataCondition1.DTP_BGTo.Value.Date) Then
                 MessageBox.Show(MainForm.rm.GetString("DateRangeWrong"), MainForm.APP_Title)
                 BGDataGridView1.Rows.Clear()
@@ -95,12 +95,12 @@ Public Class BGDataList
             selectSql = selectSql & " and PParasSubType = " & DB_MP_Convert2_DLL(Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
         End If
 
-        If Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99 Then
+        If Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All Then
             selectSql = selectSql & " and MDate >= '" & DateTime2String_Date(DFrom) & "' and MDate <= '" & DateTime2String_Date(DTo) & "'"
         End If
 
         ' A selected value of 99 means no slot filter.
-        If iSlotType <> 99 Then
+        If iSlotType <> MeterSlotType.All Then
             selectSql = selectSql & " and PMeterSlotType = " & Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
         End If
         selectSql = selectSql & " and PMeterSlotType != " & MeterSlotType.QC

@@ -54,13 +54,13 @@ Public Class BGPrintReport
                 findString = findString & " and PParasSubType = " & DB_MP_Convert2_DLL(CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
             End If
 
-            If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99) Then
+            If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All) Then
                 ' MDate is compared as text, so the stored dates and DateTime2String_Date must
                 ' share one format for the range to take in the right rows.
                 findString = findString + " and MDate >= '" + DateTime2String_Date(FromTime) + "' and MDate <= '" + DateTime2String_Date(ToTime) + "'"
             End If
 
-            If CInt(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue) <> 99 Then
+            If CInt(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue) <> MeterSlotType.All Then
                 findString = findString & " and PMeterSlotType = " & CInt(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
             End If
 
@@ -81,7 +81,7 @@ Public Class BGPrintReport
             ' by old2new decides whether row 0 or the last row holds the earliest MDate. With
             ' no rows the window falls back to the last month up to now, and Date.Now keeps
             ' its time of day, unlike the picker values taken with .Date.
-            If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) = 99) Then
+            If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) = DateRange.All) Then
                 If findData.Rows.Count > 0 Then
                     If old2new = True Then
                         FromTime = string2DateTime_Date(findData.Rows(0)("Mdate").ToString)
@@ -271,7 +271,7 @@ Public Class BGPrintReport
         Me.Focus()
         ' The date pickers are checked only when a date range is chosen. A value of 99 ignores
         ' them.
-        If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99) Then
+        If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All) Then
             If checkTimeRange(BgDataCondition1.DTP_BGFrom.Value.Date, BgDataCondition1.DTP_BGTo.Value.Date) = False Then
                 MessageBox.Show(MainForm.Default.rm.GetString("DateRangeWrong"), MainForm.APP_Title)
                 Return
