@@ -152,7 +152,7 @@ Public Class BGChartScatter
                 LT.setSlotName(New String() {MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC")})
                 LT.setHiLoName(New String() {MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi")})
 
-                LT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
+                LT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
                 LT.setShowP1Para = sShowPara1
                 LT.setPara1TargetRange(fTarget_Upper, fTarget_Lower, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
                 ' Types 0 to 6 each have a case; any other value, including 99, runs no ExeQuery,
@@ -200,7 +200,7 @@ Public Class BGChartScatter
                 LByT.setSlotisAll(nMeterSlotType)
                 LByT.setSlotName(New String() {MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC")})
                 LByT.setHiLoName(New String() {MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi")})
-                LByT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
+                LByT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
                 LByT.setShowP1Para = sShowPara1
 
                 ' This view plots the average of the readings at each time.
@@ -258,7 +258,7 @@ Public Class BGChartScatter
                 LByW.setSlotisAll(nMeterSlotType)
                 LByW.setSlotName(New String() {MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC")})
                 LByW.setHiLoName(New String() {MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi")})
-                LByW.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
+                LByW.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
                 LByW.setShowP1Para = sShowPara1
 
 

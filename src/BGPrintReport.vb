@@ -119,7 +119,7 @@ Public Class BGPrintReport
                     LT.Para1MaxRecordCountByDate = LTS.i1DayMaxCount
                     LT.setSlotName(MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC"))
                     LT.setHiLoName(MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi"))
-                    LT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
+                    LT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
                     LT.setShowP1Para = ParasName
                     LT.setPara1TargetRange(uppTarget, lowTarget, ParasName + " " + MainForm.Default.rm.GetString("TargetRange"))
                     ' Values 0 to 6 pick the parameter. Any other value, including 99, runs no
@@ -164,7 +164,7 @@ Public Class BGPrintReport
                     LTbyTime.setSlotisAll(slotNum)
                     LTbyTime.setSlotName(MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC"))
                     LTbyTime.setHiLoName(MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi"))
-                    LTbyTime.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
+                    LTbyTime.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
                     LTbyTime.setShowP1Para = ParasName
                     LTbyTime.TimeStyle = MPTimeTrendEnum.A_T
                     LTbyTime.setShowAverage = MainForm.Default.rm.GetString("RAVG")
@@ -220,7 +220,7 @@ Public Class BGPrintReport
                     LTbyWeek.setSlotisAll(slotNum)
                     LTbyWeek.setSlotName(MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC"))
                     LTbyWeek.setHiLoName(MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi"))
-                    LTbyWeek.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
+                    LTbyWeek.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
                     LTbyWeek.setShowP1Para = ParasName
                     LTbyWeek.setShowAverage = MainForm.Default.rm.GetString("RAVG")
                     LTbyWeek.setPara1TargetRange(uppTarget, lowTarget, ParasName + " " + MainForm.Default.rm.GetString("TargetRange"))

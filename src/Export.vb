@@ -97,7 +97,7 @@ Public Class Export
         Me.sfd_FileName.Filter = "text file (*.txt)|*.txt|csv file (*.csv)|*.csv"
         ' FilterIndex counts from 1, so 2 picks the csv entry.
         Me.sfd_FileName.FilterIndex = 2  ' 選單縮選，以.csv格式為預設顯示
-        Me.sfd_FileName.InitialDirectory = Application.StartupPath.ToString() ' 設定固定路徑
+        Me.sfd_FileName.InitialDirectory = Application.StartupPath ' 設定固定路徑
         Me.sfd_FileName.DefaultExt = "csv" ' 設定存檔預設副檔名
         Me.sfd_FileName.AddExtension = True
         Me.sfd_FileName.RestoreDirectory = True
