@@ -32,7 +32,7 @@ Public Class BGPrintReport
     ''' </summary>
     Public Function getChart(ByRef findData As DataTable, ByVal old2new As Boolean) As Byte()
         Dim Record2CarolChartMP As Record2CarolChart = New Record2CarolChart
-        Dim jpgByteArray As Byte() = Nothing
+        Dim chartImage As Byte() = Nothing
         Try
             Dim FromTime As Date
             Dim ToTime As Date
@@ -108,7 +108,7 @@ Public Class BGPrintReport
             PublicFunction.getTarget(uppTarget, lowTarget, CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
 
             ' Index 0 draws a trend over dates, 1 by time of day and 2 by weekday. Any other
-            ' index leaves jpgByteArray as Nothing.
+            ' index leaves chartImage as Nothing.
             Select Case BgDataCondition1.ChartGroupComboBox1.ComboBox1.SelectedIndex
                 Case 0
                     Dim LT As LinearTrend = New LinearTrend(MainForm.sDateFormat, MainForm.sTimeFormat, MainForm.MSChart_color)
@@ -156,7 +156,7 @@ Public Class BGPrintReport
                             LT.ExeQuery(LTParaEnum.BA, FromTime, ToTime, MPUnitEnum.BA_Unit, unit, True)
                     End Select
                     LT.showChart()
-                    jpgByteArray = LT.getImage
+                    chartImage = LT.getImage
                 Case 1
                     Dim LTbyTime As LinearTrendByTime = New LinearTrendByTime(MainForm.sDateFormat, MainForm.sTimeFormat, MainForm.MSChart_color)
                     LTbyTime.Location = New Point(3, 3)
@@ -201,7 +201,7 @@ Public Class BGPrintReport
                     End Select
 
                     LTbyTime.showChart()
-                    jpgByteArray = LTbyTime.getImage
+                    chartImage = LTbyTime.getImage
                 Case 2
                     ' Built as WeekDay_2 through WeekDay_7 followed by WeekDay_1, and
                     ' setWeekList receives the names in this order.
@@ -254,9 +254,9 @@ Public Class BGPrintReport
                     End Select
 
                     LTbyWeek.showChart()
-                    jpgByteArray = LTbyWeek.getImage
+                    chartImage = LTbyWeek.getImage
             End Select
-            Return jpgByteArray
+            Return chartImage
         Catch ex As Exception
             MessageBox.Show(ex.Message)
             Return Nothing
