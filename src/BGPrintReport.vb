@@ -379,7 +379,7 @@ Public Class BGPrintReport
 
         ' The upper (True) and lower (False) target bounds go to MPreportValue as numbers, and
         ' go unchanged to the report parameters below.
-        Dim rTarget As Double = Convert.ToDouble(getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True))
+        Dim uTarget As Double = Convert.ToDouble(getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True))
 
         Dim lTarget As Double = Convert.ToDouble(getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), False))
         rpt.SetParameterValue("UTraget", (getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True)))
@@ -408,7 +408,7 @@ Public Class BGPrintReport
         Dim iAllCount As Integer
         Dim iBandCount As Integer = 0
 
-        PublicFunction.MPreportValue(findData, rTarget, lTarget, N1, AVG1, Max1, Min1, SD1, N2, AVG2, Max2, Min2, SD2, N3, AVG3, Max3, Min3, SD3, N4, AVG4, Max4, Min4, SD4)
+        PublicFunction.MPreportValue(findData, uTarget, lTarget, N1, AVG1, Max1, Min1, SD1, N2, AVG2, Max2, Min2, SD2, N3, AVG3, Max3, Min3, SD3, N4, AVG4, Max4, Min4, SD4)
 
         ' Convert.ToInt32 on a string needs a whole number, so a count such as "20.0" throws
         ' FormatException here.
