@@ -56,7 +56,7 @@ Public Class BGChartScatter
         Next
 
         ' check date
-        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99) Then
+        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All) Then
             ' A value of 99 means the whole date range; the pickers are only checked when a
             ' concrete range is chosen.
             If checkTimeRange(BgDataCondition1.DTP_BGFrom.Value.Date, BgDataCondition1.DTP_BGTo.Value.Date) = False Then
@@ -78,7 +78,7 @@ Public Class BGChartScatter
         ' 99 means all meal slots; the same value is passed to setSlotisAll on each chart.
         Dim nMeterSlotType As Integer = Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
         Dim sWhere As String = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString _
-            & " and (PParasType = 3 or PParasType = " & 0 & ")"
+            & " and (PParasType = 3 or PParasType = " & ParasType.MP & ")"
 
         If (Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue) <> 99) Then
             ' 99 means all types; otherwise the combo value goes through DB_MP_Convert2_DLL before
@@ -86,24 +86,24 @@ Public Class BGChartScatter
             sWhere = sWhere & " and PParasSubType = " & DB_MP_Convert2_DLL(Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
         End If
 
-        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99) Then
+        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All) Then
             ' Dates are compared as text with both ends inclusive; this only filters correctly if
             ' DateTime2String_Date gives text whose order matches date order.
             sWhere = sWhere & " and MDate >= '" & DateTime2String_Date(d1) & "'" _
                  & " and MDate <= '" + DateTime2String_Date(d2) & "'"
         End If
-        If (Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue) <> 99) Then
+        If (Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue) <> MeterSlotType.All) Then
             sWhere = sWhere & " and PMeterSlotType = " & Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
         End If
         ' Slot 3 is always left out, so choosing slot 3 in the slot filter returns no rows.
-        sWhere = sWhere & " and PMeterSlotType != " & 3
+        sWhere = sWhere & " and PMeterSlotType != " & MeterSlotType.QC
         ' Date then time ascending; the whole-range case below takes the first and last rows as
         ' the chart bounds.
         sWhere &= " Order by MDate Asc,MTime Asc"
         ' 從 資料庫抓出 資料  轉成 stTOchart
         Dim dt As DataTable = PublicFunction.findData_MResult(sWhere)
         'check and reset the dTimeRange
-        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) = 99) Then
+        If (Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) = DateRange.All) Then
             ' With the whole range, the bounds come from the data; with no rows the last month up
             ' to now is shown. AddMonths clamps the day, so on March 31 d1 becomes the last day of
             ' February. Unlike the picker dates, these keep the time of day.
@@ -123,12 +123,12 @@ Public Class BGChartScatter
         panel1.Controls.Clear()
         Dim sShowPara1 As String = PublicFunction.getParasTypeName2(0, Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
 
-        Dim fTarget_Min As Single = 0.0F
-        Dim fTarget_Max As Single = 0.0F
+        Dim fTarget_Upper As Single = 0.0F
+        Dim fTarget_Lower As Single = 0.0F
 
         ' Both bounds start at 0 before getTarget is called for the selected type; the result is
         ' drawn as the target band on every view.
-        PublicFunction.getTarget(fTarget_Min, fTarget_Max, Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
+        PublicFunction.getTarget(fTarget_Upper, fTarget_Lower, Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
 
 
         Dim LT As PCLinkMSChart.LinearTrend
@@ -152,9 +152,9 @@ Public Class BGChartScatter
                 LT.setSlotName(New String() {MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC")})
                 LT.setHiLoName(New String() {MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi")})
 
-                LT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
+                LT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
                 LT.setShowP1Para = sShowPara1
-                LT.setPara1TargetRange(fTarget_Min, fTarget_Max, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
+                LT.setPara1TargetRange(fTarget_Upper, fTarget_Lower, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
                 ' Types 0 to 6 each have a case; any other value, including 99, runs no ExeQuery,
                 ' though the chart is still added and shown.
                 Select Case (Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
@@ -200,14 +200,14 @@ Public Class BGChartScatter
                 LByT.setSlotisAll(nMeterSlotType)
                 LByT.setSlotName(New String() {MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC")})
                 LByT.setHiLoName(New String() {MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi")})
-                LByT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
+                LByT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
                 LByT.setShowP1Para = sShowPara1
 
                 ' This view plots the average of the readings at each time.
                 LByT.TimeStyle = MPTimeTrendEnum.Average
                 LByT.setShowAverage = MainForm.Default.rm.GetString("RAVG")
 
-                LByT.setPara1TargetRange(fTarget_Min, fTarget_Max, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
+                LByT.setPara1TargetRange(fTarget_Upper, fTarget_Lower, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
                 Select Case (Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
                     Case 0
                         If My.Settings.GlucoseUnit = 1 Then
@@ -258,14 +258,14 @@ Public Class BGChartScatter
                 LByW.setSlotisAll(nMeterSlotType)
                 LByW.setSlotName(New String() {MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC")})
                 LByW.setHiLoName(New String() {MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi")})
-                LByW.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
+                LByW.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, sShowPara1 & " (" & sUnit & ")", 0, 0, 0, 0)
                 LByW.setShowP1Para = sShowPara1
 
 
                 LByW.setShowAverage = MainForm.Default.rm.GetString("RAVG")
 
 
-                LByW.setPara1TargetRange(fTarget_Min, fTarget_Max, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
+                LByW.setPara1TargetRange(fTarget_Upper, fTarget_Lower, sShowPara1 & " " & MainForm.Default.rm.GetString("TargetRange"))
 
                 Select Case (Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
                     Case 0

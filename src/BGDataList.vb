@@ -38,7 +38,7 @@ Public Class BGDataList
         bIsShowMessageBox = False
         Me.Focus()
         ' A selected value of 99 skips the date filter, and with it this range check.
-        If Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99 Then
+        If Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All Then
             If Not checkTimeRange(BgDataCondition1.DTP_BGFrom.Value.Date, BgDataCondition1.DTP_BGTo.Value.Date) Then
                 MessageBox.Show(MainForm.rm.GetString("DateRangeWrong"), MainForm.APP_Title)
                 BGDataGridView1.Rows.Clear()
@@ -53,11 +53,11 @@ Public Class BGDataList
         BGDataGridView1.Columns.Clear()
         BGDataGridView1.Visible = bShow
         Dim DFrom, DTo As Date
-        Dim iSlotTpye As Integer
+        Dim iSlotType As Integer
         Dim selectSql As String
         DFrom = BgDataCondition1.DTP_BGFrom.Value.Date
         DTo = BgDataCondition1.DTP_BGTo.Value.Date
-        iSlotTpye = Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
+        iSlotType = Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
 
         hUserID = MainForm.rm.GetString("UserProfile_UserID")
         hUserName = MainForm.rm.GetString("UserName")
@@ -89,21 +89,21 @@ Public Class BGDataList
         BGDataGridView1.Columns("MR_Date").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
         BGDataGridView1.Columns("MR_Time").DefaultCellStyle.FormatProvider = MainForm.OriginalCulture
 
-        selectSql = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and (PParasType = 3 or PParasType = " & 0 & ")"
+        selectSql = " where UserNo = " & dr_Now_UserProfile("UserNo").ToString & " and (PParasType = 3 or PParasType = " & ParasType.MP & ")"
         ' A selected value of 99 means no measurement-type filter.
         If Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue) <> 99 Then
             selectSql = selectSql & " and PParasSubType = " & DB_MP_Convert2_DLL(Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
         End If
 
-        If Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99 Then
+        If Convert.ToInt16(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All Then
             selectSql = selectSql & " and MDate >= '" & DateTime2String_Date(DFrom) & "' and MDate <= '" & DateTime2String_Date(DTo) & "'"
         End If
 
         ' A selected value of 99 means no slot filter.
-        If iSlotTpye <> 99 Then
+        If iSlotType <> MeterSlotType.All Then
             selectSql = selectSql & " and PMeterSlotType = " & Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
         End If
-        selectSql = selectSql & " and PMeterSlotType != " & 3
+        selectSql = selectSql & " and PMeterSlotType != " & MeterSlotType.QC
         selectSql = selectSql & " Order by MDate Desc,MTime Desc"
         Dim dt As DataTable
         dt = findData_MResult(selectSql)
@@ -146,7 +146,7 @@ Public Class BGDataList
                 _slot = MeterSlotType2Lang(Convert.ToInt16(dr("PMeterSlotType")))
                 _Note = dr("Note").ToString
                 ' Slot type 3 is kept out of the grid both here and in the query.
-                If Convert.ToInt16(dr("PMeterSlotType")) <> 3 Then
+                If Convert.ToInt16(dr("PMeterSlotType")) <> MeterSlotType.QC Then
                     BGDataGridView1.Rows.Add(_date, _time, _ParasType, _Value1, _Value2, _slot, dr("PMeterSlotType").ToString, _Note)
                     ' The row just added is always the last one. AutoNo is stored as the record
                     ' key.

@@ -32,7 +32,7 @@ Public Class BGPrintReport
     ''' </summary>
     Public Function getChart(ByRef findData As DataTable, ByVal old2new As Boolean) As Byte()
         Dim Record2CarolChartMP As Record2CarolChart = New Record2CarolChart
-        Dim jpgByteArray As Byte() = Nothing
+        Dim chartImage As Byte() = Nothing
         Try
             Dim FromTime As Date
             Dim ToTime As Date
@@ -45,7 +45,7 @@ Public Class BGPrintReport
             slotNum = CInt(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
 
             ' Every query is limited to the current profile's UserNo and to PParasType 0 or 3.
-            findString = " where UserNo = " & (dr_Now_UserProfile("UserNo").ToString()) & " and (PParasType = 3 or PParasType = " & 0 & ")"
+            findString = " where UserNo = " & (dr_Now_UserProfile("UserNo").ToString()) & " and (PParasType = 3 or PParasType = " & ParasType.MP & ")"
             ' A selected value of 99 leaves this filter out. The same 99 rule applies to the
             ' date range and slot filters below.
             If (CShort(BgDataCondition1.cb_MP_Type.SelectedValue) <> 99) Then
@@ -54,18 +54,18 @@ Public Class BGPrintReport
                 findString = findString & " and PParasSubType = " & DB_MP_Convert2_DLL(CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
             End If
 
-            If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99) Then
+            If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All) Then
                 ' MDate is compared as text, so the stored dates and DateTime2String_Date must
                 ' share one format for the range to take in the right rows.
                 findString = findString + " and MDate >= '" + DateTime2String_Date(FromTime) + "' and MDate <= '" + DateTime2String_Date(ToTime) + "'"
             End If
 
-            If CInt(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue) <> 99 Then
+            If CInt(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue) <> MeterSlotType.All Then
                 findString = findString & " and PMeterSlotType = " & CInt(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
             End If
 
             ' Slot type 3 is left out whatever slot is chosen.
-            findString = findString & " and PMeterSlotType != " & 3
+            findString = findString & " and PMeterSlotType != " & MeterSlotType.QC
 
             ' The order chosen here decides which end of findData holds the earliest date in
             ' the block below.
@@ -81,7 +81,7 @@ Public Class BGPrintReport
             ' by old2new decides whether row 0 or the last row holds the earliest MDate. With
             ' no rows the window falls back to the last month up to now, and Date.Now keeps
             ' its time of day, unlike the picker values taken with .Date.
-            If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) = 99) Then
+            If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) = DateRange.All) Then
                 If findData.Rows.Count > 0 Then
                     If old2new = True Then
                         FromTime = string2DateTime_Date(findData.Rows(0)("Mdate").ToString)
@@ -108,7 +108,7 @@ Public Class BGPrintReport
             PublicFunction.getTarget(uppTarget, lowTarget, CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
 
             ' Index 0 draws a trend over dates, 1 by time of day and 2 by weekday. Any other
-            ' index leaves jpgByteArray as Nothing.
+            ' index leaves chartImage as Nothing.
             Select Case BgDataCondition1.ChartGroupComboBox1.ComboBox1.SelectedIndex
                 Case 0
                     Dim LT As LinearTrend = New LinearTrend(MainForm.sDateFormat, MainForm.sTimeFormat, MainForm.MSChart_color)
@@ -119,7 +119,7 @@ Public Class BGPrintReport
                     LT.Para1MaxRecordCountByDate = LTS.i1DayMaxCount
                     LT.setSlotName(MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC"))
                     LT.setHiLoName(MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi"))
-                    LT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
+                    LT.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
                     LT.setShowP1Para = ParasName
                     LT.setPara1TargetRange(uppTarget, lowTarget, ParasName + " " + MainForm.Default.rm.GetString("TargetRange"))
                     ' Values 0 to 6 pick the parameter. Any other value, including 99, runs no
@@ -156,7 +156,7 @@ Public Class BGPrintReport
                             LT.ExeQuery(LTParaEnum.BA, FromTime, ToTime, MPUnitEnum.BA_Unit, unit, True)
                     End Select
                     LT.showChart()
-                    jpgByteArray = LT.getImage
+                    chartImage = LT.getImage
                 Case 1
                     Dim LTbyTime As LinearTrendByTime = New LinearTrendByTime(MainForm.sDateFormat, MainForm.sTimeFormat, MainForm.MSChart_color)
                     LTbyTime.Location = New Point(3, 3)
@@ -164,7 +164,7 @@ Public Class BGPrintReport
                     LTbyTime.setSlotisAll(slotNum)
                     LTbyTime.setSlotName(MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC"))
                     LTbyTime.setHiLoName(MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi"))
-                    LTbyTime.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
+                    LTbyTime.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
                     LTbyTime.setShowP1Para = ParasName
                     LTbyTime.TimeStyle = MPTimeTrendEnum.A_T
                     LTbyTime.setShowAverage = MainForm.Default.rm.GetString("RAVG")
@@ -201,7 +201,7 @@ Public Class BGPrintReport
                     End Select
 
                     LTbyTime.showChart()
-                    jpgByteArray = LTbyTime.getImage
+                    chartImage = LTbyTime.getImage
                 Case 2
                     ' Built as WeekDay_2 through WeekDay_7 followed by WeekDay_1, and
                     ' setWeekList receives the names in this order.
@@ -220,7 +220,7 @@ Public Class BGPrintReport
                     LTbyWeek.setSlotisAll(slotNum)
                     LTbyWeek.setSlotName(MainForm.Default.rm.GetString("Gen"), MainForm.Default.rm.GetString("AC"), MainForm.Default.rm.GetString("PC"))
                     LTbyWeek.setHiLoName(MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi"))
-                    LTbyWeek.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
+                    LTbyWeek.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, 0, 0, 0, 0, ParasName & " (" + unit + ")", 0, 0, 0, 0)
                     LTbyWeek.setShowP1Para = ParasName
                     LTbyWeek.setShowAverage = MainForm.Default.rm.GetString("RAVG")
                     LTbyWeek.setPara1TargetRange(uppTarget, lowTarget, ParasName + " " + MainForm.Default.rm.GetString("TargetRange"))
@@ -254,9 +254,9 @@ Public Class BGPrintReport
                     End Select
 
                     LTbyWeek.showChart()
-                    jpgByteArray = LTbyWeek.getImage
+                    chartImage = LTbyWeek.getImage
             End Select
-            Return jpgByteArray
+            Return chartImage
         Catch ex As Exception
             MessageBox.Show(ex.Message)
             Return Nothing
@@ -271,7 +271,7 @@ Public Class BGPrintReport
         Me.Focus()
         ' The date pickers are checked only when a date range is chosen. A value of 99 ignores
         ' them.
-        If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) <> 99) Then
+        If (CShort(BgDataCondition1.CB_Date_Range.SelectedValue) <> DateRange.All) Then
             If checkTimeRange(BgDataCondition1.DTP_BGFrom.Value.Date, BgDataCondition1.DTP_BGTo.Value.Date) = False Then
                 MessageBox.Show(MainForm.Default.rm.GetString("DateRangeWrong"), MainForm.APP_Title)
                 Return
@@ -310,7 +310,7 @@ Public Class BGPrintReport
         If findData IsNot Nothing Then
             For Each row As DataRow In findData.Rows
                 ' Rows with slot type 3 are skipped here as well, matching the query.
-                If Convert.ToInt16(row("PMeterSlotType")) <> 3 Then
+                If Convert.ToInt16(row("PMeterSlotType")) <> MeterSlotType.QC Then
                     Dim strDate As String = String.Empty
                     Dim strTime As String = String.Empty
                     Dim strParaType As String = String.Empty
@@ -379,7 +379,7 @@ Public Class BGPrintReport
 
         ' The upper (True) and lower (False) target bounds go to MPreportValue as numbers, and
         ' go unchanged to the report parameters below.
-        Dim rTarget As Double = Convert.ToDouble(getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True))
+        Dim uTarget As Double = Convert.ToDouble(getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True))
 
         Dim lTarget As Double = Convert.ToDouble(getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), False))
         rpt.SetParameterValue("UTraget", (getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True)))
@@ -405,15 +405,15 @@ Public Class BGPrintReport
         Dim Min4 As String  '最低
         Dim AVG4 As String  '平均
         Dim SD4 As String  '標準
-        Dim T_iGeneral As Integer
-        Dim AllGeneralCount As Integer = 0
+        Dim iAllCount As Integer
+        Dim iBandCount As Integer = 0
 
-        PublicFunction.MPreportValue(findData, rTarget, lTarget, N1, AVG1, Max1, Min1, SD1, N2, AVG2, Max2, Min2, SD2, N3, AVG3, Max3, Min3, SD3, N4, AVG4, Max4, Min4, SD4)
+        PublicFunction.MPreportValue(findData, uTarget, lTarget, N1, AVG1, Max1, Min1, SD1, N2, AVG2, Max2, Min2, SD2, N3, AVG3, Max3, Min3, SD3, N4, AVG4, Max4, Min4, SD4)
 
         ' Convert.ToInt32 on a string needs a whole number, so a count such as "20.0" throws
         ' FormatException here.
-        T_iGeneral = Convert.ToInt32(N1)
-        AllGeneralCount = Convert.ToInt32(N1)
+        iAllCount = Convert.ToInt32(N1)
+        iBandCount = Convert.ToInt32(N1)
         ' Single.Parse with the invariant format reads a dot as the decimal point and, under
         ' the default style, a comma as a group separator. MPreportValue must therefore
         ' produce dot-decimal strings, because "12,5" would be read as 125.
@@ -422,31 +422,31 @@ Public Class BGPrintReport
         rpt.SetParameterValue("Max1", Single.Parse(Max1, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Min1", Single.Parse(Min1, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("SD1", Single.Parse(SD1, Globalization.CultureInfo.InvariantCulture.NumberFormat))
-        ' T_iGeneral stays at N1 for all four percentages and only the second argument
+        ' iAllCount stays at N1 for all four percentages and only the second argument
         ' changes. P1 pairs N1 with itself, and P2 to P4 pair N1 with N2, N3 and N4. With N1 =
         ' 20 and N3 = 5, P3 comes from PercentValue(20, 5).
-        rpt.SetParameterValue("P1", Teldalor.PublicFunction.PercentValue(T_iGeneral, AllGeneralCount))
-        AllGeneralCount = Convert.ToInt32(N2)
+        rpt.SetParameterValue("P1", Teldalor.PublicFunction.PercentValue(iAllCount, iBandCount))
+        iBandCount = Convert.ToInt32(N2)
         rpt.SetParameterValue("N2", Single.Parse(N2, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("AVG2", Single.Parse(AVG2, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Max2", Single.Parse(Max2, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Min2", Single.Parse(Min2, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("SD2", Single.Parse(SD2, Globalization.CultureInfo.InvariantCulture.NumberFormat))
-        rpt.SetParameterValue("P2", Teldalor.PublicFunction.PercentValue(T_iGeneral, AllGeneralCount))
-        AllGeneralCount = Convert.ToInt32(N3)
+        rpt.SetParameterValue("P2", Teldalor.PublicFunction.PercentValue(iAllCount, iBandCount))
+        iBandCount = Convert.ToInt32(N3)
         rpt.SetParameterValue("N3", Single.Parse(N3, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("AVG3", Single.Parse(AVG3, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Max3", Single.Parse(Max3, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Min3", Single.Parse(Min3, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("SD3", Single.Parse(SD3, Globalization.CultureInfo.InvariantCulture.NumberFormat))
-        rpt.SetParameterValue("P3", Teldalor.PublicFunction.PercentValue(T_iGeneral, AllGeneralCount))
-        AllGeneralCount = Convert.ToInt32(N4)
+        rpt.SetParameterValue("P3", Teldalor.PublicFunction.PercentValue(iAllCount, iBandCount))
+        iBandCount = Convert.ToInt32(N4)
         rpt.SetParameterValue("N4", Single.Parse(N4, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("AVG4", Single.Parse(AVG4, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Max4", Single.Parse(Max4, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("Min4", Single.Parse(Min4, Globalization.CultureInfo.InvariantCulture.NumberFormat))
         rpt.SetParameterValue("SD4", Single.Parse(SD4, Globalization.CultureInfo.InvariantCulture.NumberFormat))
-        rpt.SetParameterValue("P4", Teldalor.PublicFunction.PercentValue(T_iGeneral, AllGeneralCount))
+        rpt.SetParameterValue("P4", Teldalor.PublicFunction.PercentValue(iAllCount, iBandCount))
 
         rpt.SetParameterValue("TID", (MainForm.Default.rm.GetString("UserProfile_UserID")))
         If showName Then
