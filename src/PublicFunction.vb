@@ -543,31 +543,31 @@ Friend NotInheritable Class PublicFunction
 #Region "GetData"
 
     Friend Shared Function getSoftwareSetting_ALL() As DataTable
-        Return GDBD_1.getSoftwareSettingALL
+        Return DBData.getSoftwareSettingALL
     End Function
 
     Friend Shared Function getLanguageName_ALL() As DataTable
-        Return GDBD_1.getLanguageNameALL
+        Return DBData.getLanguageNameALL
     End Function
 
     Friend Shared Function getUserProfile_ALL() As DataTable
-        Return GDBD_1.getUserProfileALL
+        Return DBData.getUserProfileALL
     End Function
 
     Friend Shared Function getSoftwareSettingSupportUnit(ByVal Type As GetDBData.MeasureType) As DataTable
-        Return GDBD_1.getSoftwareSupportUnit(Type)
+        Return DBData.getSoftwareSupportUnit(Type)
     End Function
 
     Friend Shared Function getMeterInfo_ALL() As DataTable
-        Return GDBD_1.getMeterInfo
+        Return DBData.getMeterInfo
     End Function
 
     Friend Shared Function getMeterUnitShow(ByVal sMeterID As String) As DataTable
-        Return GDBD_1.getMeterInfo_UnitShow(sMeterID)
+        Return DBData.getMeterInfo_UnitShow(sMeterID)
     End Function
 
     Friend Shared Function SaveUserProfile(ByVal DT As DataTable) As Boolean
-        Dim bChange As Boolean = GDBD_1.EditUserProfile(DT)
+        Dim bChange As Boolean = DBData.EditUserProfile(DT)
 
         If bChange Then
             ' The reload uses the current profile's UserNo, whatever profile DT edited.
@@ -581,9 +581,9 @@ Friend NotInheritable Class PublicFunction
         ' The full user list is refreshed first. If the profile is then not found, the method
         ' returns False and dr_Now_UserProfile keeps its old row.
         dt_ALL_UserProfile = getUserProfile_ALL()
-        Dim tmp As DataRow = GDBD_1.getUserProfile(UserNo)
+        Dim tmp As DataRow = DBData.getUserProfile(UserNo)
         If tmp IsNot Nothing Then
-            dr_Now_UserProfile = GDBD_1.getUserProfile(UserNo)
+            dr_Now_UserProfile = DBData.getUserProfile(UserNo)
             Return True
         End If
         Return False
@@ -652,7 +652,7 @@ Friend NotInheritable Class PublicFunction
     End Function
 
     Friend Shared Function getUserProfile_Parameter_Range(ByVal UserID As String, ByVal iNo As Int32, ByVal p As Boolean) As String
-        Return GDBD_1.getUserProfile_Parameter_Range(UserID, iNo, p)
+        Return DBData.getUserProfile_Parameter_Range(UserID, iNo, p)
     End Function
 
     Friend Shared Function getProfileTypeName_BP(ByVal iType As Integer) As String
@@ -719,7 +719,7 @@ Friend NotInheritable Class PublicFunction
             Return MainForm.Default.rm.GetString("BPM")
         End If
 
-        Dim sDBName As String = GDBD_1.getUnitDBName(type)
+        Dim sDBName As String = DBData.getUnitDBName(type)
         Dim iUnit As Int32 = Convert.ToInt32(dr_Now_UserProfile(sDBName).ToString)
 
         sResult = getUnitString(iUnit)
@@ -771,13 +771,13 @@ Friend NotInheritable Class PublicFunction
 
 #Region "Add / Update'Function"
     Friend Shared Function addUserProfile(ByVal DT As DataTable) As Boolean
-        Dim bResult As Boolean = GDBD_1.InsertUserProfile(DT)
+        Dim bResult As Boolean = DBData.InsertUserProfile(DT)
 
         Return bResult
     End Function
     '增加參考值
     Friend Shared Function UpdateMResult(ByVal AutoNo As String, ByVal Note As String) As Boolean
-        Return GDBD_1.UpdateMResult(AutoNo, Note)
+        Return DBData.UpdateMResult(AutoNo, Note)
     End Function
 
     ''' <summary>
@@ -851,7 +851,7 @@ Friend NotInheritable Class PublicFunction
     ''' Shared instance behind every data method. As a shared field initializer it is created before
     ''' any shared member of the class is used.
     ''' </summary>
-    Private Shared GDBD_1 As GetDBData = New GetDBData
+    Private Shared DBData As GetDBData = New GetDBData
 
     ''' <summary>
     ''' Searches only the panel's direct children and returns the first control with that name. The
@@ -1129,7 +1129,7 @@ Friend NotInheritable Class PublicFunction
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function getUserCount() As Integer
-        Return GDBD_1.getUserCount
+        Return DBData.getUserCount
     End Function
 
 #Region "20070720 add"
@@ -1460,7 +1460,7 @@ Friend NotInheritable Class PublicFunction
     Friend Shared Function ifDataExist(ByVal item As DataRow, ByVal UserNo As String, ByVal MeterNo As String) As Boolean
         Dim bResult As Boolean = False
 
-        bResult = GDBD_1.ifDataExist(item, UserNo, MeterNo)
+        bResult = DBData.ifDataExist(item, UserNo, MeterNo)
 
         Return bResult
     End Function
@@ -1471,7 +1471,7 @@ Friend NotInheritable Class PublicFunction
     Friend Shared Function getMeterNo(ByVal sMeterID As String) As String
         Dim sResult As String = ""
 
-        Dim dt_MeterNo As DataTable = GDBD_1.getMeterInfoByMeterID(sMeterID)
+        Dim dt_MeterNo As DataTable = DBData.getMeterInfoByMeterID(sMeterID)
         For Each row As DataRow In dt_MeterNo.Rows
             sResult = row("AutoNo").ToString
             Exit For
@@ -1489,7 +1489,7 @@ Friend NotInheritable Class PublicFunction
         item("MeterNo") = MeterNo
         item("SaveDTime") = sNowTime
 
-        bResult = GDBD_1.Insert2DB(item)
+        bResult = DBData.Insert2DB(item)
 
         Return bResult
     End Function
@@ -1698,7 +1698,7 @@ Friend NotInheritable Class PublicFunction
     End Function
     Friend Shared Function findData_MResult(ByVal scmd As String) As DataTable
         'Fixed Bug 1354, Edit MeasureData PCBP+ Glucose not open Edit DataForm
-        Return GDBD_1.findData_MResult(scmd)
+        Return DBData.findData_MResult(scmd)
     End Function
 
     ''' <summary>
@@ -1861,11 +1861,11 @@ Friend NotInheritable Class PublicFunction
 #End Region
 
     Friend Shared Sub delMResultbyUserNo(ByVal UserNo As String)
-        GDBD_1.delMResultbyUserNo(UserNo)
+        DBData.delMResultbyUserNo(UserNo)
     End Sub
 
     Friend Shared Sub delUserProfile(ByVal UserNo As String)
-        GDBD_1.delUserProfile(UserNo)
+        DBData.delUserProfile(UserNo)
     End Sub
 
     ''' <summary>
@@ -1903,7 +1903,7 @@ Friend NotInheritable Class PublicFunction
         dt_tmp.Rows.Add("ConWay", dr_Now_UserProfile("ConWay").ToString)
         dt_tmp.Rows.Add("MeterComPort", dr_Now_UserProfile("MeterComPort").ToString)
 
-        Dim bChange As Boolean = GDBD_1.EditUserProfile(dt_tmp)
+        Dim bChange As Boolean = DBData.EditUserProfile(dt_tmp)
 
         If bChange Then
             bChange = update_Now_UserProfile(dr_Now_UserProfile("UserNo").ToString)
