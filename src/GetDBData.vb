@@ -432,27 +432,27 @@ Public Class GetDBData
     Private Function getDefault_UnitDBName(ByVal iType As Integer) As String
         Dim sDBName As String = String.Empty
         Select Case iType
-            Case 0
+            Case MeasureType.Glucose
                 sDBName = "Default_GlucoseUnit"
-            Case 1
+            Case MeasureType.Ketone
                 sDBName = "Default_KetoneUnit"
-            Case 2
+            Case MeasureType.CHOL
                 sDBName = "Default_CHOLUnit"
-            Case 3
+            Case MeasureType.UA
                 sDBName = "Default_UAUnit"
-            Case 4
+            Case MeasureType.Lactate
                 sDBName = "Default_LactateUnit"
-            Case 5
+            Case MeasureType.Hb
                 sDBName = "Default_HbUnit"
-            Case 6
+            Case MeasureType.HCT
                 sDBName = "Default_HCTUnit"
-            Case 7
+            Case MeasureType.BP
                 sDBName = "Default_BPUnit"
-            Case 8
+            Case MeasureType.Thermo
                 sDBName = "Default_IRTUnit"
-            Case 9
+            Case MeasureType.HeightUnit
                 sDBName = "Default_HeightUnit"
-            Case 10
+            Case MeasureType.WeightUnit
                 sDBName = "Default_WeightUnit"
             Case Else
                 sDBName = String.Empty

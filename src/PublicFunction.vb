@@ -203,7 +203,7 @@ Friend NotInheritable Class PublicFunction
         strResult = getUserProfileLoAndUp(iType, up_Low)
         If iType = DB_MPType.HCT_Primary Then
             Return dr_Now_UserProfile(strResult).ToString
-        ElseIf iType = 13 Then
+        ElseIf iType = GetDBData.MeasureType.BP_HR Then
             Return dr_Now_UserProfile(strResult).ToString
         ElseIf strResult <> String.Empty Then
             Select Case iType
@@ -221,8 +221,7 @@ Friend NotInheritable Class PublicFunction
                     strResult = sHBValueTransfer(Single.Parse(dr_Now_UserProfile(strResult).ToString), MeterRound.Round_4To5)
                 Case DB_MPType.IRT
                     strResult = sThermoValueTransfer(Single.Parse(dr_Now_UserProfile(strResult).ToString), MeterRound.Round_4To5)
-                ' 11 and 12 are systolic and diastolic in this numbering.
-                Case 11, 12
+                Case GetDBData.MeasureType.BP_Sys, GetDBData.MeasureType.BP_Dia
                     strResult = sBPValueTransfer(Single.Parse(dr_Now_UserProfile(strResult).ToString), MeterRound.Round_4To5)
             End Select
         Else
@@ -591,7 +590,7 @@ Friend NotInheritable Class PublicFunction
 
     ''' <summary>
     ''' Maps a type to the profile column that holds its lower target (loORup False) or upper
-    ''' target. Blood pressure here uses 11 for Sys, 12 for Dia and 13 for heart rate, not
+    ''' target. Blood pressure uses GetDBData.MeasureType (11 Sys, 12 Dia, 13 heart rate), not
     ''' DB_MPType.BP_Sys, BP_Dia and BP_HR (9, 10, 11). getUserProfil_TargerRange, checkUnit_Decimal
     ''' and ValueChangeByUnit use the same 11 to 13 numbering. An unknown type returns "".
     ''' </summary>
@@ -615,11 +614,11 @@ Friend NotInheritable Class PublicFunction
                     sResult = "TargetHCT_L"
                 Case DB_MPType.IRT
                     sResult = "TargetIRT_L"
-                Case 11
+                Case GetDBData.MeasureType.BP_Sys
                     sResult = "TargetSys_L"
-                Case 12
+                Case GetDBData.MeasureType.BP_Dia
                     sResult = "TargetDia_L"
-                Case 13
+                Case GetDBData.MeasureType.BP_HR
                     sResult = "TargetHR_L"
             End Select
         Else
@@ -640,11 +639,11 @@ Friend NotInheritable Class PublicFunction
                     sResult = "TargetHCT_U"
                 Case DB_MPType.IRT
                     sResult = "TargetIRT_U"
-                Case 11
+                Case GetDBData.MeasureType.BP_Sys
                     sResult = "TargetSys_U"
-                Case 12
+                Case GetDBData.MeasureType.BP_Dia
                     sResult = "TargetDia_U"
-                Case 13
+                Case GetDBData.MeasureType.BP_HR
                     sResult = "TargetHR_U"
             End Select
         End If
@@ -715,7 +714,7 @@ Friend NotInheritable Class PublicFunction
         ' Heart rate (13) has no unit column and always uses "BPM". The column value must parse as
         ' an integer UnitType, and an unmapped value gives "".
         Dim sResult As String = String.Empty
-        If type = 13 Then
+        If type = GetDBData.MeasureType.BP_HR Then
             Return MainForm.Default.rm.GetString("BPM")
         End If
 
@@ -1338,7 +1337,7 @@ Friend NotInheritable Class PublicFunction
         Dim s As String = ""
 
         Select Case ParaseType  ' 20070620 原為 Lib_Parameter1
-            Case 0  ' actFlag_MP     ' 20070620
+            Case ParasType.MP
                 Select Case Lib_Parameter2
                     Case 0
                         'Bloodsugar
@@ -1364,11 +1363,11 @@ Friend NotInheritable Class PublicFunction
                     Case Else
                         s = MainForm.Default.rm.GetString("MP")
                 End Select
-            Case 1  'actFlag_BP      ' 20070620
+            Case ParasType.BP
                 s = MainForm.Default.rm.GetString("BP")
-            Case 2  'actFlag_IRT     ' 20070620
+            Case ParasType.IRT
                 s = MainForm.Default.rm.GetString("Thermo")
-            Case 3 ' Check Is2in1
+            Case ParasType.Is2in1
                 s = MainForm.Default.rm.GetString("MPShow_Glucose")
         End Select
 
@@ -1388,7 +1387,7 @@ Friend NotInheritable Class PublicFunction
         Dim s As String = ""
 
         Select Case ParaseType  ' 20070620 原為 Lib_Parameter1
-            Case 0  ' actFlag_MP     ' 20070620
+            Case ParasType.MP
                 Select Case Lib_Parameter2
                     Case 0
                         'Bloodsugar
@@ -1414,11 +1413,11 @@ Friend NotInheritable Class PublicFunction
                     Case Else
                         s = MainForm.Default.rm.GetString("MP")
                 End Select
-            Case 1  'actFlag_BP      ' 20070620
+            Case ParasType.BP
                 s = MainForm.Default.rm.GetString("BP")
-            Case 2  'actFlag_IRT     ' 20070620
+            Case ParasType.IRT
                 s = MainForm.Default.rm.GetString("Thermo")
-            Case 3 ' Check Is2in1
+            Case ParasType.Is2in1
                 s = "2in1"
         End Select
 
@@ -1744,25 +1743,24 @@ Friend NotInheritable Class PublicFunction
     Friend Shared Function checkUnit_Decimal(ByVal sValue As String, ByVal iType As Int32) As Boolean
         ' Returns True when the type's display unit shows decimals. For whole-number units it
         ' returns True only when sValue contains no '.' or ','. Those units are mg/dL glucose and
-        ' CHOL, mmHg BP, HCT, heart rate 13 and unlisted types. The literals 1 and 32 are
-        ' UnitType.mgdL and UnitType.mmHg.
+        ' CHOL, mmHg BP, HCT, heart rate and unlisted types.
         Dim bResult As Boolean = False
         Select Case iType
             Case DB_MPType.Glucose
-                If My.Settings.GlucoseUnit <> 1 Then
+                If My.Settings.GlucoseUnit <> UnitType.mgdL Then
                     bResult = True
                 End If
             Case DB_MPType.CHOL
-                If My.Settings.CHOLUnit <> 1 Then
+                If My.Settings.CHOLUnit <> UnitType.mgdL Then
                     bResult = True
                 End If
-            Case 11, 12
-                If My.Settings.SBPUnit <> 32 Then
+            Case GetDBData.MeasureType.BP_Sys, GetDBData.MeasureType.BP_Dia
+                If My.Settings.SBPUnit <> UnitType.mmHg Then
                     bResult = True
                 End If
             Case DB_MPType.HB, DB_MPType.IRT, DB_MPType.Ketone, DB_MPType.Lactate, DB_MPType.UA
                 bResult = True
-            Case 13, DB_MPType.HCT_Primary
+            Case GetDBData.MeasureType.BP_HR, DB_MPType.HCT_Primary
                 bResult = False
         End Select
 
@@ -1846,13 +1844,13 @@ Friend NotInheritable Class PublicFunction
                     Dim tmp As Single = (Single.Parse(Value) - 32) * 5 / 9 * 10
                     sResult = tmp.ToString
                 End If
-            Case 11, 12
+            Case GetDBData.MeasureType.BP_Sys, GetDBData.MeasureType.BP_Dia
                 If My.Settings.SBPUnit = UnitType.mmHg Then
                     sResult = Value
                 ElseIf My.Settings.SBPUnit = UnitType.Kpa Then
                     sResult = (Single.Parse(Value) * 7.5F).ToString
                 End If
-            Case 13
+            Case GetDBData.MeasureType.BP_HR
                 sResult = Value
         End Select
         Return sResult

@@ -43,11 +43,11 @@ Public Class Record2CarolChart
             Dim listNum2 As New List(Of String)
             Dim listNum3 As New List(Of String)
             For Each dr As DataRow In findData.Rows
-                If Convert.ToInt16(dr("PMeterSlotType")) = 0 Then
+                If Convert.ToInt16(dr("PMeterSlotType")) = MeterSlotType.Gen Then
                     listNum1.Add(dr("MDate").ToString())
-                ElseIf Convert.ToInt16(dr("PMeterSlotType")) = 1 Then
+                ElseIf Convert.ToInt16(dr("PMeterSlotType")) = MeterSlotType.AC Then
                     listNum2.Add(dr("MDate").ToString())
-                ElseIf Convert.ToInt16(dr("PMeterSlotType")) = 2 Then
+                ElseIf Convert.ToInt16(dr("PMeterSlotType")) = MeterSlotType.PC Then
                     listNum3.Add(dr("MDate").ToString())
                 End If
             Next
@@ -70,7 +70,7 @@ Public Class Record2CarolChart
 
 
             For Each dr As DataRow In findData.Rows
-                If Convert.ToInt16(dr("PMeasuredStatus")) = 0 Then
+                If Convert.ToInt16(dr("PMeasuredStatus")) = MeasuredStatus.Normal Then
                     Dim st As New PCLinkMSChart.MPDataStruct
                     st.mDate = Teldalor.PublicFunction.DateFormat(dr("MDate").ToString, MainForm.sDateFormat)
                     st.mTime = Teldalor.PublicFunction.TimeFormat(dr("MTime").ToString, MainForm.sTimeFormat)
@@ -92,7 +92,7 @@ Public Class Record2CarolChart
                     If Convert.ToInt16(dr("SMeasuredStatus")) = 0 OrElse Convert.ToInt16(dr("SMeasuredStatus")) = 2 OrElse Convert.ToInt16(dr("SMeasuredStatus")) = 1 Then
                         PublicFunction.MP_Value(dr("MeterNo").ToString(), dr("SMPType").ToString(), dr("SValue1"), Convert.ToInt16(dr("PParasType").ToString()), SValue, SsUnit)
                         st.SValue = SValue
-                        st.sShowSName = PublicFunction.getParasTypeName(0, Convert.ToInt16(dr("SMPType")))
+                        st.sShowSName = PublicFunction.getParasTypeName(ParasType.MP, Convert.ToInt16(dr("SMPType")))
                         st.sShowSUnit = SsUnit
                     Else
                         st.SValue = Single.NaN
@@ -100,7 +100,7 @@ Public Class Record2CarolChart
                         st.sShowSUnit = String.Empty
                     End If
                     st.hasValue = True
-                    st.sShowPName = PublicFunction.getParasTypeName(0, Convert.ToInt16(dr("PParasSubType")))
+                    st.sShowPName = PublicFunction.getParasTypeName(ParasType.MP, Convert.ToInt16(dr("PParasSubType")))
                     st.sShowPUnit = PsUnit
 
                     ret.retList.Add(st)
@@ -120,7 +120,7 @@ Public Class Record2CarolChart
 
             Dim listNum1 As New List(Of String)
             For Each dr As DataRow In findData.Rows
-                If (Convert.ToInt16(dr("PMeterSlotType")) = 0) Then
+                If (Convert.ToInt16(dr("PMeterSlotType")) = MeterSlotType.Gen) Then
                     listNum1.Add(dr("MDate").ToString())
                 End If
             Next
@@ -152,7 +152,7 @@ Public Class Record2CarolChart
                     st.iSStatus = Convert.ToInt16(dr("SMeasuredStatus"))
                     SValue = PublicFunction.ThermoValueTransfer(Convert.ToSingle(dr("SValue1")), PublicFunction.getMeterRound(dr("MeterNo").ToString, Convert.ToInt16(dr("SMPType").ToString)))
                     SsUnit = PublicFunction.getUnitString(My.Settings.SThermoUnit)
-                    st.sShowSName = PublicFunction.getParasTypeName(2, Convert.ToInt16(dr("SMPType")))
+                    st.sShowSName = PublicFunction.getParasTypeName(ParasType.IRT, Convert.ToInt16(dr("SMPType")))
                     st.sShowSUnit = SsUnit
                 Else
                     st.iSStatus = -1
@@ -164,7 +164,7 @@ Public Class Record2CarolChart
                 st.PValue = PValue
                 st.SValue = SValue
                 st.hasValue = True
-                st.sShowPName = PublicFunction.getParasTypeName(2, Convert.ToInt16(dr("PParasSubType")))
+                st.sShowPName = PublicFunction.getParasTypeName(ParasType.IRT, Convert.ToInt16(dr("PParasSubType")))
                 st.sShowPUnit = PsUnit
                 ret.retList.Add(st)
             Next
@@ -181,7 +181,7 @@ Public Class Record2CarolChart
 
             Dim listNum1 As New List(Of String)
             For Each dr As DataRow In findData.Rows
-                If Convert.ToInt16(dr("PMeterSlotType")) = 0 Then
+                If Convert.ToInt16(dr("PMeterSlotType")) = MeterSlotType.Gen Then
                     listNum1.Add(dr("MDate").ToString())
                 End If
             Next
