@@ -37,7 +37,6 @@ Public Class GetDBData
             End If
             Dim ds As New DataSet
 
-            ds.Clear()
             da.Fill(ds)
             dt = ds.Tables(0)
         Finally
@@ -338,7 +337,6 @@ Public Class GetDBData
 
     Friend Function getLangResName(ByVal sLangCode As String) As String
         Dim sResult As String = String.Empty
-        Dim dtResult As New DataTable
         Dim str As String = "select LangResName from LanguageName where AutoNo = @AutoNo"
         Dim dt As DataTable
         dt = Connect2DB(str, New SQLiteParameter("@AutoNo", sLangCode))

@@ -309,9 +309,7 @@ Friend NotInheritable Class PublicFunction
         ' This branch uses plain ToString, so whole values print without ".0" (7 rather than 7.0),
         ' unlike the "f1" branch.
         If My.Settings.UAUnit = UnitType.mgdL Then
-
-            Dim tmp As Single = UAValueTransfer(value, meterRound)
-            Return tmp.ToString
+            Return UAValueTransfer(value, meterRound).ToString
         Else
             Return UAValueTransfer(value, meterRound).ToString("f1")
         End If
@@ -332,8 +330,7 @@ Friend NotInheritable Class PublicFunction
     Friend Shared Function sBPValueTransfer(ByVal value As Single, ByVal meterRound As MeterRound) As String
         ' As in sUAValueTransfer, the mmHg text has no fixed decimals, so 120 prints as "120".
         If My.Settings.SBPUnit = UnitType.mmHg Then
-            Dim tmpValue As Single = BPValueTransfer(value, meterRound)
-            Return tmpValue.ToString
+            Return BPValueTransfer(value, meterRound).ToString
         Else
             Return BPValueTransfer(value, meterRound).ToString("f1")
         End If
@@ -582,7 +579,7 @@ Friend NotInheritable Class PublicFunction
         dt_ALL_UserProfile = getUserProfile_ALL()
         Dim tmp As DataRow = DBData.getUserProfile(UserNo)
         If tmp IsNot Nothing Then
-            dr_Now_UserProfile = DBData.getUserProfile(UserNo)
+            dr_Now_UserProfile = tmp
             Return True
         End If
         Return False
@@ -860,7 +857,6 @@ Friend NotInheritable Class PublicFunction
     Public Shared Function GetFormControlByName(ByVal srcForm As TableLayoutPanel, ByVal strName As String) As DateTimePicker
         Dim intIndex As Integer = 0
 
-        intIndex = 0
         While intIndex < srcForm.Controls.Count
             If (srcForm.Controls(intIndex).Name = strName) Then
                 Return srcForm.Controls(intIndex)
@@ -1164,7 +1160,7 @@ Friend NotInheritable Class PublicFunction
     Public Shared Function getOSDateFormat() As String
         ' In a .NET custom format "/" stands for the culture's date separator; escaping it as "\/"
         ' keeps a literal slash.
-        Return MainForm.OriginalCulture.DateTimeFormat.ShortDatePattern.ToString.Replace("/", "\/")
+        Return MainForm.OriginalCulture.DateTimeFormat.ShortDatePattern.Replace("/", "\/")
     End Function
     '取得time HH:mm
     Public Shared Function getOSTimeFormat() As String
@@ -1269,7 +1265,6 @@ Friend NotInheritable Class PublicFunction
     Public Shared Function calStatistics(ByVal list As List(Of Single)) As Statistics
 
         Dim tmpResult As Statistics
-        Dim tmpNum As Single = 0
         Dim deviation As Double = 0
         Dim average As Single = 0 ' 總計
         Dim tmpdevi As Single = 0   ' 平均值
@@ -1278,8 +1273,6 @@ Friend NotInheritable Class PublicFunction
         tmpResult.MAX = 0
         tmpResult.MIN = 0
         tmpResult.STD = 0
-        '所有資料加總起來
-        Dim iTotal As Single = 0
 
         Try
 
@@ -1287,7 +1280,6 @@ Friend NotInheritable Class PublicFunction
                 list.Sort()
                 For Each value As Single In list
                     average += value
-                    iTotal += value
                     ' The running sum is rounded to one decimal after every addition, so the mean
                     ' comes from rounded totals. Adding 1.25 twice gives 1.3, then 2.6, so the
                     ' mean is 1.3 and not 1.25.
@@ -1302,8 +1294,7 @@ Friend NotInheritable Class PublicFunction
                 '=========================================
                 If list.Count > 1 Then
                     For Each value As Single In list
-                        tmpNum = value
-                        deviation += (tmpNum - tmpdevi) ^ 2
+                        deviation += (value - tmpdevi) ^ 2
                     Next
                     ' 標準差 = 開根號( (整體數值與平均值的差的平方總和) / (數值個數 - 1) )
                     deviation = Math.Sqrt(deviation / (list.Count - 1))
@@ -1587,7 +1578,7 @@ Friend NotInheritable Class PublicFunction
     Friend Shared Function MP_Value(ByVal sMeterNo As String, ByVal sBloodParameter2 As String, ByVal value As Object, ByVal MeterType As ParasType) As String
         'Get max Unit Setting
         Dim ReturnValueString As String = String.Empty
-        Select Case Convert.ToInt16(sBloodParameter2.ToString)
+        Select Case Convert.ToInt16(sBloodParameter2)
             Case 0 'Bloodsugar
                 ReturnValueString &= sBGValueTransfer(Convert.ToSingle(value), getMeterRound(sMeterNo, MeterType))
                 ReturnValueString &= " "
@@ -1628,7 +1619,7 @@ Friend NotInheritable Class PublicFunction
     ''' </summary>
     Friend Shared Sub MP_Value(ByVal sMeterNo As String, ByVal sBloodParameter2 As String, ByVal value As Object, ByVal MeterType As ParasType, ByRef refValue As Single, ByRef refUnit As String)
         'for export excel Ver4.1.28
-        Select Case Convert.ToInt16(sBloodParameter2.ToString)
+        Select Case Convert.ToInt16(sBloodParameter2)
             Case 0 'Bloodsugar
                 refValue = Convert.ToSingle(sBGValueTransfer(Convert.ToSingle(value), getMeterRound(sMeterNo, MeterType)))
                 refUnit = getUnitString(My.Settings.GlucoseUnit)
@@ -1827,7 +1818,7 @@ Friend NotInheritable Class PublicFunction
                 Dim tmp As Single = Single.Parse(Value) * 10
                 sResult = tmp.ToString
             Case DB_MPType.HCT_Primary
-                sResult = Value.ToString
+                sResult = Value
             Case DB_MPType.IRT
                 If My.Settings.SThermoUnit = UnitType.C Then
                     '未轉換前 37.2 * 101 =3744.72, 3744.7/101=37.1
@@ -2210,7 +2201,6 @@ Friend NotInheritable Class PublicFunction
 
 
         Dim BG As Single = 0 'Bloodsugar Value
-        Dim Unit As String = String.Empty
         Dim SourceColumn As String = "PValue" & PV
 
         Try
@@ -2301,7 +2291,6 @@ Friend NotInheritable Class PublicFunction
         tempTable.Columns.Add("MR_Value", GetType(System.Single))
 
         Dim Thermo As Single = 0 'Thermo Value
-        Dim Unit As String = String.Empty
 
         Try
             For Each row As DataRow In ReportTable.Rows

@@ -116,7 +116,6 @@ Public Class Record2CarolChart
         If findData Is Nothing = False Then
             Dim MaxValue As Integer = 0
             Dim st As PCLinkMSChart.MPDataStruct
-            Dim sShowUnit As String = String.Empty
 
             Dim listNum1 As New List(Of String)
             For Each dr As DataRow In findData.Rows
@@ -177,7 +176,6 @@ Public Class Record2CarolChart
         If findData Is Nothing = False Then
             Dim MaxValue As Integer = 0
             Dim st As PCLinkMSChart.BPDataStruct
-            Dim sShowUnit As String = String.Empty
 
             Dim listNum1 As New List(Of String)
             For Each dr As DataRow In findData.Rows
