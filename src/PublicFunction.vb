@@ -1266,8 +1266,8 @@ Friend NotInheritable Class PublicFunction
 
         Dim tmpResult As Statistics
         Dim deviation As Double = 0
-        Dim average As Single = 0 ' 總計
-        Dim tmpdevi As Single = 0   ' 平均值
+        Dim sum As Single = 0 ' 總計
+        Dim mean As Single = 0   ' 平均值
         tmpResult.AVG = 0
         tmpResult.Count = 0
         tmpResult.MAX = 0
@@ -1279,13 +1279,13 @@ Friend NotInheritable Class PublicFunction
             If list.Count > 0 Then
                 list.Sort()
                 For Each value As Single In list
-                    average += value
+                    sum += value
                     ' The running sum is rounded to one decimal after every addition, so the mean
                     ' comes from rounded totals. Adding 1.25 twice gives 1.3, then 2.6, so the
                     ' mean is 1.3 and not 1.25.
-                    average = Round4To5(average)
+                    sum = Round4To5(sum)
                 Next
-                tmpdevi = average / list.Count
+                mean = sum / list.Count
                 '=========================================
                 'test case
                 '   for std
@@ -1294,12 +1294,12 @@ Friend NotInheritable Class PublicFunction
                 '=========================================
                 If list.Count > 1 Then
                     For Each value As Single In list
-                        deviation += (value - tmpdevi) ^ 2
+                        deviation += (value - mean) ^ 2
                     Next
                     ' 標準差 = 開根號( (整體數值與平均值的差的平方總和) / (數值個數 - 1) )
                     deviation = Math.Sqrt(deviation / (list.Count - 1))
                 End If
-                tmpResult.AVG = tmpdevi
+                tmpResult.AVG = mean
                 ' MAX and MIN rely on the sort above, with the largest value last.
                 tmpResult.MAX = list(list.Count - 1)
                 tmpResult.MIN = list(0)

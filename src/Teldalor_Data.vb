@@ -8,14 +8,14 @@ Public Class stBPchart
 End Class
 
 Public Class Record2CarolChart
-    Private Function findListMax(ByVal Max As List(Of String)) As Integer
+    Private Function findListMax(ByVal dates As List(Of String)) As Integer
         Dim findList As New List(Of Integer)
         Dim nMax As Integer = 0
         Dim nCompare As String = String.Empty
         '先排序
-        Max.Sort()
+        dates.Sort()
 
-        For Each str As String In Max
+        For Each str As String In dates
             If str <> nCompare Then
                 nMax = 1
                 findList.Add(nMax)
