@@ -353,7 +353,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     Return Round4To5(IValue / 18)
                 Case Else
-                    Return myRound2(IValue / 18)
+                    Return myRoundCarry(IValue / 18)
             End Select
         Else
             MessageBox.Show("無該單位換算的公式")
@@ -401,7 +401,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     Return Round4To5(value / 38.665)
                 Case Else
-                    Return myRound2(value / 38.665)
+                    Return myRoundCarry(value / 38.665)
             End Select
         Else
             MessageBox.Show("無該單位換算的公式")
@@ -421,7 +421,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     Return Round4To5(value / 10)
                 Case Else
-                    Return myRound2(value / 10)
+                    Return myRoundCarry(value / 10)
             End Select
         ElseIf My.Settings.UAUnit = UnitType.umolL Then
             Select Case meterRound
@@ -430,7 +430,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     Return Round4To5(value / 10 * 59.48)
                 Case Else
-                    Return myRound2(value / 10 * 59.48)
+                    Return myRoundCarry(value / 10 * 59.48)
             End Select
         Else
             MessageBox.Show("無該單位換算的公式")
@@ -492,7 +492,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     rValue = Round4To5(IValue / 10)
                 Case Else
-                    rValue = myRound2(IValue / 10)
+                    rValue = myRoundCarry(IValue / 10)
             End Select
         ElseIf My.Settings.SThermoUnit = UnitType.F Then 'F
             Select Case meterRound
@@ -501,7 +501,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     rValue = Round4To5(IValue / 10 * 9 / 5 + 32)
                 Case Else
-                    rValue = myRound2(IValue / 10 * 9 / 5 + 32)
+                    rValue = myRoundCarry(IValue / 10 * 9 / 5 + 32)
             End Select
         End If
         Return rValue
@@ -523,7 +523,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_Floor
                     Return myRoundFloor(System.Convert.ToSingle(IValue / 7.5))
                 Case Else
-                    Return myRound2(System.Convert.ToSingle(IValue / 7.5))
+                    Return myRoundCarry(System.Convert.ToSingle(IValue / 7.5))
             End Select
         Else
             MessageBox.Show("無該單位換算的公式")
@@ -1068,12 +1068,12 @@ Friend NotInheritable Class PublicFunction
 
 
     ''' <summary>
-    ''' 原myRound() ，但是新myRound() 有卡到用法不同，所以將name改掉
+    ''' Carries up to one decimal, for MeterRound.Round_Carry: 386.62 gives 386.7.
     ''' </summary>
     ''' <param name="m"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Shared Function myRound2(ByVal m As Single) As Single
+    Public Shared Function myRoundCarry(ByVal m As Single) As Single
         Dim tmp4To5 As Single = Round4To5(m * 100)
         Dim tmpSingle As Single
         If tmp4To5 Mod 10 = 0 Then
