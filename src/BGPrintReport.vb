@@ -379,11 +379,11 @@ Public Class BGPrintReport
 
         ' The upper (True) and lower (False) target bounds go to MPreportValue as numbers, and
         ' go unchanged to the report parameters below.
-        Dim rTarget As Double = Convert.ToDouble(getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True))
+        Dim rTarget As Double = Convert.ToDouble(getUserProfile_TargetRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True))
 
-        Dim lTarget As Double = Convert.ToDouble(getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), False))
-        rpt.SetParameterValue("UTraget", (getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True)))
-        rpt.SetParameterValue("LTraget", (getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), False)))
+        Dim lTarget As Double = Convert.ToDouble(getUserProfile_TargetRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), False))
+        rpt.SetParameterValue("UTraget", (getUserProfile_TargetRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True)))
+        rpt.SetParameterValue("LTraget", (getUserProfile_TargetRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), False)))
         rpt.SetParameterValue("BG_Unit", (getUserSetting_Unit_Name(CShort(BgDataCondition1.cb_MP_Type.SelectedValue))))
         Dim N1 As String  '數
         Dim Max1 As String  '最高

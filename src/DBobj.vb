@@ -9,7 +9,7 @@ Friend Class DBobj
 
         End Try
     End Sub
-    Public Function ConnetDB() As Boolean
+    Public Function ConnectDB() As Boolean
         Try
             objConn.Open()
             Return True
@@ -18,7 +18,7 @@ Friend Class DBobj
             Return False
         End Try
     End Function
-    Public Function DisConnetDB() As Boolean
+    Public Function DisconnectDB() As Boolean
         Try
             ' Closing only when not already closed lets this be called repeatedly.
             If objConn.State <> ConnectionState.Closed Then objConn.Close()

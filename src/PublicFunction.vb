@@ -197,7 +197,7 @@ Friend NotInheritable Class PublicFunction
     ''' rate (13) come back as the stored column text. Types with no column return "". The stored
     ''' text is parsed with the current culture.
     ''' </summary>
-    Public Shared Function getUserProfil_TargerRange(ByVal iType As Int32, ByVal up_Low As Boolean) As String
+    Public Shared Function getUserProfile_TargetRange(ByVal iType As Int32, ByVal up_Low As Boolean) As String
         'up_Low is true meas it is up range, is false it's lower
         Dim strResult As String
         strResult = getUserProfileLoAndUp(iType, up_Low)
@@ -588,7 +588,7 @@ Friend NotInheritable Class PublicFunction
     ''' <summary>
     ''' Maps a type to the profile column that holds its lower target (loORup False) or upper
     ''' target. Blood pressure uses GetDBData.MeasureType (11 Sys, 12 Dia, 13 heart rate), not
-    ''' DB_MPType.BP_Sys, BP_Dia and BP_HR (9, 10, 11). getUserProfil_TargerRange, checkUnit_Decimal
+    ''' DB_MPType.BP_Sys, BP_Dia and BP_HR (9, 10, 11). getUserProfile_TargetRange, checkUnit_Decimal
     ''' and ValueChangeByUnit use the same 11 to 13 numbering. An unknown type returns "".
     ''' </summary>
     Friend Shared Function getUserProfileLoAndUp(ByVal iType As Int32, ByVal loORup As Boolean) As String
@@ -1470,7 +1470,7 @@ Friend NotInheritable Class PublicFunction
         Return sResult
     End Function
 
-    Friend Shared Function AddRecoed2DB(ByVal item As DataRow, ByVal UserNo As String, _
+    Friend Shared Function AddRecord2DB(ByVal item As DataRow, ByVal UserNo As String, _
                                         ByVal MeterNo As String, ByVal sNowTime As String) As Boolean
         Dim bResult As Boolean = False
 

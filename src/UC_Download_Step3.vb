@@ -151,7 +151,7 @@ Public Class UC_Download_Step3
                 ' saved again. If the save returns False, the status cell stays empty.
                 If PublicFunction.ifDataExist(eachRow, PublicFunction.dr_Now_UserProfile("UserNo").ToString(), sMeterNo) Then
                     sText3 = MainForm.Default.rm.GetString("SExist")
-                ElseIf PublicFunction.AddRecoed2DB(eachRow, PublicFunction.dr_Now_UserProfile("UserNo").ToString(), sMeterNo, SDATA) Then
+                ElseIf PublicFunction.AddRecord2DB(eachRow, PublicFunction.dr_Now_UserProfile("UserNo").ToString(), sMeterNo, SDATA) Then
                     sText3 = MainForm.Default.rm.GetString("SSaved")
                 End If
                 ' Rows of slot type 3 are saved but not listed. The number counts only listed

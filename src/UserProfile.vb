@@ -165,7 +165,7 @@ Public Class UserProfile
 
                 Dim cell1 As DataGridViewTextBoxCell = New DataGridViewTextBoxCell()
                 cell1.ReadOnly = False
-                cell1.Value = PublicFunction.getUserProfil_TargerRange(k, False)
+                cell1.Value = PublicFunction.getUserProfile_TargetRange(k, False)
                 Me.dataGridView1.Rows(Me.dataGridView1.Rows.Count - 1).Cells(1) = cell1
                 Me.dataGridView1.Rows(Me.dataGridView1.Rows.Count - 1).Cells(1).Tag = k
                 ' For k = 1 and 2 the lower limit cannot be edited. For k = 1 it is also shown
@@ -178,7 +178,7 @@ Public Class UserProfile
                 End If
 
                 Dim cell2 As DataGridViewTextBoxCell = New DataGridViewTextBoxCell()
-                cell2.Value = PublicFunction.getUserProfil_TargerRange(k, True)
+                cell2.Value = PublicFunction.getUserProfile_TargetRange(k, True)
                 Me.dataGridView1.Rows(dataGridView1.Rows.Count - 1).Cells(2) = cell2
                 Me.dataGridView1.Rows(dataGridView1.Rows.Count - 1).Cells(2).Tag = k
                 Dim cell3 As DataGridViewTextBoxCell = New DataGridViewTextBoxCell()

@@ -57,19 +57,19 @@ Public Class SettingsTests
         Dim f As MainForm = TestSupport.StartWithUser("u1")
         Dim p As UserProfile = TestSupport.Screen(Of UserProfile)(f, 10)
         Dim grid As DataGridView = DirectCast(TestSupport.GetPrivate(p, "_dataGridView1"), DataGridView)
-        Dim sLower As String = PublicFunction.getUserProfil_TargerRange(GetDBData.MeasureType.Glucose, False)
+        Dim sLower As String = PublicFunction.getUserProfile_TargetRange(GetDBData.MeasureType.Glucose, False)
         p.TB_UserID.Text = "u9"
         p.TB_Note.Text = "after meals"
         Edit(grid, grid.Rows(0).Cells(2)).Text = "150"
         Assert.Single(TestSupport.AnswerDialogs(Sub() TestSupport.ClickOn(p.PB_Save), AddressOf TestSupport.CloseDialog))
         Assert.Equal("u9", PublicFunction.dr_Now_UserProfile("UserID"))
         Assert.Equal("after meals", PublicFunction.dr_Now_UserProfile("Note"))
-        Assert.Equal("150", PublicFunction.getUserProfil_TargerRange(GetDBData.MeasureType.Glucose, True))
+        Assert.Equal("150", PublicFunction.getUserProfile_TargetRange(GetDBData.MeasureType.Glucose, True))
         Assert.Equal("u9", TestSupport.Settings.SUserID)
 
         Edit(grid, grid.Rows(0).Cells(1)).Text = "160"
         Assert.Single(TestSupport.AnswerDialogs(Sub() TestSupport.ClickOn(p.PB_Save), AddressOf TestSupport.CloseDialog))
-        Assert.Equal(sLower, PublicFunction.getUserProfil_TargerRange(GetDBData.MeasureType.Glucose, False))
+        Assert.Equal(sLower, PublicFunction.getUserProfile_TargetRange(GetDBData.MeasureType.Glucose, False))
     End Sub
 
     <Fact>
