@@ -27,7 +27,7 @@ Public Class GetDBData
     End Enum
 
 
-    Private Function Connect2DB(ByVal sCMD As String, ByVal ParamArray params() As SQLiteParameter) As DataTable
+    Private Function Query2DB(ByVal sCMD As String, ByVal ParamArray params() As SQLiteParameter) As DataTable
         Dim dt As New DataTable
         Dim conn As SQLiteConnection = OpenConn(DB_Path)
         Try
@@ -104,7 +104,7 @@ Public Class GetDBData
         Dim dt As DataTable
         Dim str As String
         str = "Select Count(*) From UserProfile "
-        dt = Connect2DB(str)
+        dt = Query2DB(str)
         Dim userCount As Integer = -1
         Integer.TryParse(dt.Rows(0).Item(0).ToString, userCount)
         Return userCount
@@ -112,21 +112,21 @@ Public Class GetDBData
     Friend Function getSoftwareSettingALL() As DataTable
         Dim str As String = "select * from SoftwareSetting "
         Dim dt As DataTable
-        dt = Connect2DB(str)
+        dt = Query2DB(str)
         Return dt
     End Function
 
     Friend Function getLanguageNameALL() As DataTable
         Dim str As String = "select * from LanguageName where Visible = '1'order by OrderNo "
         Dim dt As DataTable
-        dt = Connect2DB(str)
+        dt = Query2DB(str)
         Return dt
     End Function
 
     Friend Function getUserProfileALL() As DataTable
         Dim str As String = "select * from UserProfile order by UserName "
         Dim dt As DataTable
-        dt = Connect2DB(str)
+        dt = Query2DB(str)
         Return dt
     End Function
 
@@ -167,7 +167,7 @@ Public Class GetDBData
             dt.Columns.Add("Display", GetType(String))
             dt.Columns.Add("Value", GetType(String))
 
-            Dim dtTemp As DataTable = Connect2DB("Select * from DateFormat")
+            Dim dtTemp As DataTable = Query2DB("Select * from DateFormat")
             For Each rowTemp As DataRow In dtTemp.Rows
                 Dim row As DataRow = dt.NewRow
                 row("Display") = rowTemp("Format").ToString
@@ -182,7 +182,7 @@ Public Class GetDBData
             Dim str1 As String
             str1 = "Select " & sDBName & " from SoftwareSetting"
             Dim dtTemp As DataTable
-            dtTemp = Connect2DB(str1)
+            dtTemp = Query2DB(str1)
 
             Dim iLoop As Integer = 0
             Dim sNum As String = Convert.ToString(Convert.ToInt32(dtTemp.Rows(0).Item(sDBName).ToString), 2)
@@ -216,7 +216,7 @@ Public Class GetDBData
     Friend Function getMeterInfo() As DataTable
         Dim testString As String = "Select * from MeterInfo where Visible='1' order by OrderNo"
         Dim dt As DataTable
-        dt = Connect2DB(testString)
+        dt = Query2DB(testString)
         Return dt
 
     End Function
@@ -224,14 +224,14 @@ Public Class GetDBData
     Friend Function getMeterInfoByMeterID(ByVal MeterID As String) As DataTable
         Dim tmpString As String = "Select * from MeterInfo where MeterID=@MeterID"
         Dim dt As DataTable
-        dt = Connect2DB(tmpString, New SQLiteParameter("@MeterID", MeterID))
+        dt = Query2DB(tmpString, New SQLiteParameter("@MeterID", MeterID))
         Return dt
     End Function
 
     Friend Function getMeterInfoByMeterNo(auto_No As String) As DataTable
         Dim tmpString As String = "Select * from MeterInfo where AutoNo=@AutoNo"
         Dim dt As DataTable
-        dt = Connect2DB(tmpString, New SQLiteParameter("@AutoNo", auto_No))
+        dt = Query2DB(tmpString, New SQLiteParameter("@AutoNo", auto_No))
         Return dt
     End Function
 
@@ -283,7 +283,7 @@ Public Class GetDBData
         Dim str As String
         str = "Select " & sDBName & " from UserProfile where UserID = @UserID"
         Dim dt As DataTable
-        dt = Connect2DB(str, New SQLiteParameter("@UserID", sUserID))
+        dt = Query2DB(str, New SQLiteParameter("@UserID", sUserID))
         If dt.Rows.Count >= 1 Then
             result = dt.Rows(0).Item(sDBName).ToString
 
@@ -320,7 +320,7 @@ Public Class GetDBData
         Dim dtResult As New DataTable
         Dim str As String = "Select AutoNo, LangResName from LanguageName where Visible = '1'order by OrderNo"
         Dim dt As DataTable
-        dt = Connect2DB(str)
+        dt = Query2DB(str)
 
         dtResult.Columns.Add("LangName", GetType(String))
         dtResult.Columns.Add("AutoNo", GetType(String))
@@ -339,7 +339,7 @@ Public Class GetDBData
         Dim sResult As String = String.Empty
         Dim str As String = "select LangResName from LanguageName where AutoNo = @AutoNo"
         Dim dt As DataTable
-        dt = Connect2DB(str, New SQLiteParameter("@AutoNo", sLangCode))
+        dt = Query2DB(str, New SQLiteParameter("@AutoNo", sLangCode))
         If dt.Rows.Count > 0 Then
             For Each row As DataRow In dt.Rows
                 sResult = row("LangResName").ToString
@@ -361,7 +361,7 @@ Public Class GetDBData
         Dim str As String
         str = "Select " & sDBName & " from UserProfile"
         Dim dt As DataTable
-        dt = Connect2DB(str)
+        dt = Query2DB(str)
 
         Dim iLoop As Integer = 0
         Dim sNum As String = Convert.ToString(Convert.ToInt32(dt.Rows(0).Item(sDBName).ToString), 2)
@@ -398,7 +398,7 @@ Public Class GetDBData
         Dim str As String
         str = "Select " & sDBName & " from UserProfile where UserID = @UserID"
         Dim dt As DataTable
-        dt = Connect2DB(str, New SQLiteParameter("@UserID", sUserID))
+        dt = Query2DB(str, New SQLiteParameter("@UserID", sUserID))
         If dt.Rows.Count >= 1 Then
             sResult = dt.Rows(0).Item(sDBName).ToString
         End If
@@ -408,7 +408,7 @@ Public Class GetDBData
     Friend Function getSoftwareSettingDefaultLang() As String
         Dim str As String
         str = "Select InitialLang from SoftwareSetting"
-        Dim dt As DataTable = Connect2DB(str)
+        Dim dt As DataTable = Query2DB(str)
         Dim sResult As String = dt.Rows(0).Item(0).ToString
         Return sResult
     End Function
@@ -423,7 +423,7 @@ Public Class GetDBData
         Dim str As String
         str = "Select " & sDBName & " from SoftwareSetting"
         Dim dt As DataTable
-        dt = Connect2DB(str)
+        dt = Query2DB(str)
         Return dt.Rows(0).Item(sDBName).ToString
     End Function
 
@@ -463,7 +463,7 @@ Public Class GetDBData
         Dim str As String
         str = "Select MeterName from MeterInfo where MeterID=@MeterID"
         Dim dt As DataTable
-        dt = Connect2DB(str, New SQLiteParameter("@MeterID", sMeterID))
+        dt = Query2DB(str, New SQLiteParameter("@MeterID", sMeterID))
         For Each row As DataRow In dt.Rows
             sResult = row("MeterName").ToString
             Exit For
@@ -477,7 +477,7 @@ Public Class GetDBData
         Dim str As String
         str = "Select MeterID from MeterInfo where OrderNo=@OrderNo"
         Dim dt As DataTable
-        dt = Connect2DB(str, New SQLiteParameter("@OrderNo", sOrderNo))
+        dt = Query2DB(str, New SQLiteParameter("@OrderNo", sOrderNo))
         For Each row As DataRow In dt.Rows
             sResult = row("MeterID").ToString
             Exit For
@@ -491,7 +491,7 @@ Public Class GetDBData
         Dim str As String
         str = "Select AutoNo from MeterInfo where MeterID=@MeterID"
         Dim dt As DataTable
-        dt = Connect2DB(str, New SQLiteParameter("@MeterID", sMeterID))
+        dt = Query2DB(str, New SQLiteParameter("@MeterID", sMeterID))
         For Each row As DataRow In dt.Rows
             sResult = row("AutoNo").ToString
             Exit For
@@ -507,7 +507,7 @@ Public Class GetDBData
         str = "Select UserNo from MeterInfo where Visible = '1' and MeterID = @MeterID"
 
         Dim dt As DataTable
-        dt = Connect2DB(str, New SQLiteParameter("@MeterID", sMeterID))
+        dt = Query2DB(str, New SQLiteParameter("@MeterID", sMeterID))
         For Each row As DataRow In dt.Rows
             If Integer.TryParse(row("UserNo").ToString, iResult) Then
                 Exit For
@@ -548,7 +548,7 @@ Public Class GetDBData
             str = "Select " & sType & " from MeterInfo where MeterID = @MeterID"
 
             Dim dt2 As DataTable
-            dt2 = Connect2DB(str, New SQLiteParameter("@MeterID", sMeterID))
+            dt2 = Query2DB(str, New SQLiteParameter("@MeterID", sMeterID))
 
             Dim iLoop As Integer = 0
             Dim sNum As String = Convert.ToString(Convert.ToInt32(dt2.Rows(0).Item(sType).ToString), 2)
@@ -600,7 +600,7 @@ Public Class GetDBData
                                 "SMPType = @SMPType and " & _
                                 "SValue1 = @SValue1"
         Dim dt As DataTable
-        dt = Connect2DB(str, New SQLiteParameter("@UserNo", UserNo), _
+        dt = Query2DB(str, New SQLiteParameter("@UserNo", UserNo), _
                              New SQLiteParameter("@MDate", item("MDate").ToString), _
                              New SQLiteParameter("@MTime", item("MTime").ToString), _
                              New SQLiteParameter("@PParasType", item("PParasType").ToString), _
@@ -673,7 +673,7 @@ Public Class GetDBData
         Dim dt As DataTable
         Dim str1 As String
         str1 = "Select * from MResult " & scmd
-        dt = Connect2DB(str1)
+        dt = Query2DB(str1)
         Return dt
     End Function
 
@@ -687,7 +687,7 @@ Public Class GetDBData
     Friend Function getUserProfile(ByVal UserNo As String) As DataRow
         Dim tmpString As String = "select * from UserProfile where UserNo = @UserNo"
         Dim dt As DataTable
-        dt = Connect2DB(tmpString, New SQLiteParameter("@UserNo", UserNo))
+        dt = Query2DB(tmpString, New SQLiteParameter("@UserNo", UserNo))
         If dt.Rows.Count > 0 Then
             Return dt.Rows(0)
         Else
