@@ -214,9 +214,9 @@ Public Class GetDBData
     End Function
 
     Friend Function getMeterInfo() As DataTable
-        Dim testString As String = "Select * from MeterInfo where Visible='1' order by OrderNo"
+        Dim str As String = "Select * from MeterInfo where Visible='1' order by OrderNo"
         Dim dt As DataTable
-        dt = Query2DB(testString)
+        dt = Query2DB(str)
         Return dt
 
     End Function

@@ -1011,17 +1011,17 @@ Friend NotInheritable Class PublicFunction
     ''' <returns></returns>
     Public Shared Function my_NON_FLOAT_Round(ByVal m As Single) As Single
 
-        Dim CompareIsBiggerById4To5 As Single
+        Dim hundredthsDigit As Single
 
         Dim dxx As Single = Microsoft.VisualBasic.Fix(m * 100)
         Dim dx1 As Single = Microsoft.VisualBasic.Fix(m * 10)
         Dim dx2 As Single = dx1 * 10
 
-        CompareIsBiggerById4To5 = dxx - dx2
+        hundredthsDigit = dxx - dx2
 
         Dim RValue As Single
 
-        If CompareIsBiggerById4To5 > 4 Then
+        If hundredthsDigit > 4 Then
             RValue = (dx1 + 1) / 10
         Else
 
@@ -1106,8 +1106,8 @@ Friend NotInheritable Class PublicFunction
         Dim Dec10 As Decimal = Decimal.Truncate(decM * 10)
         tmpValue1 = Dec10 * 10
         Dim rValue As Decimal
-        Dim CompareToForRound4To5 As Decimal = Dec100 - tmpValue1
-        If CompareToForRound4To5 > 4 Then
+        Dim hundredthsDigit As Decimal = Dec100 - tmpValue1
+        If hundredthsDigit > 4 Then
             rValue = (Dec10 + 1D) / 10
         Else
             rValue = Dec10 / 10
