@@ -1004,8 +1004,8 @@ Friend NotInheritable Class PublicFunction
 
 
     ''' <summary>
-    ''' 該方法回傳數值中數字欄位前兩碼，例：
-    ''' INPUT: 1.632 OUTPUT: 1.63
+    ''' Keeps the whole part after rounding half up at the first decimal: 1.632 gives 1, 5.46 gives
+    ''' 5 and 5.96 gives 6.
     ''' </summary>
     ''' <param name="m"></param>
     ''' <returns></returns>
