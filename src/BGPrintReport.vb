@@ -101,7 +101,7 @@ Public Class BGPrintReport
             LTS = Record2CarolChartMP.setSource2MP(findData)
 
             Dim unit As String = getUserSetting_Unit_Name(CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
-            Dim ParasName As String = getParasTypeName2(0, CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
+            Dim ParasName As String = getParasTypeNameByDBType(0, CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
             Dim uppTarget As Single = 0.0
             Dim lowTarget As Single = 0.0
             ' getTarget fills both bounds through ByRef. They start at 0.

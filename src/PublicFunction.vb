@@ -1371,7 +1371,7 @@ Friend NotInheritable Class PublicFunction
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks>20070620 傳入參數改 ParaseType 與 Lib_Parameter2</remarks>
-    Friend Shared Function getParasTypeName2(ByVal ParaseType As Int32, ByVal Lib_Parameter2 As Int32) As String
+    Friend Shared Function getParasTypeNameByDBType(ByVal ParaseType As Int32, ByVal Lib_Parameter2 As Int32) As String
         ' Same as getParasTypeName, but Lib_Parameter2 uses DB_MPType numbering (1 Ketone, 2 CHOL,
         ' 3 UA, 4 LAC, 5 Hb). For 2-in-1 it returns the literal "2in1" instead of the glucose
         ' name.
