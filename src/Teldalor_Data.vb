@@ -89,7 +89,7 @@ Public Class Record2CarolChart
 
                     st.iSStatus = Convert.ToInt16(dr("SMeasuredStatus"))
 
-                    If Convert.ToInt16(dr("SMeasuredStatus")) = 0 OrElse Convert.ToInt16(dr("SMeasuredStatus")) = 2 OrElse Convert.ToInt16(dr("SMeasuredStatus")) = 1 Then
+                    If Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Normal OrElse Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Hi OrElse Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Lo Then
                         PublicFunction.MP_Value(dr("MeterNo").ToString(), dr("SMPType").ToString(), dr("SValue1"), Convert.ToInt16(dr("PParasType").ToString()), SValue, SsUnit)
                         st.SValue = SValue
                         st.sShowSName = PublicFunction.getParasTypeName(ParasType.MP, Convert.ToInt16(dr("SMPType")))
@@ -147,7 +147,7 @@ Public Class Record2CarolChart
                 PValue = PublicFunction.ThermoValueTransfer(Convert.ToSingle(dr("PValue1")), PublicFunction.getMeterRound(dr("MeterNo").ToString, Convert.ToInt16(dr("PParasType").ToString)))
                 PsUnit = PublicFunction.getUnitString(My.Settings.SThermoUnit)
 
-                If Convert.ToInt16(dr("SMeasuredStatus")) = 0 OrElse Convert.ToInt16(dr("SMeasuredStatus")) = 2 OrElse Convert.ToInt16(dr("SMeasuredStatus")) = 1 Then
+                If Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Normal OrElse Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Hi OrElse Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Lo Then
                     st.iSStatus = Convert.ToInt16(dr("SMeasuredStatus"))
                     SValue = PublicFunction.ThermoValueTransfer(Convert.ToSingle(dr("SValue1")), PublicFunction.getMeterRound(dr("MeterNo").ToString, Convert.ToInt16(dr("SMPType").ToString)))
                     SsUnit = PublicFunction.getUnitString(My.Settings.SThermoUnit)
