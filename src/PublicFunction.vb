@@ -345,7 +345,7 @@ Friend NotInheritable Class PublicFunction
     Private Shared Function BGValueTransfer(ByVal IValue As Single, ByVal meterRound As MeterRound) As Single
         If My.Settings.GlucoseUnit = UnitType.mgdL Then 'mg/dL
             ' mg/dL is floored to a whole number, so 99.7 gives 99.
-            Return Single.Parse(Math.Floor(IValue).ToString)
+            Return Convert.ToSingle(Math.Floor(IValue))
         ElseIf My.Settings.GlucoseUnit = UnitType.mmolL Then 'mmol/L
             Select Case meterRound
                 Case MeterRound.Round_Floor
@@ -393,7 +393,7 @@ Friend NotInheritable Class PublicFunction
     ''' </summary>
     Private Shared Function CHOLValueTransfer(ByVal value As Single, ByVal meterRound As MeterRound) As Single
         If My.Settings.CHOLUnit = UnitType.mgdL Then
-            Return Single.Parse(Math.Floor(value).ToString)
+            Return Convert.ToSingle(Math.Floor(value))
         ElseIf My.Settings.CHOLUnit = UnitType.mmolL Then
             Select Case meterRound
                 Case MeterRound.Round_Floor
