@@ -534,8 +534,8 @@ Public Class GetDBData
     Friend Function getMeterInfo_UnitShow(ByVal sMeterID As String) As DataTable
         Dim dt As DataTable = Nothing
         Dim sType As String = String.Empty
-        For ilop = 0 To 2
-            Select Case ilop
+        For iColumn = 0 To 2
+            Select Case iColumn
                 Case 0
                     sType = "MPShow"
                 Case 1
@@ -571,7 +571,7 @@ Public Class GetDBData
                 iLoop = iLoop + 1
             End While
 
-            If ilop = 0 Then
+            If iColumn = 0 Then
                 dt = dtTmp
             Else
                 dt.Merge(dtTmp)

@@ -647,8 +647,8 @@ Friend NotInheritable Class PublicFunction
         Return sResult
     End Function
 
-    Friend Shared Function getUserProfile_Parameter_Range(ByVal UserID As String, ByVal iNo As Int32, ByVal p As Boolean) As String
-        Return DBData.getUserProfile_Parameter_Range(UserID, iNo, p)
+    Friend Shared Function getUserProfile_Parameter_Range(ByVal UserID As String, ByVal iType As Int32, ByVal loORup As Boolean) As String
+        Return DBData.getUserProfile_Parameter_Range(UserID, iType, loORup)
     End Function
 
     Friend Shared Function getProfileTypeName_BP(ByVal iType As Integer) As String
@@ -1696,11 +1696,11 @@ Friend NotInheritable Class PublicFunction
     ''' Ketone 1 becomes 7, CHOL 2 becomes 9, UA 3 becomes 8, LAC 4 becomes 12 and HB 5 becomes 11.
     ''' Anything else, including 7, returns 0, the glucose code.
     ''' </summary>
-    Friend Shared Function DB_MP_Convert2_DLL(ByVal p As Int32) As Int32
+    Friend Shared Function DB_MP_Convert2_DLL(ByVal iMPType As Int32) As Int32
         Dim iResult As Int32 = 0
         'DB: 0: Bloodsugar, 1: Ketone, 2: CHOL, 3: UA, 4: LAC, 5:HB, 6:HCT_1, 7:HCT_2
 
-        Select Case p
+        Select Case iMPType
 
             Case 0
                 iResult = 0
