@@ -2200,7 +2200,7 @@ Friend NotInheritable Class PublicFunction
         tempTable.Columns.Add("MR_Value", GetType(System.Single))
 
 
-        Dim BG As Single = 0 'Bloodsugar Value
+        Dim BPValue As Single = 0 'Systolic, diastolic or heart rate value
         Dim SourceColumn As String = "PValue" & PV
 
         Try
@@ -2209,35 +2209,35 @@ Friend NotInheritable Class PublicFunction
                 ' PV = 3 is heart rate and skips unit conversion. Systolic and diastolic use the
                 ' meter's BP rounding.
                 If PV <> 3 Then 'SBP,DBP
-                    BG = BPValueTransfer(Convert.ToSingle(row(SourceColumn)), getMeterRound(row("MeterNo").ToString, Convert.ToInt16(row("PParasType").ToString)))
+                    BPValue = BPValueTransfer(Convert.ToSingle(row(SourceColumn)), getMeterRound(row("MeterNo").ToString, Convert.ToInt16(row("PParasType").ToString)))
                 Else 'HR
-                    BG = Convert.ToSingle(row(SourceColumn))
+                    BPValue = Convert.ToSingle(row(SourceColumn))
                 End If
-                Dim dBG As Decimal = New Decimal(BG)
-                Dim db As Double = CDbl(dBG)
+                Dim dBPValue As Decimal = New Decimal(BPValue)
+                Dim db As Double = CDbl(dBPValue)
                 If UT <> 0 AndAlso LT = 0 Then
 
                     If (db > CDbl(New Decimal(UT))) Then
 
-                        tmprow("MR_Value") = BG
+                        tmprow("MR_Value") = BPValue
                         tempTable.Rows.Add(tmprow)
                     End If
 
                 ElseIf UT = 0 AndAlso LT <> 0 Then
 
                     If (db < CDbl(New Decimal(LT))) Then
-                        tmprow("MR_Value") = BG
+                        tmprow("MR_Value") = BPValue
                         tempTable.Rows.Add(tmprow)
                     End If
 
                 ElseIf UT <> 0 AndAlso LT <> 0 Then
 
                     If (db <= CDbl(New Decimal(UT)) And db >= CDbl(New Decimal(LT))) Then
-                        tmprow("MR_Value") = BG
+                        tmprow("MR_Value") = BPValue
                         tempTable.Rows.Add(tmprow)
                     End If
                 Else
-                    tmprow("MR_Value") = BG
+                    tmprow("MR_Value") = BPValue
                     tempTable.Rows.Add(tmprow)
                 End If
 
