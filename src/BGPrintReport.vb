@@ -101,7 +101,7 @@ Public Class BGPrintReport
             LTS = Record2CarolChartMP.setSource2MP(findData)
 
             Dim unit As String = getUserSetting_Unit_Name(CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
-            Dim ParasName As String = getParasTypeName2(0, CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
+            Dim ParasName As String = getParasTypeNameByDBType(0, CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
             Dim uppTarget As Single = 0.0
             Dim lowTarget As Single = 0.0
             ' getTarget fills both bounds through ByRef. They start at 0.
@@ -379,11 +379,11 @@ Public Class BGPrintReport
 
         ' The upper (True) and lower (False) target bounds go to MPreportValue as numbers, and
         ' go unchanged to the report parameters below.
-        Dim uTarget As Double = Convert.ToDouble(getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True))
+        Dim uTarget As Double = Convert.ToDouble(getUserProfile_TargetRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True))
 
-        Dim lTarget As Double = Convert.ToDouble(getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), False))
-        rpt.SetParameterValue("UTraget", (getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True)))
-        rpt.SetParameterValue("LTraget", (getUserProfil_TargerRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), False)))
+        Dim lTarget As Double = Convert.ToDouble(getUserProfile_TargetRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), False))
+        rpt.SetParameterValue("UTraget", (getUserProfile_TargetRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), True)))
+        rpt.SetParameterValue("LTraget", (getUserProfile_TargetRange(CShort(BgDataCondition1.cb_MP_Type.SelectedValue), False)))
         rpt.SetParameterValue("BG_Unit", (getUserSetting_Unit_Name(CShort(BgDataCondition1.cb_MP_Type.SelectedValue))))
         Dim N1 As String  '數
         Dim Max1 As String  '最高

@@ -197,13 +197,13 @@ Friend NotInheritable Class PublicFunction
     ''' rate (13) come back as the stored column text. Types with no column return "". The stored
     ''' text is parsed with the current culture.
     ''' </summary>
-    Public Shared Function getUserProfil_TargerRange(ByVal iType As Int32, ByVal up_Low As Boolean) As String
+    Public Shared Function getUserProfile_TargetRange(ByVal iType As Int32, ByVal up_Low As Boolean) As String
         'up_Low is true meas it is up range, is false it's lower
         Dim strResult As String
         strResult = getUserProfileLoAndUp(iType, up_Low)
         If iType = DB_MPType.HCT_Primary Then
             Return dr_Now_UserProfile(strResult).ToString
-        ElseIf iType = 13 Then
+        ElseIf iType = GetDBData.MeasureType.BP_HR Then
             Return dr_Now_UserProfile(strResult).ToString
         ElseIf strResult <> String.Empty Then
             Select Case iType
@@ -221,8 +221,7 @@ Friend NotInheritable Class PublicFunction
                     strResult = sHBValueTransfer(Single.Parse(dr_Now_UserProfile(strResult).ToString), MeterRound.Round_4To5)
                 Case DB_MPType.IRT
                     strResult = sThermoValueTransfer(Single.Parse(dr_Now_UserProfile(strResult).ToString), MeterRound.Round_4To5)
-                ' 11 and 12 are systolic and diastolic in this numbering.
-                Case 11, 12
+                Case GetDBData.MeasureType.BP_Sys, GetDBData.MeasureType.BP_Dia
                     strResult = sBPValueTransfer(Single.Parse(dr_Now_UserProfile(strResult).ToString), MeterRound.Round_4To5)
             End Select
         Else
@@ -310,9 +309,7 @@ Friend NotInheritable Class PublicFunction
         ' This branch uses plain ToString, so whole values print without ".0" (7 rather than 7.0),
         ' unlike the "f1" branch.
         If My.Settings.UAUnit = UnitType.mgdL Then
-
-            Dim tmp As Single = UAValueTransfer(value, meterRound)
-            Return tmp.ToString
+            Return UAValueTransfer(value, meterRound).ToString
         Else
             Return UAValueTransfer(value, meterRound).ToString("f1")
         End If
@@ -333,8 +330,7 @@ Friend NotInheritable Class PublicFunction
     Friend Shared Function sBPValueTransfer(ByVal value As Single, ByVal meterRound As MeterRound) As String
         ' As in sUAValueTransfer, the mmHg text has no fixed decimals, so 120 prints as "120".
         If My.Settings.SBPUnit = UnitType.mmHg Then
-            Dim tmpValue As Single = BPValueTransfer(value, meterRound)
-            Return tmpValue.ToString
+            Return BPValueTransfer(value, meterRound).ToString
         Else
             Return BPValueTransfer(value, meterRound).ToString("f1")
         End If
@@ -349,7 +345,7 @@ Friend NotInheritable Class PublicFunction
     Private Shared Function BGValueTransfer(ByVal IValue As Single, ByVal meterRound As MeterRound) As Single
         If My.Settings.GlucoseUnit = UnitType.mgdL Then 'mg/dL
             ' mg/dL is floored to a whole number, so 99.7 gives 99.
-            Return Single.Parse(Math.Floor(IValue).ToString)
+            Return Convert.ToSingle(Math.Floor(IValue))
         ElseIf My.Settings.GlucoseUnit = UnitType.mmolL Then 'mmol/L
             Select Case meterRound
                 Case MeterRound.Round_Floor
@@ -357,7 +353,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     Return Round4To5(IValue / 18)
                 Case Else
-                    Return myRound2(IValue / 18)
+                    Return myRoundCarry(IValue / 18)
             End Select
         Else
             MessageBox.Show("無該單位換算的公式")
@@ -397,7 +393,7 @@ Friend NotInheritable Class PublicFunction
     ''' </summary>
     Private Shared Function CHOLValueTransfer(ByVal value As Single, ByVal meterRound As MeterRound) As Single
         If My.Settings.CHOLUnit = UnitType.mgdL Then
-            Return Single.Parse(Math.Floor(value).ToString)
+            Return Convert.ToSingle(Math.Floor(value))
         ElseIf My.Settings.CHOLUnit = UnitType.mmolL Then
             Select Case meterRound
                 Case MeterRound.Round_Floor
@@ -405,7 +401,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     Return Round4To5(value / 38.665)
                 Case Else
-                    Return myRound2(value / 38.665)
+                    Return myRoundCarry(value / 38.665)
             End Select
         Else
             MessageBox.Show("無該單位換算的公式")
@@ -425,7 +421,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     Return Round4To5(value / 10)
                 Case Else
-                    Return myRound2(value / 10)
+                    Return myRoundCarry(value / 10)
             End Select
         ElseIf My.Settings.UAUnit = UnitType.umolL Then
             Select Case meterRound
@@ -434,7 +430,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     Return Round4To5(value / 10 * 59.48)
                 Case Else
-                    Return myRound2(value / 10 * 59.48)
+                    Return myRoundCarry(value / 10 * 59.48)
             End Select
         Else
             MessageBox.Show("無該單位換算的公式")
@@ -496,7 +492,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     rValue = Round4To5(IValue / 10)
                 Case Else
-                    rValue = myRound2(IValue / 10)
+                    rValue = myRoundCarry(IValue / 10)
             End Select
         ElseIf My.Settings.SThermoUnit = UnitType.F Then 'F
             Select Case meterRound
@@ -505,7 +501,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_4To5
                     rValue = Round4To5(IValue / 10 * 9 / 5 + 32)
                 Case Else
-                    rValue = myRound2(IValue / 10 * 9 / 5 + 32)
+                    rValue = myRoundCarry(IValue / 10 * 9 / 5 + 32)
             End Select
         End If
         Return rValue
@@ -527,7 +523,7 @@ Friend NotInheritable Class PublicFunction
                 Case MeterRound.Round_Floor
                     Return myRoundFloor(System.Convert.ToSingle(IValue / 7.5))
                 Case Else
-                    Return myRound2(System.Convert.ToSingle(IValue / 7.5))
+                    Return myRoundCarry(System.Convert.ToSingle(IValue / 7.5))
             End Select
         Else
             MessageBox.Show("無該單位換算的公式")
@@ -543,31 +539,31 @@ Friend NotInheritable Class PublicFunction
 #Region "GetData"
 
     Friend Shared Function getSoftwareSetting_ALL() As DataTable
-        Return GDBD_1.getSoftwareSettingALL
+        Return DBData.getSoftwareSettingALL
     End Function
 
     Friend Shared Function getLanguageName_ALL() As DataTable
-        Return GDBD_1.getLanguageNameALL
+        Return DBData.getLanguageNameALL
     End Function
 
     Friend Shared Function getUserProfile_ALL() As DataTable
-        Return GDBD_1.getUserProfileALL
+        Return DBData.getUserProfileALL
     End Function
 
     Friend Shared Function getSoftwareSettingSupportUnit(ByVal Type As GetDBData.MeasureType) As DataTable
-        Return GDBD_1.getSoftwareSupportUnit(Type)
+        Return DBData.getSoftwareSupportUnit(Type)
     End Function
 
     Friend Shared Function getMeterInfo_ALL() As DataTable
-        Return GDBD_1.getMeterInfo
+        Return DBData.getMeterInfo
     End Function
 
     Friend Shared Function getMeterUnitShow(ByVal sMeterID As String) As DataTable
-        Return GDBD_1.getMeterInfo_UnitShow(sMeterID)
+        Return DBData.getMeterInfo_UnitShow(sMeterID)
     End Function
 
     Friend Shared Function SaveUserProfile(ByVal DT As DataTable) As Boolean
-        Dim bChange As Boolean = GDBD_1.EditUserProfile(DT)
+        Dim bChange As Boolean = DBData.EditUserProfile(DT)
 
         If bChange Then
             ' The reload uses the current profile's UserNo, whatever profile DT edited.
@@ -581,9 +577,9 @@ Friend NotInheritable Class PublicFunction
         ' The full user list is refreshed first. If the profile is then not found, the method
         ' returns False and dr_Now_UserProfile keeps its old row.
         dt_ALL_UserProfile = getUserProfile_ALL()
-        Dim tmp As DataRow = GDBD_1.getUserProfile(UserNo)
+        Dim tmp As DataRow = DBData.getUserProfile(UserNo)
         If tmp IsNot Nothing Then
-            dr_Now_UserProfile = GDBD_1.getUserProfile(UserNo)
+            dr_Now_UserProfile = tmp
             Return True
         End If
         Return False
@@ -591,8 +587,8 @@ Friend NotInheritable Class PublicFunction
 
     ''' <summary>
     ''' Maps a type to the profile column that holds its lower target (loORup False) or upper
-    ''' target. Blood pressure here uses 11 for Sys, 12 for Dia and 13 for heart rate, not
-    ''' DB_MPType.BP_Sys, BP_Dia and BP_HR (9, 10, 11). getUserProfil_TargerRange, checkUnit_Decimal
+    ''' target. Blood pressure uses GetDBData.MeasureType (11 Sys, 12 Dia, 13 heart rate), not
+    ''' DB_MPType.BP_Sys, BP_Dia and BP_HR (9, 10, 11). getUserProfile_TargetRange, checkUnit_Decimal
     ''' and ValueChangeByUnit use the same 11 to 13 numbering. An unknown type returns "".
     ''' </summary>
     Friend Shared Function getUserProfileLoAndUp(ByVal iType As Int32, ByVal loORup As Boolean) As String
@@ -615,11 +611,11 @@ Friend NotInheritable Class PublicFunction
                     sResult = "TargetHCT_L"
                 Case DB_MPType.IRT
                     sResult = "TargetIRT_L"
-                Case 11
+                Case GetDBData.MeasureType.BP_Sys
                     sResult = "TargetSys_L"
-                Case 12
+                Case GetDBData.MeasureType.BP_Dia
                     sResult = "TargetDia_L"
-                Case 13
+                Case GetDBData.MeasureType.BP_HR
                     sResult = "TargetHR_L"
             End Select
         Else
@@ -640,19 +636,19 @@ Friend NotInheritable Class PublicFunction
                     sResult = "TargetHCT_U"
                 Case DB_MPType.IRT
                     sResult = "TargetIRT_U"
-                Case 11
+                Case GetDBData.MeasureType.BP_Sys
                     sResult = "TargetSys_U"
-                Case 12
+                Case GetDBData.MeasureType.BP_Dia
                     sResult = "TargetDia_U"
-                Case 13
+                Case GetDBData.MeasureType.BP_HR
                     sResult = "TargetHR_U"
             End Select
         End If
         Return sResult
     End Function
 
-    Friend Shared Function getUserProfile_Parameter_Range(ByVal UserID As String, ByVal iNo As Int32, ByVal p As Boolean) As String
-        Return GDBD_1.getUserProfile_Parameter_Range(UserID, iNo, p)
+    Friend Shared Function getUserProfile_Parameter_Range(ByVal UserID As String, ByVal iType As Int32, ByVal loORup As Boolean) As String
+        Return DBData.getUserProfile_Parameter_Range(UserID, iType, loORup)
     End Function
 
     Friend Shared Function getProfileTypeName_BP(ByVal iType As Integer) As String
@@ -715,11 +711,11 @@ Friend NotInheritable Class PublicFunction
         ' Heart rate (13) has no unit column and always uses "BPM". The column value must parse as
         ' an integer UnitType, and an unmapped value gives "".
         Dim sResult As String = String.Empty
-        If type = 13 Then
+        If type = GetDBData.MeasureType.BP_HR Then
             Return MainForm.Default.rm.GetString("BPM")
         End If
 
-        Dim sDBName As String = GDBD_1.getUnitDBName(type)
+        Dim sDBName As String = DBData.getUnitDBName(type)
         Dim iUnit As Int32 = Convert.ToInt32(dr_Now_UserProfile(sDBName).ToString)
 
         sResult = getUnitString(iUnit)
@@ -771,13 +767,13 @@ Friend NotInheritable Class PublicFunction
 
 #Region "Add / Update'Function"
     Friend Shared Function addUserProfile(ByVal DT As DataTable) As Boolean
-        Dim bResult As Boolean = GDBD_1.InsertUserProfile(DT)
+        Dim bResult As Boolean = DBData.InsertUserProfile(DT)
 
         Return bResult
     End Function
     '增加參考值
     Friend Shared Function UpdateMResult(ByVal AutoNo As String, ByVal Note As String) As Boolean
-        Return GDBD_1.UpdateMResult(AutoNo, Note)
+        Return DBData.UpdateMResult(AutoNo, Note)
     End Function
 
     ''' <summary>
@@ -851,7 +847,7 @@ Friend NotInheritable Class PublicFunction
     ''' Shared instance behind every data method. As a shared field initializer it is created before
     ''' any shared member of the class is used.
     ''' </summary>
-    Private Shared GDBD_1 As GetDBData = New GetDBData
+    Private Shared DBData As GetDBData = New GetDBData
 
     ''' <summary>
     ''' Searches only the panel's direct children and returns the first control with that name. The
@@ -861,7 +857,6 @@ Friend NotInheritable Class PublicFunction
     Public Shared Function GetFormControlByName(ByVal srcForm As TableLayoutPanel, ByVal strName As String) As DateTimePicker
         Dim intIndex As Integer = 0
 
-        intIndex = 0
         While intIndex < srcForm.Controls.Count
             If (srcForm.Controls(intIndex).Name = strName) Then
                 Return srcForm.Controls(intIndex)
@@ -1009,24 +1004,24 @@ Friend NotInheritable Class PublicFunction
 
 
     ''' <summary>
-    ''' 該方法回傳數值中數字欄位前兩碼，例：
-    ''' INPUT: 1.632 OUTPUT: 1.63
+    ''' Keeps the whole part after rounding half up at the first decimal: 1.632 gives 1, 5.46 gives
+    ''' 5 and 5.96 gives 6.
     ''' </summary>
     ''' <param name="m"></param>
     ''' <returns></returns>
     Public Shared Function my_NON_FLOAT_Round(ByVal m As Single) As Single
 
-        Dim CompareIsBiggerById4To5 As Single
+        Dim hundredthsDigit As Single
 
         Dim dxx As Single = Microsoft.VisualBasic.Fix(m * 100)
         Dim dx1 As Single = Microsoft.VisualBasic.Fix(m * 10)
         Dim dx2 As Single = dx1 * 10
 
-        CompareIsBiggerById4To5 = dxx - dx2
+        hundredthsDigit = dxx - dx2
 
         Dim RValue As Single
 
-        If CompareIsBiggerById4To5 > 4 Then
+        If hundredthsDigit > 4 Then
             RValue = (dx1 + 1) / 10
         Else
 
@@ -1073,12 +1068,12 @@ Friend NotInheritable Class PublicFunction
 
 
     ''' <summary>
-    ''' 原myRound() ，但是新myRound() 有卡到用法不同，所以將name改掉
+    ''' Carries up to one decimal, for MeterRound.Round_Carry: 386.62 gives 386.7.
     ''' </summary>
     ''' <param name="m"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Shared Function myRound2(ByVal m As Single) As Single
+    Public Shared Function myRoundCarry(ByVal m As Single) As Single
         Dim tmp4To5 As Single = Round4To5(m * 100)
         Dim tmpSingle As Single
         If tmp4To5 Mod 10 = 0 Then
@@ -1111,8 +1106,8 @@ Friend NotInheritable Class PublicFunction
         Dim Dec10 As Decimal = Decimal.Truncate(decM * 10)
         tmpValue1 = Dec10 * 10
         Dim rValue As Decimal
-        Dim CompareToForRound4To5 As Decimal = Dec100 - tmpValue1
-        If CompareToForRound4To5 > 4 Then
+        Dim hundredthsDigit As Decimal = Dec100 - tmpValue1
+        If hundredthsDigit > 4 Then
             rValue = (Dec10 + 1D) / 10
         Else
             rValue = Dec10 / 10
@@ -1129,7 +1124,7 @@ Friend NotInheritable Class PublicFunction
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function getUserCount() As Integer
-        Return GDBD_1.getUserCount
+        Return DBData.getUserCount
     End Function
 
 #Region "20070720 add"
@@ -1165,7 +1160,7 @@ Friend NotInheritable Class PublicFunction
     Public Shared Function getOSDateFormat() As String
         ' In a .NET custom format "/" stands for the culture's date separator; escaping it as "\/"
         ' keeps a literal slash.
-        Return MainForm.OriginalCulture.DateTimeFormat.ShortDatePattern.ToString.Replace("/", "\/")
+        Return MainForm.OriginalCulture.DateTimeFormat.ShortDatePattern.Replace("/", "\/")
     End Function
     '取得time HH:mm
     Public Shared Function getOSTimeFormat() As String
@@ -1270,31 +1265,27 @@ Friend NotInheritable Class PublicFunction
     Public Shared Function calStatistics(ByVal list As List(Of Single)) As Statistics
 
         Dim tmpResult As Statistics
-        Dim tmpNum As Single = 0
         Dim deviation As Double = 0
-        Dim average As Single = 0 ' 總計
-        Dim tmpdevi As Single = 0   ' 平均值
+        Dim sum As Single = 0 ' 總計
+        Dim mean As Single = 0   ' 平均值
         tmpResult.AVG = 0
         tmpResult.Count = 0
         tmpResult.MAX = 0
         tmpResult.MIN = 0
         tmpResult.STD = 0
-        '所有資料加總起來
-        Dim iTotal As Single = 0
 
         Try
 
             If list.Count > 0 Then
                 list.Sort()
                 For Each value As Single In list
-                    average += value
-                    iTotal += value
+                    sum += value
                     ' The running sum is rounded to one decimal after every addition, so the mean
                     ' comes from rounded totals. Adding 1.25 twice gives 1.3, then 2.6, so the
                     ' mean is 1.3 and not 1.25.
-                    average = Round4To5(average)
+                    sum = Round4To5(sum)
                 Next
-                tmpdevi = average / list.Count
+                mean = sum / list.Count
                 '=========================================
                 'test case
                 '   for std
@@ -1303,13 +1294,12 @@ Friend NotInheritable Class PublicFunction
                 '=========================================
                 If list.Count > 1 Then
                     For Each value As Single In list
-                        tmpNum = value
-                        deviation += (tmpNum - tmpdevi) ^ 2
+                        deviation += (value - mean) ^ 2
                     Next
                     ' 標準差 = 開根號( (整體數值與平均值的差的平方總和) / (數值個數 - 1) )
                     deviation = Math.Sqrt(deviation / (list.Count - 1))
                 End If
-                tmpResult.AVG = tmpdevi
+                tmpResult.AVG = mean
                 ' MAX and MIN rely on the sort above, with the largest value last.
                 tmpResult.MAX = list(list.Count - 1)
                 tmpResult.MIN = list(0)
@@ -1338,7 +1328,7 @@ Friend NotInheritable Class PublicFunction
         Dim s As String = ""
 
         Select Case ParaseType  ' 20070620 原為 Lib_Parameter1
-            Case 0  ' actFlag_MP     ' 20070620
+            Case ParasType.MP
                 Select Case Lib_Parameter2
                     Case 0
                         'Bloodsugar
@@ -1364,11 +1354,11 @@ Friend NotInheritable Class PublicFunction
                     Case Else
                         s = MainForm.Default.rm.GetString("MP")
                 End Select
-            Case 1  'actFlag_BP      ' 20070620
+            Case ParasType.BP
                 s = MainForm.Default.rm.GetString("BP")
-            Case 2  'actFlag_IRT     ' 20070620
+            Case ParasType.IRT
                 s = MainForm.Default.rm.GetString("Thermo")
-            Case 3 ' Check Is2in1
+            Case ParasType.Is2in1
                 s = MainForm.Default.rm.GetString("MPShow_Glucose")
         End Select
 
@@ -1381,14 +1371,14 @@ Friend NotInheritable Class PublicFunction
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks>20070620 傳入參數改 ParaseType 與 Lib_Parameter2</remarks>
-    Friend Shared Function getParasTypeName2(ByVal ParaseType As Int32, ByVal Lib_Parameter2 As Int32) As String
+    Friend Shared Function getParasTypeNameByDBType(ByVal ParaseType As Int32, ByVal Lib_Parameter2 As Int32) As String
         ' Same as getParasTypeName, but Lib_Parameter2 uses DB_MPType numbering (1 Ketone, 2 CHOL,
         ' 3 UA, 4 LAC, 5 Hb). For 2-in-1 it returns the literal "2in1" instead of the glucose
         ' name.
         Dim s As String = ""
 
         Select Case ParaseType  ' 20070620 原為 Lib_Parameter1
-            Case 0  ' actFlag_MP     ' 20070620
+            Case ParasType.MP
                 Select Case Lib_Parameter2
                     Case 0
                         'Bloodsugar
@@ -1414,11 +1404,11 @@ Friend NotInheritable Class PublicFunction
                     Case Else
                         s = MainForm.Default.rm.GetString("MP")
                 End Select
-            Case 1  'actFlag_BP      ' 20070620
+            Case ParasType.BP
                 s = MainForm.Default.rm.GetString("BP")
-            Case 2  'actFlag_IRT     ' 20070620
+            Case ParasType.IRT
                 s = MainForm.Default.rm.GetString("Thermo")
-            Case 3 ' Check Is2in1
+            Case ParasType.Is2in1
                 s = "2in1"
         End Select
 
@@ -1460,7 +1450,7 @@ Friend NotInheritable Class PublicFunction
     Friend Shared Function ifDataExist(ByVal item As DataRow, ByVal UserNo As String, ByVal MeterNo As String) As Boolean
         Dim bResult As Boolean = False
 
-        bResult = GDBD_1.ifDataExist(item, UserNo, MeterNo)
+        bResult = DBData.ifDataExist(item, UserNo, MeterNo)
 
         Return bResult
     End Function
@@ -1471,7 +1461,7 @@ Friend NotInheritable Class PublicFunction
     Friend Shared Function getMeterNo(ByVal sMeterID As String) As String
         Dim sResult As String = ""
 
-        Dim dt_MeterNo As DataTable = GDBD_1.getMeterInfoByMeterID(sMeterID)
+        Dim dt_MeterNo As DataTable = DBData.getMeterInfoByMeterID(sMeterID)
         For Each row As DataRow In dt_MeterNo.Rows
             sResult = row("AutoNo").ToString
             Exit For
@@ -1480,7 +1470,7 @@ Friend NotInheritable Class PublicFunction
         Return sResult
     End Function
 
-    Friend Shared Function AddRecoed2DB(ByVal item As DataRow, ByVal UserNo As String, _
+    Friend Shared Function AddRecord2DB(ByVal item As DataRow, ByVal UserNo As String, _
                                         ByVal MeterNo As String, ByVal sNowTime As String) As Boolean
         Dim bResult As Boolean = False
 
@@ -1489,7 +1479,7 @@ Friend NotInheritable Class PublicFunction
         item("MeterNo") = MeterNo
         item("SaveDTime") = sNowTime
 
-        bResult = GDBD_1.Insert2DB(item)
+        bResult = DBData.Insert2DB(item)
 
         Return bResult
     End Function
@@ -1588,7 +1578,7 @@ Friend NotInheritable Class PublicFunction
     Friend Shared Function MP_Value(ByVal sMeterNo As String, ByVal sBloodParameter2 As String, ByVal value As Object, ByVal MeterType As ParasType) As String
         'Get max Unit Setting
         Dim ReturnValueString As String = String.Empty
-        Select Case Convert.ToInt16(sBloodParameter2.ToString)
+        Select Case Convert.ToInt16(sBloodParameter2)
             Case 0 'Bloodsugar
                 ReturnValueString &= sBGValueTransfer(Convert.ToSingle(value), getMeterRound(sMeterNo, MeterType))
                 ReturnValueString &= " "
@@ -1629,7 +1619,7 @@ Friend NotInheritable Class PublicFunction
     ''' </summary>
     Friend Shared Sub MP_Value(ByVal sMeterNo As String, ByVal sBloodParameter2 As String, ByVal value As Object, ByVal MeterType As ParasType, ByRef refValue As Single, ByRef refUnit As String)
         'for export excel Ver4.1.28
-        Select Case Convert.ToInt16(sBloodParameter2.ToString)
+        Select Case Convert.ToInt16(sBloodParameter2)
             Case 0 'Bloodsugar
                 refValue = Convert.ToSingle(sBGValueTransfer(Convert.ToSingle(value), getMeterRound(sMeterNo, MeterType)))
                 refUnit = getUnitString(My.Settings.GlucoseUnit)
@@ -1698,7 +1688,7 @@ Friend NotInheritable Class PublicFunction
     End Function
     Friend Shared Function findData_MResult(ByVal scmd As String) As DataTable
         'Fixed Bug 1354, Edit MeasureData PCBP+ Glucose not open Edit DataForm
-        Return GDBD_1.findData_MResult(scmd)
+        Return DBData.findData_MResult(scmd)
     End Function
 
     ''' <summary>
@@ -1706,11 +1696,11 @@ Friend NotInheritable Class PublicFunction
     ''' Ketone 1 becomes 7, CHOL 2 becomes 9, UA 3 becomes 8, LAC 4 becomes 12 and HB 5 becomes 11.
     ''' Anything else, including 7, returns 0, the glucose code.
     ''' </summary>
-    Friend Shared Function DB_MP_Convert2_DLL(ByVal p As Int32) As Int32
+    Friend Shared Function DB_MP_Convert2_DLL(ByVal iMPType As Int32) As Int32
         Dim iResult As Int32 = 0
         'DB: 0: Bloodsugar, 1: Ketone, 2: CHOL, 3: UA, 4: LAC, 5:HB, 6:HCT_1, 7:HCT_2
 
-        Select Case p
+        Select Case iMPType
 
             Case 0
                 iResult = 0
@@ -1744,25 +1734,24 @@ Friend NotInheritable Class PublicFunction
     Friend Shared Function checkUnit_Decimal(ByVal sValue As String, ByVal iType As Int32) As Boolean
         ' Returns True when the type's display unit shows decimals. For whole-number units it
         ' returns True only when sValue contains no '.' or ','. Those units are mg/dL glucose and
-        ' CHOL, mmHg BP, HCT, heart rate 13 and unlisted types. The literals 1 and 32 are
-        ' UnitType.mgdL and UnitType.mmHg.
+        ' CHOL, mmHg BP, HCT, heart rate and unlisted types.
         Dim bResult As Boolean = False
         Select Case iType
             Case DB_MPType.Glucose
-                If My.Settings.GlucoseUnit <> 1 Then
+                If My.Settings.GlucoseUnit <> UnitType.mgdL Then
                     bResult = True
                 End If
             Case DB_MPType.CHOL
-                If My.Settings.CHOLUnit <> 1 Then
+                If My.Settings.CHOLUnit <> UnitType.mgdL Then
                     bResult = True
                 End If
-            Case 11, 12
-                If My.Settings.SBPUnit <> 32 Then
+            Case GetDBData.MeasureType.BP_Sys, GetDBData.MeasureType.BP_Dia
+                If My.Settings.SBPUnit <> UnitType.mmHg Then
                     bResult = True
                 End If
             Case DB_MPType.HB, DB_MPType.IRT, DB_MPType.Ketone, DB_MPType.Lactate, DB_MPType.UA
                 bResult = True
-            Case 13, DB_MPType.HCT_Primary
+            Case GetDBData.MeasureType.BP_HR, DB_MPType.HCT_Primary
                 bResult = False
         End Select
 
@@ -1829,7 +1818,7 @@ Friend NotInheritable Class PublicFunction
                 Dim tmp As Single = Single.Parse(Value) * 10
                 sResult = tmp.ToString
             Case DB_MPType.HCT_Primary
-                sResult = Value.ToString
+                sResult = Value
             Case DB_MPType.IRT
                 If My.Settings.SThermoUnit = UnitType.C Then
                     '未轉換前 37.2 * 101 =3744.72, 3744.7/101=37.1
@@ -1846,13 +1835,13 @@ Friend NotInheritable Class PublicFunction
                     Dim tmp As Single = (Single.Parse(Value) - 32) * 5 / 9 * 10
                     sResult = tmp.ToString
                 End If
-            Case 11, 12
+            Case GetDBData.MeasureType.BP_Sys, GetDBData.MeasureType.BP_Dia
                 If My.Settings.SBPUnit = UnitType.mmHg Then
                     sResult = Value
                 ElseIf My.Settings.SBPUnit = UnitType.Kpa Then
                     sResult = (Single.Parse(Value) * 7.5F).ToString
                 End If
-            Case 13
+            Case GetDBData.MeasureType.BP_HR
                 sResult = Value
         End Select
         Return sResult
@@ -1861,11 +1850,11 @@ Friend NotInheritable Class PublicFunction
 #End Region
 
     Friend Shared Sub delMResultbyUserNo(ByVal UserNo As String)
-        GDBD_1.delMResultbyUserNo(UserNo)
+        DBData.delMResultbyUserNo(UserNo)
     End Sub
 
     Friend Shared Sub delUserProfile(ByVal UserNo As String)
-        GDBD_1.delUserProfile(UserNo)
+        DBData.delUserProfile(UserNo)
     End Sub
 
     ''' <summary>
@@ -1903,7 +1892,7 @@ Friend NotInheritable Class PublicFunction
         dt_tmp.Rows.Add("ConWay", dr_Now_UserProfile("ConWay").ToString)
         dt_tmp.Rows.Add("MeterComPort", dr_Now_UserProfile("MeterComPort").ToString)
 
-        Dim bChange As Boolean = GDBD_1.EditUserProfile(dt_tmp)
+        Dim bChange As Boolean = DBData.EditUserProfile(dt_tmp)
 
         If bChange Then
             bChange = update_Now_UserProfile(dr_Now_UserProfile("UserNo").ToString)
@@ -2211,8 +2200,7 @@ Friend NotInheritable Class PublicFunction
         tempTable.Columns.Add("MR_Value", GetType(System.Single))
 
 
-        Dim BG As Single = 0 'Bloodsugar Value
-        Dim Unit As String = String.Empty
+        Dim BPValue As Single = 0 'Systolic, diastolic or heart rate value
         Dim SourceColumn As String = "PValue" & PV
 
         Try
@@ -2221,35 +2209,35 @@ Friend NotInheritable Class PublicFunction
                 ' PV = 3 is heart rate and skips unit conversion. Systolic and diastolic use the
                 ' meter's BP rounding.
                 If PV <> 3 Then 'SBP,DBP
-                    BG = BPValueTransfer(Convert.ToSingle(row(SourceColumn)), getMeterRound(row("MeterNo").ToString, Convert.ToInt16(row("PParasType").ToString)))
+                    BPValue = BPValueTransfer(Convert.ToSingle(row(SourceColumn)), getMeterRound(row("MeterNo").ToString, Convert.ToInt16(row("PParasType").ToString)))
                 Else 'HR
-                    BG = Convert.ToSingle(row(SourceColumn))
+                    BPValue = Convert.ToSingle(row(SourceColumn))
                 End If
-                Dim dBG As Decimal = New Decimal(BG)
-                Dim db As Double = CDbl(dBG)
+                Dim dBPValue As Decimal = New Decimal(BPValue)
+                Dim db As Double = CDbl(dBPValue)
                 If UT <> 0 AndAlso LT = 0 Then
 
                     If (db > CDbl(New Decimal(UT))) Then
 
-                        tmprow("MR_Value") = BG
+                        tmprow("MR_Value") = BPValue
                         tempTable.Rows.Add(tmprow)
                     End If
 
                 ElseIf UT = 0 AndAlso LT <> 0 Then
 
                     If (db < CDbl(New Decimal(LT))) Then
-                        tmprow("MR_Value") = BG
+                        tmprow("MR_Value") = BPValue
                         tempTable.Rows.Add(tmprow)
                     End If
 
                 ElseIf UT <> 0 AndAlso LT <> 0 Then
 
                     If (db <= CDbl(New Decimal(UT)) And db >= CDbl(New Decimal(LT))) Then
-                        tmprow("MR_Value") = BG
+                        tmprow("MR_Value") = BPValue
                         tempTable.Rows.Add(tmprow)
                     End If
                 Else
-                    tmprow("MR_Value") = BG
+                    tmprow("MR_Value") = BPValue
                     tempTable.Rows.Add(tmprow)
                 End If
 
@@ -2303,7 +2291,6 @@ Friend NotInheritable Class PublicFunction
         tempTable.Columns.Add("MR_Value", GetType(System.Single))
 
         Dim Thermo As Single = 0 'Thermo Value
-        Dim Unit As String = String.Empty
 
         Try
             For Each row As DataRow In ReportTable.Rows

@@ -8,14 +8,14 @@ Public Class stBPchart
 End Class
 
 Public Class Record2CarolChart
-    Private Function findListMax(ByVal Max As List(Of String)) As Integer
+    Private Function findListMax(ByVal dates As List(Of String)) As Integer
         Dim findList As New List(Of Integer)
         Dim nMax As Integer = 0
         Dim nCompare As String = String.Empty
         '先排序
-        Max.Sort()
+        dates.Sort()
 
-        For Each str As String In Max
+        For Each str As String In dates
             If str <> nCompare Then
                 nMax = 1
                 findList.Add(nMax)
@@ -43,11 +43,11 @@ Public Class Record2CarolChart
             Dim listNum2 As New List(Of String)
             Dim listNum3 As New List(Of String)
             For Each dr As DataRow In findData.Rows
-                If Convert.ToInt16(dr("PMeterSlotType")) = 0 Then
+                If Convert.ToInt16(dr("PMeterSlotType")) = MeterSlotType.Gen Then
                     listNum1.Add(dr("MDate").ToString())
-                ElseIf Convert.ToInt16(dr("PMeterSlotType")) = 1 Then
+                ElseIf Convert.ToInt16(dr("PMeterSlotType")) = MeterSlotType.AC Then
                     listNum2.Add(dr("MDate").ToString())
-                ElseIf Convert.ToInt16(dr("PMeterSlotType")) = 2 Then
+                ElseIf Convert.ToInt16(dr("PMeterSlotType")) = MeterSlotType.PC Then
                     listNum3.Add(dr("MDate").ToString())
                 End If
             Next
@@ -70,7 +70,7 @@ Public Class Record2CarolChart
 
 
             For Each dr As DataRow In findData.Rows
-                If Convert.ToInt16(dr("PMeasuredStatus")) = 0 Then
+                If Convert.ToInt16(dr("PMeasuredStatus")) = MeasuredStatus.Normal Then
                     Dim st As New PCLinkMSChart.MPDataStruct
                     st.mDate = Teldalor.PublicFunction.DateFormat(dr("MDate").ToString, MainForm.sDateFormat)
                     st.mTime = Teldalor.PublicFunction.TimeFormat(dr("MTime").ToString, MainForm.sTimeFormat)
@@ -89,10 +89,10 @@ Public Class Record2CarolChart
 
                     st.iSStatus = Convert.ToInt16(dr("SMeasuredStatus"))
 
-                    If Convert.ToInt16(dr("SMeasuredStatus")) = 0 OrElse Convert.ToInt16(dr("SMeasuredStatus")) = 2 OrElse Convert.ToInt16(dr("SMeasuredStatus")) = 1 Then
+                    If Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Normal OrElse Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Hi OrElse Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Lo Then
                         PublicFunction.MP_Value(dr("MeterNo").ToString(), dr("SMPType").ToString(), dr("SValue1"), Convert.ToInt16(dr("PParasType").ToString()), SValue, SsUnit)
                         st.SValue = SValue
-                        st.sShowSName = PublicFunction.getParasTypeName(0, Convert.ToInt16(dr("SMPType")))
+                        st.sShowSName = PublicFunction.getParasTypeName(ParasType.MP, Convert.ToInt16(dr("SMPType")))
                         st.sShowSUnit = SsUnit
                     Else
                         st.SValue = Single.NaN
@@ -100,7 +100,7 @@ Public Class Record2CarolChart
                         st.sShowSUnit = String.Empty
                     End If
                     st.hasValue = True
-                    st.sShowPName = PublicFunction.getParasTypeName(0, Convert.ToInt16(dr("PParasSubType")))
+                    st.sShowPName = PublicFunction.getParasTypeName(ParasType.MP, Convert.ToInt16(dr("PParasSubType")))
                     st.sShowPUnit = PsUnit
 
                     ret.retList.Add(st)
@@ -116,11 +116,10 @@ Public Class Record2CarolChart
         If findData Is Nothing = False Then
             Dim MaxValue As Integer = 0
             Dim st As PCLinkMSChart.MPDataStruct
-            Dim sShowUnit As String = String.Empty
 
             Dim listNum1 As New List(Of String)
             For Each dr As DataRow In findData.Rows
-                If (Convert.ToInt16(dr("PMeterSlotType")) = 0) Then
+                If (Convert.ToInt16(dr("PMeterSlotType")) = MeterSlotType.Gen) Then
                     listNum1.Add(dr("MDate").ToString())
                 End If
             Next
@@ -148,11 +147,11 @@ Public Class Record2CarolChart
                 PValue = PublicFunction.ThermoValueTransfer(Convert.ToSingle(dr("PValue1")), PublicFunction.getMeterRound(dr("MeterNo").ToString, Convert.ToInt16(dr("PParasType").ToString)))
                 PsUnit = PublicFunction.getUnitString(My.Settings.SThermoUnit)
 
-                If Convert.ToInt16(dr("SMeasuredStatus")) = 0 OrElse Convert.ToInt16(dr("SMeasuredStatus")) = 2 OrElse Convert.ToInt16(dr("SMeasuredStatus")) = 1 Then
+                If Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Normal OrElse Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Hi OrElse Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Lo Then
                     st.iSStatus = Convert.ToInt16(dr("SMeasuredStatus"))
                     SValue = PublicFunction.ThermoValueTransfer(Convert.ToSingle(dr("SValue1")), PublicFunction.getMeterRound(dr("MeterNo").ToString, Convert.ToInt16(dr("SMPType").ToString)))
                     SsUnit = PublicFunction.getUnitString(My.Settings.SThermoUnit)
-                    st.sShowSName = PublicFunction.getParasTypeName(2, Convert.ToInt16(dr("SMPType")))
+                    st.sShowSName = PublicFunction.getParasTypeName(ParasType.IRT, Convert.ToInt16(dr("SMPType")))
                     st.sShowSUnit = SsUnit
                 Else
                     st.iSStatus = -1
@@ -164,7 +163,7 @@ Public Class Record2CarolChart
                 st.PValue = PValue
                 st.SValue = SValue
                 st.hasValue = True
-                st.sShowPName = PublicFunction.getParasTypeName(2, Convert.ToInt16(dr("PParasSubType")))
+                st.sShowPName = PublicFunction.getParasTypeName(ParasType.IRT, Convert.ToInt16(dr("PParasSubType")))
                 st.sShowPUnit = PsUnit
                 ret.retList.Add(st)
             Next
@@ -177,11 +176,10 @@ Public Class Record2CarolChart
         If findData Is Nothing = False Then
             Dim MaxValue As Integer = 0
             Dim st As PCLinkMSChart.BPDataStruct
-            Dim sShowUnit As String = String.Empty
 
             Dim listNum1 As New List(Of String)
             For Each dr As DataRow In findData.Rows
-                If Convert.ToInt16(dr("PMeterSlotType")) = 0 Then
+                If Convert.ToInt16(dr("PMeterSlotType")) = MeterSlotType.Gen Then
                     listNum1.Add(dr("MDate").ToString())
                 End If
             Next
