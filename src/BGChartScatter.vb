@@ -121,7 +121,7 @@ Public Class BGChartScatter
         Dim sUnit As String = getUserSetting_Unit_Name(Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
 
         panel1.Controls.Clear()
-        Dim sShowPara1 As String = PublicFunction.getParasTypeNameByDBType(0, Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
+        Dim sShowPara1 As String = PublicFunction.getParasTypeNameByDBType(ParasType.MP, Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
 
         Dim fTarget_Upper As Single = 0.0F
         Dim fTarget_Lower As Single = 0.0F

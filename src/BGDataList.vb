@@ -122,21 +122,21 @@ Public Class BGDataList
                 _ParasType = getParasTypeName(Convert.ToInt16(dr("PParasType")), Convert.ToInt16(dr("PParasSubType")))
                 ' Status 0 formats the stored value and 1 or 2 show the low or high text. Any
                 ' other status leaves the cell empty.
-                If Convert.ToInt16(dr("PMeasuredStatus")) = 0 Then
+                If Convert.ToInt16(dr("PMeasuredStatus")) = MeasuredStatus.Normal Then
                     _Value1 = MP_Value(dr("MeterNo").ToString, dr("PParasSubType").ToString, dr("PValue1"), CType(Convert.ToInt16(dr("PParasType").ToString), ParasType))
-                ElseIf Convert.ToInt16(dr("PMeasuredStatus")) = 1 Then
+                ElseIf Convert.ToInt16(dr("PMeasuredStatus")) = MeasuredStatus.Lo Then
                     _Value1 = MainForm.rm.GetString("Meter_display_low")
-                ElseIf Convert.ToInt16(dr("PMeasuredStatus")) = 2 Then
+                ElseIf Convert.ToInt16(dr("PMeasuredStatus")) = MeasuredStatus.Hi Then
                     _Value1 = MainForm.rm.GetString("Meter_display_Hi")
                 End If
 
-                If Convert.ToInt16(dr("SMeasuredStatus")) = 0 Then
+                If Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Normal Then
                     ' The secondary value is formatted by SMPType, while the primary uses
                     ' PParasSubType.
                     _Value2 = MP_Value(dr("MeterNo").ToString, dr("SMPType").ToString, dr("SValue1"), CType(Convert.ToInt16(dr("PParasType").ToString), ParasType))
-                ElseIf Convert.ToInt16(dr("SMeasuredStatus")) = 1 Then
+                ElseIf Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Lo Then
                     _Value2 = MainForm.rm.GetString("Meter_display_low")
-                ElseIf Convert.ToInt16(dr("SMeasuredStatus")) = 2 Then
+                ElseIf Convert.ToInt16(dr("SMeasuredStatus")) = MeasuredStatus.Hi Then
                     _Value2 = MainForm.rm.GetString("Meter_display_Hi")
                 Else
                     _Value2 = String.Empty

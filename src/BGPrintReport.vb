@@ -101,7 +101,7 @@ Public Class BGPrintReport
             LTS = Record2CarolChartMP.setSource2MP(findData)
 
             Dim unit As String = getUserSetting_Unit_Name(CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
-            Dim ParasName As String = getParasTypeNameByDBType(0, CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
+            Dim ParasName As String = getParasTypeNameByDBType(ParasType.MP, CShort(BgDataCondition1.cb_MP_Type.SelectedValue))
             Dim uppTarget As Single = 0.0
             Dim lowTarget As Single = 0.0
             ' getTarget fills both bounds through ByRef. They start at 0.
@@ -324,20 +324,20 @@ Public Class BGPrintReport
                     ' Status 0 shows the formatted value, 1 the low text and 2 the high text.
                     ' Any other status leaves the cell empty. The second value follows the
                     ' same rule with SMeasuredStatus.
-                    If Convert.ToInt16(row.Item("PMeasuredStatus")) = 0 Then
+                    If Convert.ToInt16(row.Item("PMeasuredStatus")) = MeasuredStatus.Normal Then
                         strMsValue = MP_Value(row.Item("MeterNo").ToString, row.Item("PParasSubType").ToString, row("PValue1"), Convert.ToInt16(row.Item("PParasType").ToString))
-                    ElseIf Convert.ToInt16(row.Item("PMeasuredStatus")) = 1 Then
+                    ElseIf Convert.ToInt16(row.Item("PMeasuredStatus")) = MeasuredStatus.Lo Then
                         strMsValue = MainForm.Default.rm.GetString("Meter_display_low")
-                    ElseIf Convert.ToInt16(row.Item("PMeasuredStatus")) = 2 Then
+                    ElseIf Convert.ToInt16(row.Item("PMeasuredStatus")) = MeasuredStatus.Hi Then
                         strMsValue = MainForm.Default.rm.GetString("Meter_display_Hi")
                     End If
-                    If Convert.ToInt16(row.Item("SMeasuredStatus")) = 0 Then
+                    If Convert.ToInt16(row.Item("SMeasuredStatus")) = MeasuredStatus.Normal Then
                         ' The second value is formatted with SMPType as its subtype but still
                         ' with the primary PParasType.
                         strSValue = MP_Value(row.Item("MeterNo").ToString, row.Item("SMPType").ToString, row("SValue1"), Convert.ToInt16(row.Item("PParasType").ToString))
-                    ElseIf Convert.ToInt16(row.Item("SMeasuredStatus")) = 1 Then
+                    ElseIf Convert.ToInt16(row.Item("SMeasuredStatus")) = MeasuredStatus.Lo Then
                         strSValue = MainForm.Default.rm.GetString("Meter_display_low")
-                    ElseIf Convert.ToInt16(row.Item("SMeasuredStatus")) = 2 Then
+                    ElseIf Convert.ToInt16(row.Item("SMeasuredStatus")) = MeasuredStatus.Hi Then
                         strSValue = MainForm.Default.rm.GetString("Meter_display_Hi")
                     End If
 

@@ -97,11 +97,11 @@ Public Class UC_Download_Step3
                         ' Status 1 shows the low text and 2 the high text; only 0 shows the
                         ' measured value. Any other status also drops the type label.
                         Select Case Convert.ToInt16(eachRow.Item("PMeasuredStatus").ToString())
-                            Case 1
+                            Case MeasuredStatus.Lo
                                 sValue = sValue + MainForm.Default.rm.GetString("Meter_display_low")
-                            Case 2
+                            Case MeasuredStatus.Hi
                                 sValue = sValue + MainForm.Default.rm.GetString("Meter_display_Hi")
-                            Case 0
+                            Case MeasuredStatus.Normal
                                 sValue = sValue + PublicFunction.MP_Value(sMeterNo, eachRow.Item("PParasSubType").ToString(), eachRow.Item("PValue1"), CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))
                             Case Else
                                 sValue = ""
@@ -111,11 +111,11 @@ Public Class UC_Download_Step3
                         ' The second value is formatted with SMPType as its sub type but with the
                         ' row's primary PParasType.
                         Select Case Convert.ToInt16(eachRow.Item("SMeasuredStatus").ToString())
-                            Case 1
+                            Case MeasuredStatus.Lo
                                 sSecondValue = sSecondValue + MainForm.Default.rm.GetString("Meter_display_low")
-                            Case 2
+                            Case MeasuredStatus.Hi
                                 sSecondValue = sSecondValue + MainForm.Default.rm.GetString("Meter_display_Hi")
-                            Case 0
+                            Case MeasuredStatus.Normal
                                 sSecondValue = sSecondValue + PublicFunction.MP_Value(sMeterNo, eachRow.Item("SMPType").ToString(), eachRow.Item("SValue1"), CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))
                             Case Else
                                 sSecondValue = ""
@@ -135,11 +135,11 @@ Public Class UC_Download_Step3
                     Case PublicFunction.ParasType.UA_Parameter
                         sValue = PublicFunction.getParasTypeName(Convert.ToInt16(eachRow.Item("PParasType")), Convert.ToInt16(eachRow.Item("PParasSubType"))) + ":"
                         Select Case Convert.ToInt16(eachRow.Item("PMeasuredStatus").ToString())
-                            Case 1
+                            Case MeasuredStatus.Lo
                                 sValue = sValue + MainForm.Default.rm.GetString("Meter_display_low")
-                            Case 2
+                            Case MeasuredStatus.Hi
                                 sValue = sValue + MainForm.Default.rm.GetString("Meter_display_Hi")
-                            Case 0
+                            Case MeasuredStatus.Normal
                                 sValue = sValue + PublicFunction.MP_Value(sMeterNo, eachRow.Item("PParasSubType").ToString(), eachRow.Item("PValue1"), CType(Convert.ToInt16(eachRow.Item("PParasType").ToString()), PublicFunction.ParasType))
                             Case Else
                                 sValue = ""
@@ -156,7 +156,7 @@ Public Class UC_Download_Step3
                 End If
                 ' Rows of slot type 3 are saved but not listed. The number counts only listed
                 ' rows, so 5 rows with one of type 3 are numbered 1 to 4.
-                If Convert.ToInt32(eachRow.Item("PMeterSlotType").ToString()) <> 3 Then
+                If Convert.ToInt32(eachRow.Item("PMeterSlotType").ToString()) <> MeterSlotType.QC Then
                     iCount += 1
                     DGView1.Rows.Add(iCount.ToString(), sDate, sTime, sValue, sSecondValue, sState)
                 End If
