@@ -78,8 +78,8 @@ Public Class BGDataList
         BGDataGridView1.Columns.Add("slot", hSlot)
         ' This hidden column keeps the raw PMeterSlotType next to the localized label. The whole
         ' row, including it and the Tag, is passed to BGResultEditForm.
-        BGDataGridView1.Columns.Add("slotVlue", "")
-        BGDataGridView1.Columns("slotVlue").Visible = False
+        BGDataGridView1.Columns.Add("slotValue", "")
+        BGDataGridView1.Columns("slotValue").Visible = False
         BGDataGridView1.Columns.Add("MR_Note", hNote)
 
         ' Date and time cells follow the OS formats using MainForm.OriginalCulture.

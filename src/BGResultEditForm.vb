@@ -16,9 +16,9 @@ Public Class BGResultEditForm
 
     ' Runs after the base Load handler, which has set the thermometer caption.
     Private Sub BGResultEditForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        lb_hVlue.Text = sParasType
+        lb_hValue.Text = sParasType
         If sValue2 <> String.Empty Then
-            lb_Vlue.Text &= " / " & MainForm.rm.GetString("MPShow_HCT") & " " & sValue2
+            lb_Value.Text &= " / " & MainForm.rm.GetString("MPShow_HCT") & " " & sValue2
         End If
     End Sub
 End Class

@@ -27,8 +27,8 @@ Partial Class ThermoResultEditForm
         Me.PB_Save = New System.Windows.Forms.PictureBox()
         Me.tableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.lb_DateTime = New System.Windows.Forms.Label()
-        Me.lb_hVlue = New System.Windows.Forms.Label()
-        Me.lb_Vlue = New System.Windows.Forms.Label()
+        Me.lb_hValue = New System.Windows.Forms.Label()
+        Me.lb_Value = New System.Windows.Forms.Label()
         Me.TB_Note = New System.Windows.Forms.TextBox()
         CType(Me.PB_Cancel, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PB_Save, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -79,8 +79,8 @@ Partial Class ThermoResultEditForm
         Me.tableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 68.39917!))
         Me.tableLayoutPanel1.Controls.Add(Me.lb_hDateTime, 0, 0)
         Me.tableLayoutPanel1.Controls.Add(Me.lb_DateTime, 1, 0)
-        Me.tableLayoutPanel1.Controls.Add(Me.lb_hVlue, 0, 1)
-        Me.tableLayoutPanel1.Controls.Add(Me.lb_Vlue, 1, 1)
+        Me.tableLayoutPanel1.Controls.Add(Me.lb_hValue, 0, 1)
+        Me.tableLayoutPanel1.Controls.Add(Me.lb_Value, 1, 1)
         Me.tableLayoutPanel1.Location = New System.Drawing.Point(26, 159)
         Me.tableLayoutPanel1.Name = "tableLayoutPanel1"
         Me.tableLayoutPanel1.RowCount = 2
@@ -102,29 +102,29 @@ Partial Class ThermoResultEditForm
         Me.lb_DateTime.TabIndex = 16
         Me.lb_DateTime.Text = "Label1"
         '
-        'lb_hVlue
+        'lb_hValue
         '
-        Me.lb_hVlue.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.lb_hVlue.AutoSize = True
-        Me.lb_hVlue.BackColor = System.Drawing.Color.Transparent
-        Me.lb_hVlue.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lb_hVlue.Location = New System.Drawing.Point(3, 63)
-        Me.lb_hVlue.Name = "lb_hVlue"
-        Me.lb_hVlue.Size = New System.Drawing.Size(45, 15)
-        Me.lb_hVlue.TabIndex = 16
-        Me.lb_hVlue.Text = "Label1"
+        Me.lb_hValue.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.lb_hValue.AutoSize = True
+        Me.lb_hValue.BackColor = System.Drawing.Color.Transparent
+        Me.lb_hValue.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lb_hValue.Location = New System.Drawing.Point(3, 63)
+        Me.lb_hValue.Name = "lb_hValue"
+        Me.lb_hValue.Size = New System.Drawing.Size(45, 15)
+        Me.lb_hValue.TabIndex = 16
+        Me.lb_hValue.Text = "Label1"
         '
-        'lb_Vlue
+        'lb_Value
         '
-        Me.lb_Vlue.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.lb_Vlue.AutoSize = True
-        Me.lb_Vlue.BackColor = System.Drawing.Color.Transparent
-        Me.lb_Vlue.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lb_Vlue.Location = New System.Drawing.Point(154, 63)
-        Me.lb_Vlue.Name = "lb_Vlue"
-        Me.lb_Vlue.Size = New System.Drawing.Size(45, 15)
-        Me.lb_Vlue.TabIndex = 16
-        Me.lb_Vlue.Text = "Label1"
+        Me.lb_Value.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.lb_Value.AutoSize = True
+        Me.lb_Value.BackColor = System.Drawing.Color.Transparent
+        Me.lb_Value.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lb_Value.Location = New System.Drawing.Point(154, 63)
+        Me.lb_Value.Name = "lb_Value"
+        Me.lb_Value.Size = New System.Drawing.Size(45, 15)
+        Me.lb_Value.TabIndex = 16
+        Me.lb_Value.Text = "Label1"
         '
         'TB_Note
         '
@@ -168,7 +168,7 @@ Partial Class ThermoResultEditForm
     Friend WithEvents PB_Save As System.Windows.Forms.PictureBox
     Private WithEvents tableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents lb_DateTime As System.Windows.Forms.Label
-    Friend WithEvents lb_hVlue As System.Windows.Forms.Label
-    Friend WithEvents lb_Vlue As System.Windows.Forms.Label
+    Friend WithEvents lb_hValue As System.Windows.Forms.Label
+    Friend WithEvents lb_Value As System.Windows.Forms.Label
     Private WithEvents TB_Note As System.Windows.Forms.TextBox
 End Class

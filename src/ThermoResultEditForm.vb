@@ -28,9 +28,9 @@ Public Class ThermoResultEditForm
 
         lb_hDateTime.Text = MainForm.Default.rm.GetString("Date") + "/" + MainForm.Default.rm.GetString("Time")
         ' The unit comes from the current setting, not from the row.
-        lb_hVlue.Text = MainForm.Default.rm.GetString("DownLoad_DataGridView_Value") & "(" & PublicFunction.getUnitString(My.Settings.Default.SThermoUnit) & ")"
+        lb_hValue.Text = MainForm.Default.rm.GetString("DownLoad_DataGridView_Value") & "(" & PublicFunction.getUnitString(My.Settings.Default.SThermoUnit) & ")"
         lb_DateTime.Text = sDataTime
-        lb_Vlue.Text = sValue1
+        lb_Value.Text = sValue1
         TB_Note.Text = sNote
         setToolTip()
         adjustForm()

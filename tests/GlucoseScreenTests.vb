@@ -94,7 +94,7 @@ Public Class GlucoseScreenTests
 
         ' Last month, glucose, Gen: newest first, Lo and Hi as their texts.
         Assert.Equal({"123 mg/dL", "Lo", "Hi", "180 mg/dL"}, Values(l))
-        Assert.Equal({"Glucose", "Gen", "0"}, {"MR_ParameterType", "slot", "slotVlue"}.Select(Function(n) l.BGDataGridView1.Rows(0).Cells(n).Value.ToString))
+        Assert.Equal({"Glucose", "Gen", "0"}, {"MR_ParameterType", "slot", "slotValue"}.Select(Function(n) l.BGDataGridView1.Rows(0).Cells(n).Value.ToString))
         c.SlotComboBox1.ComboBox1.SelectedValue = 1
         TestSupport.ClickOn(l.PB_OK)
         Assert.Equal({"250 mg/dL", "70 mg/dL"}, Values(l))
@@ -188,7 +188,7 @@ Public Class GlucoseScreenTests
                     TestSupport.CloseDialog(dlg)
                     Return
                 End If
-                shown.AddRange({edit.lb_DateTime.Text, edit.lb_hVlue.Text, edit.lb_Vlue.Text})
+                shown.AddRange({edit.lb_DateTime.Text, edit.lb_hValue.Text, edit.lb_Value.Text})
                 DirectCast(TestSupport.GetPrivate(edit, "_TB_Note"), TextBox).Text = "after lunch"
                 TestSupport.ClickOn(edit.PB_Save)
             End Sub)
