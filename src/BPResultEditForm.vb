@@ -1,6 +1,6 @@
 Imports System.Drawing.Drawing2D
 Public Class BPResultEditForm
-    Private sDataTime As String
+    Private sDateTime As String
     Private sValue1 As String
     Private sValue2 As String
     Private sValue3 As String
@@ -23,7 +23,7 @@ Public Class BPResultEditForm
         AutoNo = GridData.Tag.ToString
         ' Date and time are joined with one space for display. A cell whose Value is Nothing makes
         ' ToString throw here.
-        sDataTime = GridData.Cells("MR_Date").Value.ToString + " " + GridData.Cells("MR_Time").Value.ToString
+        sDateTime = GridData.Cells("MR_Date").Value.ToString + " " + GridData.Cells("MR_Time").Value.ToString
         sValue1 = GridData.Cells("MR_Value1").Value.ToString
         sValue2 = GridData.Cells("MR_Value2").Value.ToString
         sValue3 = GridData.Cells("MR_Value3").Value.ToString
@@ -38,7 +38,7 @@ Public Class BPResultEditForm
         lb_hDia.Text = MainForm.rm.GetString("DataGridView_Dia")
         lb_hPulse.Text = MainForm.rm.GetString("Pulse")
 
-        lb_DateTime.Text = sDataTime
+        lb_DateTime.Text = sDateTime
         lb_Sys.Text = sValue1
         lb_Dia.Text = sValue2
         lb_Pulse.Text = sValue3

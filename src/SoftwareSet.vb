@@ -47,29 +47,29 @@ Public Class SoftwareSet
             DGV_UnitCell.DataSource = Nothing
             DGV_UnitCell.Items.Clear()
             DGV_UnitCell.MaxDropDownItems = 4
-            Dim sDefualt As String = String.Empty
-            ' If a setting read fails, or the type is not listed, sDefualt stays empty and the
+            Dim sDefault As String = String.Empty
+            ' If a setting read fails, or the type is not listed, sDefault stays empty and the
             ' combo starts with no value.
             Try
                 Select Case Convert.ToInt32(DR("Value").ToString)
                     Case GetDBData.MeasureType.Glucose
-                        sDefualt = My.Settings.GlucoseUnit.ToString
+                        sDefault = My.Settings.GlucoseUnit.ToString
                     Case GetDBData.MeasureType.Ketone
-                        sDefualt = My.Settings.KetoneUnit.ToString
+                        sDefault = My.Settings.KetoneUnit.ToString
                     Case GetDBData.MeasureType.Cholesterol
-                        sDefualt = My.Settings.CHOLUnit.ToString
+                        sDefault = My.Settings.CHOLUnit.ToString
                     Case GetDBData.MeasureType.UricAcid
-                        sDefualt = My.Settings.UAUnit.ToString
+                        sDefault = My.Settings.UAUnit.ToString
                     Case GetDBData.MeasureType.Lactate
-                        sDefualt = My.Settings.LactateUnit.ToString
+                        sDefault = My.Settings.LactateUnit.ToString
                     Case GetDBData.MeasureType.HbA1c
-                        sDefualt = My.Settings.HbUnit.ToString
+                        sDefault = My.Settings.HbUnit.ToString
                     Case GetDBData.MeasureType.HCT
-                        sDefualt = My.Settings.HCTUnit.ToString
+                        sDefault = My.Settings.HCTUnit.ToString
                     Case GetDBData.MeasureType.BloodPressure
-                        sDefualt = My.Settings.SBPUnit.ToString
+                        sDefault = My.Settings.SBPUnit.ToString
                     Case GetDBData.MeasureType.Temperature
-                        sDefualt = My.Settings.SThermoUnit.ToString
+                        sDefault = My.Settings.SThermoUnit.ToString
 
                 End Select
             Catch
@@ -83,7 +83,7 @@ Public Class SoftwareSet
             dataGridView1.Rows.Item(dataGridView1.Rows.Count - 1).Cells(1) = DGV_UnitCell
             ' The value is set after the data source, as a string, so it has to match one of the
             ' "Value" entries of dt_Unit to show a selection.
-            dataGridView1.Rows.Item(dataGridView1.Rows.Count - 1).Cells(1).Value = sDefualt
+            dataGridView1.Rows.Item(dataGridView1.Rows.Count - 1).Cells(1).Value = sDefault
 
             iH += dataGridView1.Rows.Item(dataGridView1.Rows.Count - 1).Height
         Next
@@ -199,7 +199,7 @@ Public Class SoftwareSet
 
         Dim dtResult As DataTable = Nothing
         Dim strShow As String = String.Empty 'DB欄位名稱
-        Dim strUnitFiled As String = String.Empty 'DB欄位名稱
+        Dim strUnitField As String = String.Empty 'DB欄位名稱
         ' The three show-mask fields are read in this order and their rows end up in one table, so
         ' the unit grid lists them in the same order.
         For iCount As Integer = 0 To 2
@@ -212,15 +212,15 @@ Public Class SoftwareSet
                     strShow = "IRTShow"
 
             End Select
-            ' strUnitFiled always ends up equal to strShow. DB2LocalResource receives the same
+            ' strUnitField always ends up equal to strShow. DB2LocalResource receives the same
             ' field name that the mask was read from.
             Select Case iCount
                 Case 0
-                    strUnitFiled = "MPShow"
+                    strUnitField = "MPShow"
                 Case 1
-                    strUnitFiled = "BPShow"
+                    strUnitField = "BPShow"
                 Case 2
-                    strUnitFiled = "IRTShow"
+                    strUnitField = "IRTShow"
 
             End Select
 
@@ -240,7 +240,7 @@ Public Class SoftwareSet
                 If tmpStr = "1" Then
                     Dim drAdd As DataRow = dtUnit.NewRow
                     '單位
-                    Dim objUnit As GetDBData.Meter_Measure = PublicFunction.DB2LocalResource(strUnitFiled, iFlag)
+                    Dim objUnit As GetDBData.Meter_Measure = PublicFunction.DB2LocalResource(strUnitField, iFlag)
                     ' A bit with no resource name adds no row, so a set bit does not guarantee a
                     ' grid line.
                     If objUnit.Name IsNot Nothing AndAlso objUnit.Name <> String.Empty Then

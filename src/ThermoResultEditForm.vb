@@ -4,7 +4,7 @@ Imports Teldalor.MainForm
 Public Class ThermoResultEditForm
 
     Dim AutoNo As String = String.Empty
-    Dim sDataTime, sValue1, sNote As String
+    Dim sDateTime, sValue1, sNote As String
 
     ''' <summary>
     ''' The row's Tag must hold the record key used on save. A Tag or cell value of Nothing throws
@@ -17,7 +17,7 @@ Public Class ThermoResultEditForm
 
         ' 在 InitializeComponent() 呼叫之後加入任何初始設定。
         AutoNo = GridData.Tag.ToString
-        sDataTime = GridData.Cells("MR_Date").Value.ToString + " " + GridData.Cells("MR_Time").Value.ToString
+        sDateTime = GridData.Cells("MR_Date").Value.ToString + " " + GridData.Cells("MR_Time").Value.ToString
         sValue1 = GridData.Cells("MR_Value1").Value.ToString
         sNote = GridData.Cells("MR_Note").Value.ToString
 
@@ -29,7 +29,7 @@ Public Class ThermoResultEditForm
         lb_hDateTime.Text = MainForm.Default.rm.GetString("Date") + "/" + MainForm.Default.rm.GetString("Time")
         ' The unit comes from the current setting, not from the row.
         lb_hValue.Text = MainForm.Default.rm.GetString("DownLoad_DataGridView_Value") & "(" & PublicFunction.getUnitString(My.Settings.Default.SThermoUnit) & ")"
-        lb_DateTime.Text = sDataTime
+        lb_DateTime.Text = sDateTime
         lb_Value.Text = sValue1
         TB_Note.Text = sNote
         setToolTip()
